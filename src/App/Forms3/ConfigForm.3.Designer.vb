@@ -1,0 +1,6 @@
+Namespace App.Forms3
+Partial Class ConfigForm
+    Inherits ae.BaseForm
+
+End Class
+End Namespace

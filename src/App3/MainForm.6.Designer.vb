@@ -1,0 +1,6 @@
+Namespace App3
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+End Class
+End Namespace

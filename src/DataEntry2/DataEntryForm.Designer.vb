@@ -1,0 +1,610 @@
+Imports ComboWidgets
+Imports App.Controls3
+Imports App.Imaging
+
+Namespace DataEntry2
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class DataEntryForm
+    Inherits System.Windows.Forms.Form
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。  
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.MyTextBox8 = New SearchComboBox()
+        Me.MyTextBox7 = New SearchComboBox()
+        Me.MyTextBox6 = New SearchComboBox()
+        Me.MyTextBox5 = New SearchComboBox()
+        Me.MyTextBox4 = New SearchComboBox()
+        Me.PngButton5 = New dz.ImageButton()
+        Me.PngButton4 = New dz.ImageButton()
+        Me.PngButton3 = New dz.ImageButton()
+        Me.PngButton2 = New dz.ImageButton()
+        Me.PngButton1 = New dz.ImageButton()
+        Me.MyTextBox13 = New CustomTextBox()
+        Me.Label14 = New System.Windows.Forms.Label()
+        Me.MyTextBox14 = New SearchComboBox()
+        Me.Label13 = New System.Windows.Forms.Label()
+        Me.MyTextBox12 = New CustomTextBox()
+        Me.Label12 = New System.Windows.Forms.Label()
+        Me.MyTextBox11 = New CustomTextBox()
+        Me.Label11 = New System.Windows.Forms.Label()
+        Me.MyTextBox10 = New CustomTextBox()
+        Me.Label10 = New System.Windows.Forms.Label()
+        Me.MyTextBox9 = New CustomTextBox()
+        Me.Label9 = New System.Windows.Forms.Label()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.MyTextBox3 = New CustomTextBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.MyTextBox2 = New CustomTextBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.MyTextBox1 = New CustomTextBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.HintToolTip = New System.Windows.Forms.ToolTip(Me.components)
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.Panel3 = New System.Windows.Forms.Panel()
+        Me.Panel11 = New System.Windows.Forms.Panel()
+        Me.Button2 = New System.Windows.Forms.Button()
+        Me.Panel3.SuspendLayout()
+        Me.Panel11.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MyTextBox8
+        '
+        Me.MyTextBox8.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
+        Me.MyTextBox8.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
+        Me.MyTextBox8.Enabled = False
+        Me.MyTextBox8.FormattingEnabled = True
+        Me.MyTextBox8.Location = New System.Drawing.Point(89, 305)
+        Me.MyTextBox8.Name = "MyTextBox8"
+        Me.MyTextBox8.HintText = ""
+        Me.MyTextBox8.ShowContextMenu = True
+        Me.MyTextBox8.AutoCompleteEnabled = True
+        Me.MyTextBox8.Size = New System.Drawing.Size(204, 20)
+        Me.MyTextBox8.TabIndex = 7
+        '
+        'MyTextBox7
+        '
+        Me.MyTextBox7.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
+        Me.MyTextBox7.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
+        Me.MyTextBox7.Enabled = False
+        Me.MyTextBox7.FormattingEnabled = True
+        Me.MyTextBox7.Location = New System.Drawing.Point(89, 264)
+        Me.MyTextBox7.Name = "MyTextBox7"
+        Me.MyTextBox7.HintText = ""
+        Me.MyTextBox7.ShowContextMenu = True
+        Me.MyTextBox7.AutoCompleteEnabled = True
+        Me.MyTextBox7.Size = New System.Drawing.Size(204, 20)
+        Me.MyTextBox7.TabIndex = 6
+        '
+        'MyTextBox6
+        '
+        Me.MyTextBox6.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
+        Me.MyTextBox6.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
+        Me.MyTextBox6.Enabled = False
+        Me.MyTextBox6.FormattingEnabled = True
+        Me.MyTextBox6.Location = New System.Drawing.Point(89, 225)
+        Me.MyTextBox6.Name = "MyTextBox6"
+        Me.MyTextBox6.HintText = ""
+        Me.MyTextBox6.ShowContextMenu = True
+        Me.MyTextBox6.AutoCompleteEnabled = True
+        Me.MyTextBox6.Size = New System.Drawing.Size(204, 20)
+        Me.MyTextBox6.TabIndex = 5
+        '
+        'MyTextBox5
+        '
+        Me.MyTextBox5.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
+        Me.MyTextBox5.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
+        Me.MyTextBox5.Enabled = False
+        Me.MyTextBox5.FormattingEnabled = True
+        Me.MyTextBox5.Location = New System.Drawing.Point(89, 185)
+        Me.MyTextBox5.Name = "MyTextBox5"
+        Me.MyTextBox5.HintText = ""
+        Me.MyTextBox5.ShowContextMenu = True
+        Me.MyTextBox5.AutoCompleteEnabled = True
+        Me.MyTextBox5.Size = New System.Drawing.Size(204, 20)
+        Me.MyTextBox5.TabIndex = 4
+        '
+        'MyTextBox4
+        '
+        Me.MyTextBox4.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
+        Me.MyTextBox4.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
+        Me.MyTextBox4.Enabled = False
+        Me.MyTextBox4.FormattingEnabled = True
+        Me.MyTextBox4.Location = New System.Drawing.Point(89, 146)
+        Me.MyTextBox4.Name = "MyTextBox4"
+        Me.MyTextBox4.HintText = ""
+        Me.MyTextBox4.ShowContextMenu = True
+        Me.MyTextBox4.AutoCompleteEnabled = True
+        Me.MyTextBox4.Size = New System.Drawing.Size(204, 20)
+        Me.MyTextBox4.TabIndex = 3
+        '
+        'PngButton5
+        '
+        Me.PngButton5.BackColor = System.Drawing.Color.Transparent
+        Me.PngButton5.BackgroundImage = ImageResources.BitmapResource34
+        Me.PngButton5.ButtonImage = ImageResources.BitmapResource78
+        Me.PngButton5.ButtonText = ""
+        Me.PngButton5.AltImage = ImageResources.BitmapResource56
+        Me.PngButton5.ButtonOpacity = 255
+        Me.PngButton5.ButtonBackColor = System.Drawing.Color.White
+        Me.PngButton5.HoverImage = ImageResources.BitmapResource34
+        Me.PngButton5.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.PngButton5.Enabled = False
+        Me.PngButton5.Location = New System.Drawing.Point(300, 304)
+        Me.PngButton5.Name = "PngButton5"
+        Me.PngButton5.Size = New System.Drawing.Size(21, 21)
+        Me.PngButton5.TabIndex = 60
+        Me.HintToolTip.SetToolTip(Me.PngButton5, "展开/隐藏")
+        '
+        'PngButton4
+        '
+        Me.PngButton4.BackColor = System.Drawing.Color.Transparent
+        Me.PngButton4.BackgroundImage = ImageResources.BitmapResource34
+        Me.PngButton4.ButtonImage = ImageResources.BitmapResource78
+        Me.PngButton4.ButtonText = ""
+        Me.PngButton4.AltImage = ImageResources.BitmapResource56
+        Me.PngButton4.ButtonOpacity = 255
+        Me.PngButton4.ButtonBackColor = System.Drawing.Color.White
+        Me.PngButton4.HoverImage = ImageResources.BitmapResource34
+        Me.PngButton4.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.PngButton4.Enabled = False
+        Me.PngButton4.Location = New System.Drawing.Point(300, 264)
+        Me.PngButton4.Name = "PngButton4"
+        Me.PngButton4.Size = New System.Drawing.Size(21, 21)
+        Me.PngButton4.TabIndex = 59
+        Me.HintToolTip.SetToolTip(Me.PngButton4, "展开/隐藏")
+        '
+        'PngButton3
+        '
+        Me.PngButton3.BackColor = System.Drawing.Color.Transparent
+        Me.PngButton3.BackgroundImage = ImageResources.BitmapResource34
+        Me.PngButton3.ButtonImage = ImageResources.BitmapResource78
+        Me.PngButton3.ButtonText = ""
+        Me.PngButton3.AltImage = ImageResources.BitmapResource56
+        Me.PngButton3.ButtonOpacity = 255
+        Me.PngButton3.ButtonBackColor = System.Drawing.Color.White
+        Me.PngButton3.HoverImage = ImageResources.BitmapResource34
+        Me.PngButton3.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.PngButton3.Enabled = False
+        Me.PngButton3.Location = New System.Drawing.Point(300, 224)
+        Me.PngButton3.Name = "PngButton3"
+        Me.PngButton3.Size = New System.Drawing.Size(21, 21)
+        Me.PngButton3.TabIndex = 58
+        Me.HintToolTip.SetToolTip(Me.PngButton3, "展开/隐藏")
+        '
+        'PngButton2
+        '
+        Me.PngButton2.BackColor = System.Drawing.Color.Transparent
+        Me.PngButton2.BackgroundImage = ImageResources.BitmapResource34
+        Me.PngButton2.ButtonImage = ImageResources.BitmapResource78
+        Me.PngButton2.ButtonText = ""
+        Me.PngButton2.AltImage = ImageResources.BitmapResource56
+        Me.PngButton2.ButtonOpacity = 255
+        Me.PngButton2.ButtonBackColor = System.Drawing.Color.White
+        Me.PngButton2.HoverImage = ImageResources.BitmapResource34
+        Me.PngButton2.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.PngButton2.Enabled = False
+        Me.PngButton2.Location = New System.Drawing.Point(300, 184)
+        Me.PngButton2.Name = "PngButton2"
+        Me.PngButton2.Size = New System.Drawing.Size(21, 21)
+        Me.PngButton2.TabIndex = 57
+        Me.HintToolTip.SetToolTip(Me.PngButton2, "展开/隐藏")
+        '
+        'PngButton1
+        '
+        Me.PngButton1.BackColor = System.Drawing.Color.Transparent
+        Me.PngButton1.BackgroundImage = ImageResources.BitmapResource34
+        Me.PngButton1.ButtonImage = ImageResources.BitmapResource78
+        Me.PngButton1.ButtonText = ""
+        Me.PngButton1.AltImage = ImageResources.BitmapResource56
+        Me.PngButton1.ButtonOpacity = 255
+        Me.PngButton1.ButtonBackColor = System.Drawing.Color.White
+        Me.PngButton1.HoverImage = ImageResources.BitmapResource34
+        Me.PngButton1.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.PngButton1.Enabled = False
+        Me.PngButton1.Location = New System.Drawing.Point(300, 144)
+        Me.PngButton1.Name = "PngButton1"
+        Me.PngButton1.Size = New System.Drawing.Size(21, 21)
+        Me.PngButton1.TabIndex = 56
+        Me.HintToolTip.SetToolTip(Me.PngButton1, "展开/隐藏")
+        '
+        'MyTextBox13
+        '
+        Me.MyTextBox13.Location = New System.Drawing.Point(89, 342)
+        Me.MyTextBox13.Name = "MyTextBox13"
+        Me.MyTextBox13.ReadOnly = True
+        Me.MyTextBox13.PromptText = ""
+        Me.MyTextBox13.CustomMenuEnabled = True
+        Me.MyTextBox13.Size = New System.Drawing.Size(463, 21)
+        Me.MyTextBox13.TabIndex = 13
+        '
+        'Label14
+        '
+        Me.Label14.AutoSize = True
+        Me.Label14.BackColor = System.Drawing.Color.Transparent
+        Me.Label14.Location = New System.Drawing.Point(30, 346)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(29, 12)
+        Me.Label14.TabIndex = 54
+        Me.Label14.Text = "公司备注"
+        '
+        'MyTextBox14
+        '
+        Me.MyTextBox14.Enabled = False
+        Me.MyTextBox14.ForeColor = System.Drawing.Color.Black
+        Me.MyTextBox14.FormattingEnabled = True
+        Me.MyTextBox14.Items.AddRange(New Object() {"离岸", "在岸"})
+        Me.MyTextBox14.Location = New System.Drawing.Point(414, 184)
+        Me.MyTextBox14.Name = "MyTextBox14"
+        Me.MyTextBox14.HintText = ""
+        Me.MyTextBox14.ShowContextMenu = True
+        Me.MyTextBox14.Size = New System.Drawing.Size(138, 20)
+        Me.MyTextBox14.TabIndex = 12
+        Me.MyTextBox14.Text = "在岸"
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.BackColor = System.Drawing.Color.Transparent
+        Me.Label13.Location = New System.Drawing.Point(367, 188)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(29, 12)
+        Me.Label13.TabIndex = 52
+        Me.Label13.Text = "海关关区"
+        '
+        'MyTextBox12
+        '
+        Me.MyTextBox12.Location = New System.Drawing.Point(414, 145)
+        Me.MyTextBox12.Name = "MyTextBox12"
+        Me.MyTextBox12.ReadOnly = True
+        Me.MyTextBox12.PromptText = ""
+        Me.MyTextBox12.CustomMenuEnabled = True
+        Me.MyTextBox12.Size = New System.Drawing.Size(138, 21)
+        Me.MyTextBox12.TabIndex = 11
+        Me.MyTextBox12.DataType = CustomTextBox.TextDataType.Digits
+        '
+        'Label12
+        '
+        Me.Label12.AutoSize = True
+        Me.Label12.BackColor = System.Drawing.Color.Transparent
+        Me.Label12.Location = New System.Drawing.Point(367, 149)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(41, 12)
+        Me.Label12.TabIndex = 50
+        Me.Label12.Text = "客户代码"
+        '
+        'MyTextBox11
+        '
+        Me.MyTextBox11.Location = New System.Drawing.Point(414, 104)
+        Me.MyTextBox11.Name = "MyTextBox11"
+        Me.MyTextBox11.ReadOnly = True
+        Me.MyTextBox11.PromptText = ""
+        Me.MyTextBox11.CustomMenuEnabled = True
+        Me.MyTextBox11.Size = New System.Drawing.Size(138, 21)
+        Me.MyTextBox11.TabIndex = 10
+        Me.MyTextBox11.DataType = CustomTextBox.TextDataType.Number
+        '
+        'Label11
+        '
+        Me.Label11.AutoSize = True
+        Me.Label11.BackColor = System.Drawing.Color.Transparent
+        Me.Label11.Location = New System.Drawing.Point(367, 108)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(41, 12)
+        Me.Label11.TabIndex = 48
+        Me.Label11.Text = "客户编号"
+        '
+        'MyTextBox10
+        '
+        Me.MyTextBox10.Location = New System.Drawing.Point(414, 64)
+        Me.MyTextBox10.Name = "MyTextBox10"
+        Me.MyTextBox10.ReadOnly = True
+        Me.MyTextBox10.PromptText = ""
+        Me.MyTextBox10.CustomMenuEnabled = True
+        Me.MyTextBox10.Size = New System.Drawing.Size(138, 21)
+        Me.MyTextBox10.TabIndex = 9
+        Me.MyTextBox10.DataType = CustomTextBox.TextDataType.Number
+        '
+        'Label10
+        '
+        Me.Label10.AutoSize = True
+        Me.Label10.BackColor = System.Drawing.Color.Transparent
+        Me.Label10.Location = New System.Drawing.Point(367, 68)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(29, 12)
+        Me.Label10.TabIndex = 46
+        Me.Label10.Text = "客户主体"
+        '
+        'MyTextBox9
+        '
+        Me.MyTextBox9.Location = New System.Drawing.Point(414, 23)
+        Me.MyTextBox9.Name = "MyTextBox9"
+        Me.MyTextBox9.ReadOnly = True
+        Me.MyTextBox9.PromptText = ""
+        Me.MyTextBox9.CustomMenuEnabled = True
+        Me.MyTextBox9.Size = New System.Drawing.Size(138, 21)
+        Me.MyTextBox9.TabIndex = 8
+        Me.MyTextBox9.DataType = CustomTextBox.TextDataType.Number
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.BackColor = System.Drawing.Color.Transparent
+        Me.Label9.Location = New System.Drawing.Point(367, 27)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(29, 12)
+        Me.Label9.TabIndex = 44
+        Me.Label9.Text = "账    号"
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.BackColor = System.Drawing.Color.Transparent
+        Me.Label8.Location = New System.Drawing.Point(30, 308)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(53, 12)
+        Me.Label8.TabIndex = 42
+        Me.Label8.Text = "拟议报关公司"
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.BackColor = System.Drawing.Color.Transparent
+        Me.Label7.Location = New System.Drawing.Point(30, 268)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(53, 12)
+        Me.Label7.TabIndex = 40
+        Me.Label7.Text = "公 司 名"
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.BackColor = System.Drawing.Color.Transparent
+        Me.Label6.Location = New System.Drawing.Point(30, 228)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(53, 12)
+        Me.Label6.TabIndex = 38
+        Me.Label6.Text = "账户工业单号"
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.BackColor = System.Drawing.Color.Transparent
+        Me.Label5.Location = New System.Drawing.Point(30, 188)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(53, 12)
+        Me.Label5.TabIndex = 36
+        Me.Label5.Text = "登录密码"
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.BackColor = System.Drawing.Color.Transparent
+        Me.Label4.ForeColor = System.Drawing.Color.Blue
+        Me.Label4.Location = New System.Drawing.Point(30, 148)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(53, 12)
+        Me.Label4.TabIndex = 34
+        Me.Label4.Text = "登录账号"
+        '
+        'MyTextBox3
+        '
+        Me.MyTextBox3.Location = New System.Drawing.Point(89, 104)
+        Me.MyTextBox3.Name = "MyTextBox3"
+        Me.MyTextBox3.ReadOnly = True
+        Me.MyTextBox3.PromptText = ""
+        Me.MyTextBox3.CustomMenuEnabled = True
+        Me.MyTextBox3.Size = New System.Drawing.Size(232, 21)
+        Me.MyTextBox3.TabIndex = 2
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.BackColor = System.Drawing.Color.Transparent
+        Me.Label3.ForeColor = System.Drawing.Color.Blue
+        Me.Label3.Location = New System.Drawing.Point(30, 108)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(53, 12)
+        Me.Label3.TabIndex = 32
+        Me.Label3.Text = "法  人"
+        '
+        'MyTextBox2
+        '
+        Me.MyTextBox2.Location = New System.Drawing.Point(89, 63)
+        Me.MyTextBox2.Name = "MyTextBox2"
+        Me.MyTextBox2.ReadOnly = True
+        Me.MyTextBox2.PromptText = ""
+        Me.MyTextBox2.CustomMenuEnabled = True
+        Me.MyTextBox2.Size = New System.Drawing.Size(232, 21)
+        Me.MyTextBox2.TabIndex = 1
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.BackColor = System.Drawing.Color.Transparent
+        Me.Label2.ForeColor = System.Drawing.Color.Blue
+        Me.Label2.Location = New System.Drawing.Point(30, 67)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(41, 12)
+        Me.Label2.TabIndex = 30
+        Me.Label2.Text = "公司全称"
+        '
+        'MyTextBox1
+        '
+        Me.MyTextBox1.Location = New System.Drawing.Point(89, 23)
+        Me.MyTextBox1.Name = "MyTextBox1"
+        Me.MyTextBox1.ReadOnly = True
+        Me.MyTextBox1.PromptText = ""
+        Me.MyTextBox1.CustomMenuEnabled = True
+        Me.MyTextBox1.Size = New System.Drawing.Size(232, 21)
+        Me.MyTextBox1.TabIndex = 0
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.ForeColor = System.Drawing.Color.Blue
+        Me.Label1.Location = New System.Drawing.Point(30, 27)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(53, 12)
+        Me.Label1.TabIndex = 28
+        Me.Label1.Text = "序    号"
+        '
+        'Button1
+        '
+        Me.Button1.Image = ImageResources.BitmapResource2004
+        Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Button1.Location = New System.Drawing.Point(462, 11)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(91, 29)
+        Me.Button1.TabIndex = 15
+        Me.Button1.Text = "打印赋码"
+        Me.Button1.UseVisualStyleBackColor = True
+        '
+        'Panel3
+        '
+        Me.Panel3.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer))
+        Me.Panel3.Controls.Add(Me.MyTextBox8)
+        Me.Panel3.Controls.Add(Me.MyTextBox7)
+        Me.Panel3.Controls.Add(Me.MyTextBox6)
+        Me.Panel3.Controls.Add(Me.MyTextBox5)
+        Me.Panel3.Controls.Add(Me.MyTextBox4)
+        Me.Panel3.Controls.Add(Me.PngButton5)
+        Me.Panel3.Controls.Add(Me.PngButton4)
+        Me.Panel3.Controls.Add(Me.PngButton3)
+        Me.Panel3.Controls.Add(Me.PngButton2)
+        Me.Panel3.Controls.Add(Me.PngButton1)
+        Me.Panel3.Controls.Add(Me.MyTextBox13)
+        Me.Panel3.Controls.Add(Me.Label14)
+        Me.Panel3.Controls.Add(Me.MyTextBox14)
+        Me.Panel3.Controls.Add(Me.Label13)
+        Me.Panel3.Controls.Add(Me.MyTextBox12)
+        Me.Panel3.Controls.Add(Me.Label12)
+        Me.Panel3.Controls.Add(Me.MyTextBox11)
+        Me.Panel3.Controls.Add(Me.Label11)
+        Me.Panel3.Controls.Add(Me.MyTextBox10)
+        Me.Panel3.Controls.Add(Me.Label10)
+        Me.Panel3.Controls.Add(Me.MyTextBox9)
+        Me.Panel3.Controls.Add(Me.Label9)
+        Me.Panel3.Controls.Add(Me.Label8)
+        Me.Panel3.Controls.Add(Me.Label7)
+        Me.Panel3.Controls.Add(Me.Label6)
+        Me.Panel3.Controls.Add(Me.Label5)
+        Me.Panel3.Controls.Add(Me.Label4)
+        Me.Panel3.Controls.Add(Me.MyTextBox3)
+        Me.Panel3.Controls.Add(Me.Label3)
+        Me.Panel3.Controls.Add(Me.MyTextBox2)
+        Me.Panel3.Controls.Add(Me.Label2)
+        Me.Panel3.Controls.Add(Me.MyTextBox1)
+        Me.Panel3.Controls.Add(Me.Label1)
+        Me.Panel3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel3.Location = New System.Drawing.Point(0, 0)
+        Me.Panel3.Name = "Panel3"
+        Me.Panel3.Size = New System.Drawing.Size(583, 392)
+        Me.Panel3.TabIndex = 45
+        '
+        'Panel11
+        '
+        Me.Panel11.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.Panel11.Controls.Add(Me.Button1)
+        Me.Panel11.Controls.Add(Me.Button2)
+        Me.Panel11.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Panel11.Location = New System.Drawing.Point(0, 392)
+        Me.Panel11.Name = "Panel11"
+        Me.Panel11.Size = New System.Drawing.Size(583, 50)
+        Me.Panel11.TabIndex = 41
+        '
+        'Button2
+        '
+        Me.Button2.Image = ImageResources.BitmapResource1854
+        Me.Button2.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Button2.Location = New System.Drawing.Point(351, 11)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(91, 29)
+        Me.Button2.TabIndex = 14
+        Me.Button2.Text = "退出/ESC"
+        Me.Button2.UseVisualStyleBackColor = True
+        '
+        'DataEntryForm
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(583, 442)
+        Me.Controls.Add(Me.Panel3)
+        Me.Controls.Add(Me.Panel11)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "离在岸公司信息"
+        Me.ShowIcon = False
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "离在岸公司信息"
+        Me.Panel3.ResumeLayout(False)
+        Me.Panel3.PerformLayout()
+        Me.Panel11.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents MyTextBox8 As SearchComboBox
+    Friend WithEvents MyTextBox7 As SearchComboBox
+    Friend WithEvents MyTextBox6 As SearchComboBox
+    Friend WithEvents MyTextBox5 As SearchComboBox
+    Friend WithEvents MyTextBox4 As SearchComboBox
+    Friend WithEvents PngButton5 As dz.ImageButton
+    Friend WithEvents HintToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents PngButton4 As dz.ImageButton
+    Friend WithEvents PngButton3 As dz.ImageButton
+    Friend WithEvents PngButton2 As dz.ImageButton
+    Friend WithEvents PngButton1 As dz.ImageButton
+    Friend WithEvents MyTextBox13 As CustomTextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents MyTextBox14 As SearchComboBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents MyTextBox12 As CustomTextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents MyTextBox11 As CustomTextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents MyTextBox10 As CustomTextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents MyTextBox9 As CustomTextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents MyTextBox3 As CustomTextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents MyTextBox2 As CustomTextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents MyTextBox1 As CustomTextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panel11 As System.Windows.Forms.Panel
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+End Class
+End Namespace

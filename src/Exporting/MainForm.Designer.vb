@@ -1,0 +1,166 @@
+Namespace Exporting
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
+        Me.MyPanel3 = New App.Ui.Panels.DoubleBufferedPanel()
+        Me.MyPanel5 = New App.Ui.Panels.DoubleBufferedPanel()
+        Me.CrystalButton1 = New App.Controls2.GlowButton()
+        Me.Splitter1 = New System.Windows.Forms.Splitter()
+        Me.MyPanel4 = New App.Ui.Panels.DoubleBufferedPanel()
+        Me.CheckBox2 = New System.Windows.Forms.CheckBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.MyPanel2 = New App.Ui.Panels.DoubleBufferedPanel()
+        Me.MyPanel1 = New App.Ui.Panels.DoubleBufferedPanel()
+        Me.MyPanel3.SuspendLayout()
+        Me.MyPanel5.SuspendLayout()
+        Me.MyPanel4.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MyPanel3
+        '
+        Me.MyPanel3.Controls.Add(Me.MyPanel5)
+        Me.MyPanel3.Controls.Add(Me.MyPanel4)
+        Me.MyPanel3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.MyPanel3.Location = New System.Drawing.Point(73, 0)
+        Me.MyPanel3.Name = "MyPanel3"
+        Me.MyPanel3.Size = New System.Drawing.Size(428, 312)
+        Me.MyPanel3.TabIndex = 51
+        '
+        'MyPanel5
+        '
+        Me.MyPanel5.Controls.Add(Me.CrystalButton1)
+        Me.MyPanel5.Controls.Add(Me.Splitter1)
+        Me.MyPanel5.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.MyPanel5.Location = New System.Drawing.Point(0, 133)
+        Me.MyPanel5.Name = "MyPanel5"
+        Me.MyPanel5.Size = New System.Drawing.Size(428, 179)
+        Me.MyPanel5.TabIndex = 52
+        '
+        'CrystalButton1
+        '
+        Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
+        Me.CrystalButton1.SetAccentColor(System.Drawing.Color.MediumAquamarine)
+        Me.CrystalButton1.SetCaptionText("获取")
+        Me.CrystalButton1.SetGradientAlpha(192)
+        Me.CrystalButton1.SetMaxAlpha(255)
+        Me.CrystalButton1.SetBorderAlpha(255)
+        Me.CrystalButton1.SetBorderColor(System.Drawing.Color.Black)
+        Me.CrystalButton1.Font = New System.Drawing.Font("微软雅黑", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.CrystalButton1.Location = New System.Drawing.Point(288, 121)
+        Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
+        Me.CrystalButton1.Name = "CrystalButton1"
+        Me.CrystalButton1.Size = New System.Drawing.Size(138, 40)
+        Me.CrystalButton1.TabIndex = 5
+        '
+        'Splitter1
+        '
+        Me.Splitter1.BackColor = System.Drawing.Color.FromArgb(CType(CType(242, Byte), Integer), CType(CType(242, Byte), Integer), CType(CType(242, Byte), Integer))
+        Me.Splitter1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Splitter1.Enabled = False
+        Me.Splitter1.Location = New System.Drawing.Point(0, 0)
+        Me.Splitter1.Name = "Splitter1"
+        Me.Splitter1.Size = New System.Drawing.Size(428, 3)
+        Me.Splitter1.TabIndex = 0
+        Me.Splitter1.TabStop = False
+        '
+        'MyPanel4
+        '
+        Me.MyPanel4.Controls.Add(Me.CheckBox2)
+        Me.MyPanel4.Controls.Add(Me.Label1)
+        Me.MyPanel4.Dock = System.Windows.Forms.DockStyle.Top
+        Me.MyPanel4.Location = New System.Drawing.Point(0, 0)
+        Me.MyPanel4.Name = "MyPanel4"
+        Me.MyPanel4.Size = New System.Drawing.Size(428, 133)
+        Me.MyPanel4.TabIndex = 51
+        '
+        'CheckBox2
+        '
+        Me.CheckBox2.AutoSize = True
+        Me.CheckBox2.BackColor = System.Drawing.Color.Transparent
+        Me.CheckBox2.Checked = True
+        Me.CheckBox2.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.CheckBox2.Location = New System.Drawing.Point(3, 47)
+        Me.CheckBox2.Name = "CheckBox2"
+        Me.CheckBox2.Size = New System.Drawing.Size(156, 16)
+        Me.CheckBox2.TabIndex = 46
+        Me.CheckBox2.Text = "记录产品入库后所在仓位"
+        Me.CheckBox2.UseVisualStyleBackColor = False
+        '
+        'Label1
+        '
+        Me.Label1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Label1.Location = New System.Drawing.Point(0, 81)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(428, 52)
+        Me.Label1.TabIndex = 47
+        Me.Label1.Text = "完善产品入库编号规则"
+        '
+        'MyPanel2
+        '
+        Me.MyPanel2.Dock = System.Windows.Forms.DockStyle.Right
+        Me.MyPanel2.Location = New System.Drawing.Point(501, 0)
+        Me.MyPanel2.Name = "MyPanel2"
+        Me.MyPanel2.Size = New System.Drawing.Size(73, 312)
+        Me.MyPanel2.TabIndex = 50
+        '
+        'MyPanel1
+        '
+        Me.MyPanel1.Dock = System.Windows.Forms.DockStyle.Left
+        Me.MyPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.MyPanel1.Name = "MyPanel1"
+        Me.MyPanel1.Size = New System.Drawing.Size(73, 312)
+        Me.MyPanel1.TabIndex = 49
+        '
+        'MainForm
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer))
+        Me.ClientSize = New System.Drawing.Size(574, 312)
+        Me.Controls.Add(Me.MyPanel3)
+        Me.Controls.Add(Me.MyPanel2)
+        Me.Controls.Add(Me.MyPanel1)
+        Me.Name = "MainForm"
+        Me.Text = "MainForm"
+        Me.MyPanel3.ResumeLayout(False)
+        Me.MyPanel5.ResumeLayout(False)
+        Me.MyPanel4.ResumeLayout(False)
+        Me.MyPanel4.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents MyPanel3 As App.Ui.Panels.DoubleBufferedPanel
+    Friend WithEvents MyPanel5 As App.Ui.Panels.DoubleBufferedPanel
+    Friend WithEvents CrystalButton1 As App.Controls2.GlowButton
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents MyPanel4 As App.Ui.Panels.DoubleBufferedPanel
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents MyPanel2 As App.Ui.Panels.DoubleBufferedPanel
+    Friend WithEvents MyPanel1 As App.Ui.Panels.DoubleBufferedPanel
+End Class
+End Namespace

@@ -1,0 +1,167 @@
+Imports Resources2
+
+Namespace MainUi
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                CType(components, IDisposable).Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As Object
+
+    '注意:  以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.MyPanel3 = New App.Ui.Panels.DoubleBufferedPanel()
+        Me.MyPanel5 = New App.Ui.Panels.DoubleBufferedPanel()
+        Me.CrystalButton1 = New App.Controls2.GlowButton()
+        Me.Splitter1 = New System.Windows.Forms.Splitter()
+        Me.MyPanel4 = New App.Ui.Panels.DoubleBufferedPanel()
+        Me.CheckBox2 = New System.Windows.Forms.CheckBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.MyPanel2 = New App.Ui.Panels.DoubleBufferedPanel()
+        Me.MyPanel1 = New App.Ui.Panels.DoubleBufferedPanel()
+        Me.MyPanel3.SuspendLayout()
+        Me.MyPanel5.SuspendLayout()
+        Me.MyPanel4.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MyPanel3
+        '
+        Me.MyPanel3.Controls.Add(Me.MyPanel5)
+        Me.MyPanel3.Controls.Add(Me.MyPanel4)
+        Me.MyPanel3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.MyPanel3.Location = New System.Drawing.Point(73, 0)
+        Me.MyPanel3.Name = ResourceStrings.ahak(36628)
+        Me.MyPanel3.Size = New System.Drawing.Size(414, 280)
+        Me.MyPanel3.TabIndex = 57
+        '
+        'MyPanel5
+        '
+        Me.MyPanel5.Controls.Add(Me.CrystalButton1)
+        Me.MyPanel5.Controls.Add(Me.Splitter1)
+        Me.MyPanel5.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.MyPanel5.Location = New System.Drawing.Point(0, 133)
+        Me.MyPanel5.Name = ResourceStrings.ahak(36588)
+        Me.MyPanel5.Size = New System.Drawing.Size(414, 147)
+        Me.MyPanel5.TabIndex = 52
+        '
+        'CrystalButton1
+        '
+        Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
+        Me.CrystalButton1.SetAccentColor(System.Drawing.Color.MediumAquamarine)
+        Me.CrystalButton1.SetCaptionText(ResourceStrings.ahak(37404))
+        Me.CrystalButton1.SetGradientAlpha(192)
+        Me.CrystalButton1.SetMaxAlpha(255)
+        Me.CrystalButton1.SetBorderAlpha(255)
+        Me.CrystalButton1.SetBorderColor(System.Drawing.Color.Black)
+        Me.CrystalButton1.Enabled = False
+        Me.CrystalButton1.Font = New System.Drawing.Font(ResourceStrings.ahak(3246), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.CrystalButton1.Location = New System.Drawing.Point(274, 89)
+        Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
+        Me.CrystalButton1.Name = ResourceStrings.ahak(12630)
+        Me.CrystalButton1.Size = New System.Drawing.Size(138, 40)
+        Me.CrystalButton1.TabIndex = 5
+        '
+        'Splitter1
+        '
+        Me.Splitter1.BackColor = System.Drawing.Color.FromArgb(CType(CType(242, Byte), Integer), CType(CType(242, Byte), Integer), CType(CType(242, Byte), Integer))
+        Me.Splitter1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Splitter1.Enabled = False
+        Me.Splitter1.Location = New System.Drawing.Point(0, 0)
+        Me.Splitter1.Name = ResourceStrings.ahak(33582)
+        Me.Splitter1.Size = New System.Drawing.Size(414, 3)
+        Me.Splitter1.TabIndex = 0
+        Me.Splitter1.TabStop = False
+        '
+        'MyPanel4
+        '
+        Me.MyPanel4.Controls.Add(Me.CheckBox2)
+        Me.MyPanel4.Controls.Add(Me.Label1)
+        Me.MyPanel4.Dock = System.Windows.Forms.DockStyle.Top
+        Me.MyPanel4.Location = New System.Drawing.Point(0, 0)
+        Me.MyPanel4.Name = ResourceStrings.ahak(36608)
+        Me.MyPanel4.Size = New System.Drawing.Size(414, 133)
+        Me.MyPanel4.TabIndex = 51
+        '
+        'CheckBox2
+        '
+        Me.CheckBox2.AutoSize = True
+        Me.CheckBox2.BackColor = System.Drawing.Color.Transparent
+        Me.CheckBox2.Checked = True
+        Me.CheckBox2.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.CheckBox2.Location = New System.Drawing.Point(3, 47)
+        Me.CheckBox2.Name = ResourceStrings.ahak(36944)
+        Me.CheckBox2.Size = New System.Drawing.Size(168, 16)
+        Me.CheckBox2.TabIndex = 46
+        Me.CheckBox2.Text = ResourceStrings.ahak(37418)
+        Me.CheckBox2.UseVisualStyleBackColor = False
+        '
+        'Label1
+        '
+        Me.Label1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Label1.Location = New System.Drawing.Point(0, 111)
+        Me.Label1.Name = ResourceStrings.ahak(3314)
+        Me.Label1.Size = New System.Drawing.Size(414, 22)
+        Me.Label1.TabIndex = 47
+        Me.Label1.Text = ResourceStrings.ahak(37446)
+        '
+        'MyPanel2
+        '
+        Me.MyPanel2.Dock = System.Windows.Forms.DockStyle.Right
+        Me.MyPanel2.Location = New System.Drawing.Point(487, 0)
+        Me.MyPanel2.Name = ResourceStrings.ahak(36648)
+        Me.MyPanel2.Size = New System.Drawing.Size(73, 280)
+        Me.MyPanel2.TabIndex = 56
+        '
+        'MyPanel1
+        '
+        Me.MyPanel1.Dock = System.Windows.Forms.DockStyle.Left
+        Me.MyPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.MyPanel1.Name = ResourceStrings.ahak(21840)
+        Me.MyPanel1.Size = New System.Drawing.Size(73, 280)
+        Me.MyPanel1.TabIndex = 55
+        '
+        'Frm系统单据模板设置
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer))
+        Me.ClientSize = New System.Drawing.Size(560, 280)
+        Me.Controls.Add(Me.MyPanel3)
+        Me.Controls.Add(Me.MyPanel2)
+        Me.Controls.Add(Me.MyPanel1)
+        Me.Name = ResourceStrings.ahak(37404)
+        Me.Text = ResourceStrings.ahak(37404)
+        Me.MyPanel3.ResumeLayout(False)
+        Me.MyPanel5.ResumeLayout(False)
+        Me.MyPanel4.ResumeLayout(False)
+        Me.MyPanel4.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents MyPanel3 As App.Ui.Panels.DoubleBufferedPanel
+    Friend WithEvents MyPanel5 As App.Ui.Panels.DoubleBufferedPanel
+    Friend WithEvents CrystalButton1 As App.Controls2.GlowButton
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents MyPanel4 As App.Ui.Panels.DoubleBufferedPanel
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents MyPanel2 As App.Ui.Panels.DoubleBufferedPanel
+    Friend WithEvents MyPanel1 As App.Ui.Panels.DoubleBufferedPanel
+End Class
+End Namespace
