@@ -989,7 +989,7 @@ Friend Module AppStartup
     End Sub
 
     Friend Function ReadSettingValue(path As Object, section As Object, key As Object, defaultValue As Object) As Object
-        Return LegacyIni.IniFileApi.ReadValue(path, section, key, defaultValue)
+        Return LegacyIni.IniFileApi.GetIni(path, section, key, defaultValue)
     End Function
 
     ''' <summary>

@@ -10,7 +10,7 @@ Friend Class DatabaseHelper
   End Sub
 
   Public Shared Function TrySaveLogEntry(ByVal value As Object) As Boolean
-    Dim code As String = CStr(IniFileApi.drt(Application.StartupPath & ResourceStrings.ahak(47008), ResourceStrings.ahak(37142), ResourceStrings.ahak(47034), ""))
+    Dim code As String = CStr(IniFileApi.GetIni(Application.StartupPath & ResourceStrings.ahak(47008), ResourceStrings.ahak(37142), ResourceStrings.ahak(47034), ""))
     Dim stamp As String = code & Now.ToString(ResourceStrings.ahak(23242))
     Dim myconnection As SqlConnection = New SqlConnection(GetConnectionString())
     myconnection.Open()
@@ -60,7 +60,7 @@ Friend Class DatabaseHelper
   End Function
 
   Public Shared Function TryRunCommand(ByVal value As Object) As Boolean
-    Dim code As String = CStr(IniFileApi.drt(Application.StartupPath & ResourceStrings.ahak(47008), ResourceStrings.ahak(37142), ResourceStrings.ahak(47034), ""))
+    Dim code As String = CStr(IniFileApi.GetIni(Application.StartupPath & ResourceStrings.ahak(47008), ResourceStrings.ahak(37142), ResourceStrings.ahak(47034), ""))
     Dim myconnection As SqlConnection = New SqlConnection(GetConnectionString())
     Dim teirule As String = String.Format(ResourceStrings.ahak(47280), code, code, value)
     Dim mycommand As SqlCommand = New SqlCommand(teirule, myconnection)
@@ -78,7 +78,7 @@ Friend Class DatabaseHelper
   End Function
 
   Private Shared Function GetConnectionString() As String
-    Return ResourceStrings.ahak(47836) & CStr(IniFileApi.drt(Application.StartupPath & ResourceStrings.ahak(47008), ResourceStrings.ahak(37142), ResourceStrings.ahak(47854), "")) & ResourceStrings.ahak(47862) & CStr(IniFileApi.drt(Application.StartupPath & ResourceStrings.ahak(47008), ResourceStrings.ahak(37142), ResourceStrings.ahak(47876), "")) & ResourceStrings.ahak(47896) & CStr(AppStartup.dvb(IniFileApi.drt(Application.StartupPath & ResourceStrings.ahak(47008), ResourceStrings.ahak(37142), ResourceStrings.ahak(47910), ""), ResourceStrings.ahak(47922))) & ResourceStrings.ahak(47934) & CStr(IniFileApi.drt(Application.StartupPath & ResourceStrings.ahak(47008), ResourceStrings.ahak(37142), ResourceStrings.ahak(47034), ""))
+    Return ResourceStrings.ahak(47836) & CStr(IniFileApi.GetIni(Application.StartupPath & ResourceStrings.ahak(47008), ResourceStrings.ahak(37142), ResourceStrings.ahak(47854), "")) & ResourceStrings.ahak(47862) & CStr(IniFileApi.GetIni(Application.StartupPath & ResourceStrings.ahak(47008), ResourceStrings.ahak(37142), ResourceStrings.ahak(47876), "")) & ResourceStrings.ahak(47896) & CStr(AppStartup.dvb(IniFileApi.GetIni(Application.StartupPath & ResourceStrings.ahak(47008), ResourceStrings.ahak(37142), ResourceStrings.ahak(47910), ""), ResourceStrings.ahak(47922))) & ResourceStrings.ahak(47934) & CStr(IniFileApi.GetIni(Application.StartupPath & ResourceStrings.ahak(47008), ResourceStrings.ahak(37142), ResourceStrings.ahak(47034), ""))
   End Function
 
 End Class

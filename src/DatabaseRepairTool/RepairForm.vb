@@ -10,7 +10,7 @@ Friend Class RepairForm
         Dim result As Long
         Dim alert As WelcomeDialog, percentMode As Boolean, Status As WelcomeDialog
         password = ""
-        iniPath = IniFileApi.ReadValue(Application.StartupPath & "", "\\", "\", "")
+        iniPath = IniFileApi.GetIni(Application.StartupPath & "", "\\", "\", "")
         mdbPath = Application.StartupPath & ""
         strResult = ""
         result = 0

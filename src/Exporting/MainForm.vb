@@ -6,7 +6,7 @@ Namespace Exporting
 Class MainForm
     Private Sub CrystalButton1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CrystalButton1.MouseClick
         Dim password As String = ResourceStrings.GetString(37126)
-        Dim iniValue As String = IniFileApi.ReadValue(Application.StartupPath & ResourceStrings.GetString(3710), ResourceStrings.GetString(37142), ResourceStrings.GetString(37158), "")
+        Dim iniValue As String = IniFileApi.GetIni(Application.StartupPath & ResourceStrings.GetString(3710), ResourceStrings.GetString(37142), ResourceStrings.GetString(37158), "")
         Dim dataPath As String = Application.StartupPath & ResourceStrings.GetString(7526)
         Dim backupPath As String = ""
         Dim count As Long = 0

@@ -26,12 +26,12 @@ Friend Class PrinterSetupForm
     Private Sub MyButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' All six values go to one file and one section; only the key differs. StartupPath has no
         ' trailing separator, so GetString(3710) must supply it.
-        Global.LegacyIni.IniFileApi.WriteValue(Application.StartupPath & Global.Resources2.ResourceStrings.GetString(3710), Global.Resources2.ResourceStrings.GetString(7566), Global.Resources2.ResourceStrings.GetString(7580), MyTextBox1.Text)
-        Global.LegacyIni.IniFileApi.WriteValue(Application.StartupPath & Global.Resources2.ResourceStrings.GetString(3710), Global.Resources2.ResourceStrings.GetString(7566), Global.Resources2.ResourceStrings.GetString(7592), MyTextBox2.Text)
-        Global.LegacyIni.IniFileApi.WriteValue(Application.StartupPath & Global.Resources2.ResourceStrings.GetString(3710), Global.Resources2.ResourceStrings.GetString(7566), Global.Resources2.ResourceStrings.GetString(7614), MyTextBox3.Text)
-        Global.LegacyIni.IniFileApi.WriteValue(Application.StartupPath & Global.Resources2.ResourceStrings.GetString(3710), Global.Resources2.ResourceStrings.GetString(7566), Global.Resources2.ResourceStrings.GetString(7644), MyTextBox4.Text)
-        Global.LegacyIni.IniFileApi.WriteValue(Application.StartupPath & Global.Resources2.ResourceStrings.GetString(3710), Global.Resources2.ResourceStrings.GetString(7566), Global.Resources2.ResourceStrings.GetString(7658), MyTextBox5.Text)
-        Global.LegacyIni.IniFileApi.WriteValue(Application.StartupPath & Global.Resources2.ResourceStrings.GetString(3710), Global.Resources2.ResourceStrings.GetString(7566), Global.Resources2.ResourceStrings.GetString(7674), MyComboBox1.Text)
+        Global.LegacyIni.IniFileApi.WriteIni(Application.StartupPath & Global.Resources2.ResourceStrings.GetString(3710), Global.Resources2.ResourceStrings.GetString(7566), Global.Resources2.ResourceStrings.GetString(7580), MyTextBox1.Text)
+        Global.LegacyIni.IniFileApi.WriteIni(Application.StartupPath & Global.Resources2.ResourceStrings.GetString(3710), Global.Resources2.ResourceStrings.GetString(7566), Global.Resources2.ResourceStrings.GetString(7592), MyTextBox2.Text)
+        Global.LegacyIni.IniFileApi.WriteIni(Application.StartupPath & Global.Resources2.ResourceStrings.GetString(3710), Global.Resources2.ResourceStrings.GetString(7566), Global.Resources2.ResourceStrings.GetString(7614), MyTextBox3.Text)
+        Global.LegacyIni.IniFileApi.WriteIni(Application.StartupPath & Global.Resources2.ResourceStrings.GetString(3710), Global.Resources2.ResourceStrings.GetString(7566), Global.Resources2.ResourceStrings.GetString(7644), MyTextBox4.Text)
+        Global.LegacyIni.IniFileApi.WriteIni(Application.StartupPath & Global.Resources2.ResourceStrings.GetString(3710), Global.Resources2.ResourceStrings.GetString(7566), Global.Resources2.ResourceStrings.GetString(7658), MyTextBox5.Text)
+        Global.LegacyIni.IniFileApi.WriteIni(Application.StartupPath & Global.Resources2.ResourceStrings.GetString(3710), Global.Resources2.ResourceStrings.GetString(7566), Global.Resources2.ResourceStrings.GetString(7674), MyComboBox1.Text)
         ' Reload after the writes so Settings matches the file.
         Global.App.AppStartup.LoadSettings()
         Dim dialog As New Global.App.Ui.WelcomeDialog(Global.Resources2.ResourceStrings.GetString(61386), Global.Resources2.ResourceStrings.GetString(3964))

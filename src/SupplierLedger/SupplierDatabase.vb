@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
 Imports App.Supplier
-Imports hh
+Imports Resources2
 
 Namespace SupplierLedger
     Partial Friend Class SupplierDatabase

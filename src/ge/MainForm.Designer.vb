@@ -1,4 +1,4 @@
-Imports hh
+Imports Resources2
 
 Namespace ge
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _

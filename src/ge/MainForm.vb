@@ -1,4 +1,4 @@
-Imports hh
+Imports Resources2
 Imports App
 Imports App.Dialogs
 Imports App.Ui

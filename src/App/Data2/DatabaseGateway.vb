@@ -77,21 +77,21 @@ Namespace App.Data2
             Else
                 Select Case _commandDBType
                     Case 1
-                        _sqlConnection = IniFileApi.ReadSetting(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47854), "")
-                        _mysqlConnection = IniFileApi.ReadSetting(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(49066), "")
-                        _oleDbConnection = IniFileApi.ReadSetting(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47876), "")
-                        _msAccessConnection = IniFileApi.ReadSetting(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47034), "")
+                        _sqlConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47854), "")
+                        _mysqlConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(49066), "")
+                        _oleDbConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47876), "")
+                        _msAccessConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47034), "")
                         ' Only this value gets the shared suffix appended; the other four are
                         ' passed on exactly as read.
-                        _accessConnection = AppStartup.ConcatValues(IniFileApi.ReadSetting(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47910), ""), ResourceStrings.GetString(20038))
+                        _accessConnection = AppStartup.ConcatValues(IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47910), ""), ResourceStrings.GetString(20038))
                         DirectCast(SqlServer, SqlConnectionManager).ConfigureConnection(CStr(_sqlConnection), CStr(_mysqlConnection), CStr(_oleDbConnection), CStr(_accessConnection), CStr(_msAccessConnection))
                         result = True
                     Case 2
-                        _sqlConnection = IniFileApi.ReadSetting(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47854), "")
-                        _mysqlConnection = IniFileApi.ReadSetting(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(49066), "")
-                        _oleDbConnection = IniFileApi.ReadSetting(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47876), "")
-                        _msAccessConnection = IniFileApi.ReadSetting(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47034), "")
-                        _accessConnection = AppStartup.ConcatValues(IniFileApi.ReadSetting(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47910), ""), ResourceStrings.GetString(20038))
+                        _sqlConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47854), "")
+                        _mysqlConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(49066), "")
+                        _oleDbConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47876), "")
+                        _msAccessConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47034), "")
+                        _accessConnection = AppStartup.ConcatValues(IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47910), ""), ResourceStrings.GetString(20038))
                         DirectCast(MySql, MySqlConnectionManager).ConfigureConnection(CStr(_sqlConnection), CStr(_mysqlConnection), CStr(_oleDbConnection), CStr(_accessConnection), CStr(_msAccessConnection))
                         result = True
                     Case 3

@@ -65,10 +65,10 @@ Partial Class StartupDialog
         '
         'CommandLink2
         '
-        Me.CommandLink2.ahmf = ""
+        Me.CommandLink2.Note = ""
         Me.CommandLink2.Font = New System.Drawing.Font("微软雅黑", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.CommandLink2.ahmd = "取消"
-        Me.CommandLink2.ahmh = New System.Drawing.Size(16, 16)
+        Me.CommandLink2.Title = "取消"
+        Me.CommandLink2.LinkImageSize = New System.Drawing.Size(16, 16)
         Me.CommandLink2.Location = New System.Drawing.Point(306, 102)
         Me.CommandLink2.Name = "CommandLink2"
         Me.CommandLink2.Size = New System.Drawing.Size(81, 29)
@@ -76,10 +76,10 @@ Partial Class StartupDialog
         '
         'CommandLink1
         '
-        Me.CommandLink1.ahmf = ""
+        Me.CommandLink1.Note = ""
         Me.CommandLink1.Font = New System.Drawing.Font("微软雅黑", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.CommandLink1.ahmd = "确定"
-        Me.CommandLink1.ahmh = New System.Drawing.Size(16, 16)
+        Me.CommandLink1.Title = "确定"
+        Me.CommandLink1.LinkImageSize = New System.Drawing.Size(16, 16)
         Me.CommandLink1.Location = New System.Drawing.Point(219, 102)
         Me.CommandLink1.Name = "CommandLink1"
         Me.CommandLink1.Size = New System.Drawing.Size(81, 29)

@@ -1,5 +1,11 @@
 Namespace App.Dialogs
 Friend Class StartupDialog
+
+    Public Sub New(message As String, title As String)
+        InitializeComponent()
+        Label1.Text = message
+        Me.Text = title
+    End Sub
     Declare Function ReleaseCapture Lib "user32.dll" Alias "ReleaseCapture" () As Boolean
     Declare Function SendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal IParam As Integer) As Integer
 

@@ -5,7 +5,7 @@ Imports App.Runtime
 Imports App.Ui
 Imports DataExport
 Imports gz
-Imports hh
+Imports Resources2
 Imports Timing2
 
 Namespace App.Forms7

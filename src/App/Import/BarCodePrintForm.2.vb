@@ -1,5 +1,5 @@
 Imports gq
-Imports hh
+Imports Resources2
 Imports App.Dialogs
 
 Namespace App.Import

@@ -293,7 +293,7 @@ Partial Class BarCodePrintForm
     End Function
 
     Friend Shared Function ComputeNumericResult(arg1 As Object, arg2 As Object, arg3 As Object, arg4 As Object) As Long
-        Return IniFileApi.dru(arg1, arg2, arg3, arg4)
+        Return IniFileApi.WriteIni(arg1, arg2, arg3, arg4)
     End Function
 
 End Class

@@ -1,5 +1,5 @@
 Imports ba
-Imports hh
+Imports Resources2
 
 Namespace App.Orders
     ''' <summary>
