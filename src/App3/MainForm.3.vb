@@ -1,5 +1,5 @@
 Namespace App3
-Partial Friend Class MainForm
+Partial Friend Class BSForm
     Inherits System.Windows.Forms.Form
 
     Public PaymentRequest As Object
@@ -18,11 +18,12 @@ Partial Friend Class MainForm
     ''' Pattern for every handler here: on the first call, build the form and keep the returned
     ''' value; on later calls, hand that value back to InvokeBkb instead of building another form.
     ''' </summary>
-    Private Sub OnSaveClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles confirmWholesaleMenuItem.Click
 
         If Not HasSalesItems Then
             Dim form As New App.Forms7.PurchaseOrderForm
-            PaymentRequest = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            PaymentRequest = tabControl1.TabPages.Add(form)
+            AddHandler form.FormClosed, Sub() HasSalesItems = False
             ' The flag is set only after InvokeBjzWithForm returns. If that call throws, the flag
             ' stays False and the next click builds a fresh form.
             HasSalesItems = True
@@ -30,40 +31,41 @@ Partial Friend Class MainForm
             ' PaymentRequest is a public Object. It must still hold what InvokeBjzWithForm
             ' returned, because CType to k.PrintBinding throws InvalidCastException for any other
             ' type.
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(PaymentRequest, k.PrintBinding))
+            CType(PaymentRequest, k.PrintBinding).Select()
         End If
     End Sub
 
-    Private Sub OnLoadClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnLoadClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles wholesaleOrderQueryMenuItem.Click
 
         If Not HasSalesHistory Then
             Dim form As New DataBrowser4.DataBrowserForm
-            SalesHistory = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            SalesHistory = tabControl1.TabPages.Add(form)
             HasSalesHistory = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(SalesHistory, k.PrintBinding))
+            CType(SalesHistory, k.PrintBinding).Select()
         End If
     End Sub
 
-    Private Sub OnRefreshClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnRefreshClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles inventoryQueryMenuItem.Click
 
         If Not HasExpenseItems Then
             Dim form As New App.Forms2.MainForm
-            ExpenseItems = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            ExpenseItems = tabControl1.TabPages.Add(form)
+            AddHandler form.FormClosed, Sub() HasExpenseItems = False
             HasExpenseItems = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(ExpenseItems, k.PrintBinding))
+            CType(ExpenseItems, k.PrintBinding).Select()
         End If
     End Sub
 
-    Private Sub OnCloseClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnCloseClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles productLossMenuItem.Click
 
         If Not HasShopInfo Then
             Dim form As New DataEntryApp.DataEntryForm
-            ShopInfo = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            ShopInfo = tabControl1.TabPages.Add(form)
             HasShopInfo = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(ShopInfo, k.PrintBinding))
+            CType(ShopInfo, k.PrintBinding).Select()
         End If
     End Sub
 
@@ -71,80 +73,85 @@ Partial Friend Class MainForm
     ''' HasMaintenance and ImportRequest are shared with ReloadCustomers. Either entry point reaches
     ''' the same ReportForm, so both must keep using this exact pair.
     ''' </summary>
-    Private Sub OnPrintClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPrintClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles productGainMenuItem.Click
 
         If Not HasMaintenance Then
             Dim form As New Reporting.ReportForm
-            ImportRequest = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            ImportRequest = tabControl1.TabPages.Add(form)
             HasMaintenance = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(ImportRequest, k.PrintBinding))
+            CType(ImportRequest, k.PrintBinding).Select()
         End If
     End Sub
 
-    Private Sub OnExportClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnExportClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles lossQueryMenuItem.Click
 
         If Not ExportSent Then
             Dim form As New DataBrowser.MainForm
-            BackupItems = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            BackupItems = tabControl1.TabPages.Add(form)
             ExportSent = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(BackupItems, k.PrintBinding))
+            CType(BackupItems, k.PrintBinding).Select()
         End If
     End Sub
 
-    Private Sub OnFilterChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFilterChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles gainQueryMenuItem.Click
 
         If Not HasUpdate Then
             Dim form As New DataBrowser2.DataBrowserForm
-            SearchRequest = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            SearchRequest = tabControl1.TabPages.Add(form)
+            AddHandler form.FormClosed, Sub() HasUpdate = False
             HasUpdate = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(SearchRequest, k.PrintBinding))
+            CType(SearchRequest, k.PrintBinding).Select()
         End If
     End Sub
 
-    Private Sub OnSortChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSortChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles salesStatisticsMenuItem.Click
 
         If Not CustomerSent Then
             Dim form As New cn.ReportForm
-            CustomerRequest = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            CustomerRequest = tabControl1.TabPages.Add(form)
+            AddHandler form.FormClosed, Sub() CustomerSent = False
             CustomerSent = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(CustomerRequest, k.PrintBinding))
+            CType(CustomerRequest, k.PrintBinding).Select()
         End If
     End Sub
 
-    Private Sub OnSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles purchaseStatisticsMenuItem.Click
 
         If Not HasUserHistory Then
             Dim form As New cl.MainForm
-            ReceiptRequest = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            ReceiptRequest = tabControl1.TabPages.Add(form)
+            AddHandler form.FormClosed, Sub() HasUserHistory = False
             HasUserHistory = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(ReceiptRequest, k.PrintBinding))
+            CType(ReceiptRequest, k.PrintBinding).Select()
         End If
     End Sub
 
-    Private Sub OnValidated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnValidated(ByVal sender As Object, ByVal e As System.EventArgs) Handles returnStatisticsMenuItem.Click
 
         If Not HasHelp Then
             Dim form As New ProgressReports.ProgressReportForm
-            HelpItems = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            HelpItems = tabControl1.TabPages.Add(form)
+            AddHandler form.FormClosed, Sub() HasHelp = False
             HasHelp = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(HelpItems, k.PrintBinding))
+            CType(HelpItems, k.PrintBinding).Select()
         End If
     End Sub
 
-    Private Sub OnDeleteClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnDeleteClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles wholesaleStatisticsMenuItem.Click
 
         If Not ContractSent Then
             Dim form As New Reporting2.ReportForm
-            ContractRequest = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            ContractRequest = tabControl1.TabPages.Add(form)
+            AddHandler form.FormClosed, Sub() ContractSent = False
             ContractSent = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(ContractRequest, k.PrintBinding))
+            CType(ContractRequest, k.PrintBinding).Select()
         End If
     End Sub
 
@@ -153,11 +160,11 @@ Partial Friend Class MainForm
         If Not GridDirty Then
             ' The form object is kept in a field here, unlike the handlers that use a local. The
             ' same pair is used by OnRowChanged.
-            GridModelInstance = New Forms9.MainForm
-            GridModelRef = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), GridModelInstance)
+            GridModelInstance = New ge.MainForm
+            GridModelRef = tabControl1.TabPages.Add(GridModelInstance)
             GridDirty = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(GridModelRef, k.PrintBinding))
+            CType(GridModelRef, k.PrintBinding).Select()
         End If
     End Sub
 
@@ -169,10 +176,10 @@ Partial Friend Class MainForm
 
         If Not HasMaintenance Then
             Dim form As New Reporting.ReportForm
-            ImportRequest = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            ImportRequest = tabControl1.TabPages.Add(form)
             HasMaintenance = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(ImportRequest, k.PrintBinding))
+            CType(ImportRequest, k.PrintBinding).Select()
         End If
     End Sub
 
@@ -180,10 +187,10 @@ Partial Friend Class MainForm
 
         If Not IsCartOpen Then
             CartItems = New RecordBrowser.MainForm
-            CartTotals = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), CartItems)
+            CartTotals = tabControl1.TabPages.Add(CartItems)
             IsCartOpen = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(CartTotals, k.PrintBinding))
+            CType(CartTotals, k.PrintBinding).Select()
         End If
     End Sub
 
@@ -193,10 +200,10 @@ Partial Friend Class MainForm
             ' The form is kept in AuditRequest while the returned value goes to AuditResponse.
             ' Only AuditResponse is passed to InvokeBkb.
             AuditRequest = New Reporting3.MainForm
-            AuditResponse = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), AuditRequest)
+            AuditResponse = tabControl1.TabPages.Add(AuditRequest)
             AuditSent = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(AuditResponse, k.PrintBinding))
+            CType(AuditResponse, k.PrintBinding).Select()
         End If
     End Sub
 
@@ -206,10 +213,10 @@ Partial Friend Class MainForm
         ' DataEntryForm.
         If Not HasShopInfo Then
             Dim form As New DataEntryApp.DataEntryForm
-            ShopInfo = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            ShopInfo = tabControl1.TabPages.Add(form)
             HasShopInfo = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(ShopInfo, k.PrintBinding))
+            CType(ShopInfo, k.PrintBinding).Select()
         End If
     End Sub
 
@@ -217,10 +224,10 @@ Partial Friend Class MainForm
 
         If Not HasPrintTemplates Then
             Dim form As New App.Import.BarCodePrintForm
-            MarginModelRef = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            MarginModelRef = tabControl1.TabPages.Add(form)
             HasPrintTemplates = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(MarginModelRef, k.PrintBinding))
+            CType(MarginModelRef, k.PrintBinding).Select()
         End If
     End Sub
 
@@ -228,10 +235,10 @@ Partial Friend Class MainForm
 
         If Not HasReportHistory Then
             Dim form As New DataEntry.MainForm
-            InvoiceRequest = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            InvoiceRequest = tabControl1.TabPages.Add(form)
             HasReportHistory = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(InvoiceRequest, k.PrintBinding))
+            CType(InvoiceRequest, k.PrintBinding).Select()
         End If
     End Sub
 
@@ -241,62 +248,65 @@ Partial Friend Class MainForm
         ' form.
         If Not HasExpenseItems Then
             Dim form As New App.Forms2.MainForm
-            ExpenseItems = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            ExpenseItems = tabControl1.TabPages.Add(form)
+            AddHandler form.FormClosed, Sub() HasExpenseItems = False
             HasExpenseItems = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(ExpenseItems, k.PrintBinding))
+            CType(ExpenseItems, k.PrintBinding).Select()
         End If
     End Sub
 
-    Private Sub OnCancelClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnCancelClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolbarButton2.Click
 
         ' Shares HasUserHistory and ReceiptRequest with OnSelectionChanged. The flag name and the
         ' field name differ, but the two must stay paired.
         If Not HasUserHistory Then
             Dim form As New cl.MainForm
-            ReceiptRequest = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            ReceiptRequest = tabControl1.TabPages.Add(form)
+            AddHandler form.FormClosed, Sub() HasUserHistory = False
             HasUserHistory = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(ReceiptRequest, k.PrintBinding))
+            CType(ReceiptRequest, k.PrintBinding).Select()
         End If
     End Sub
 
-    Private Sub OnEditClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnEditClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolbarButton3.Click
 
         ' Shares CustomerSent and CustomerRequest with OnSortChanged, so both reach one
         ' cn.ReportForm.
         If Not CustomerSent Then
             Dim form As New cn.ReportForm
-            CustomerRequest = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            CustomerRequest = tabControl1.TabPages.Add(form)
+            AddHandler form.FormClosed, Sub() CustomerSent = False
             CustomerSent = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(CustomerRequest, k.PrintBinding))
+            CType(CustomerRequest, k.PrintBinding).Select()
         End If
     End Sub
 
-    Private Sub OnRowChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnRowChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles imageButton1.Click
 
         ' Shares GridDirty and GridModelRef with InitializeRequests. Despite its name, GridDirty
         ' only records that this form was opened.
         If Not GridDirty Then
-            GridModelInstance = New Forms9.MainForm
-            GridModelRef = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), GridModelInstance)
+            GridModelInstance = New ge.MainForm
+            GridModelRef = tabControl1.TabPages.Add(GridModelInstance)
             GridDirty = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(GridModelRef, k.PrintBinding))
+            CType(GridModelRef, k.PrintBinding).Select()
         End If
     End Sub
 
-    Private Sub OnFormatChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFormatChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles imageButton2.Click
 
         ' Shares HasPrintTemplates and MarginModelRef with RefreshStock, so both open or reuse one
         ' BarCodePrintForm.
         If Not HasPrintTemplates Then
             Dim form As New App.Import.BarCodePrintForm
-            MarginModelRef = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), form)
+            MarginModelRef = tabControl1.TabPages.Add(form)
             HasPrintTemplates = True
         Else
-            InvokeBkb(GetHwId(GetTabControl1(Me)), CType(MarginModelRef, k.PrintBinding))
+            CType(MarginModelRef, k.PrintBinding).Select()
         End If
     End Sub
 

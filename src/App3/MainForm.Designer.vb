@@ -1,5 +1,5 @@
 Namespace App3
-Partial Class MainForm
+Partial Class BSForm
     Inherits System.Windows.Forms.Form
 
     'NOTE: The following procedure is required by the Windows Form Designer
@@ -8,7 +8,6 @@ Partial Class MainForm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me._components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm))
         Me.menuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.systemSettingsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.changePasswordMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -58,10 +57,10 @@ Partial Class MainForm
         Me.naviBar1 = New BS.NavigationBar.NaviBar(Me._components)
         Me.naviBand1 = New BS.NavigationBar.NaviBand(Me._components)
         Me.flowLayoutPanel1 = New System.Windows.Forms.FlowLayoutPanel()
-        Me.imageButton1 = New ImageButtons.ImageButton()
-        Me.imageButton2 = New ImageButtons.ImageButton()
-        Me.imageButton3 = New ImageButtons.ImageButton()
-        Me.imageButton4 = New ImageButtons.ImageButton()
+        Me.imageButton1 = New dz.ImageButton()
+        Me.imageButton2 = New dz.ImageButton()
+        Me.imageButton3 = New dz.ImageButton()
+        Me.imageButton4 = New dz.ImageButton()
         Me.refreshTimer = New System.Windows.Forms.Timer(Me._components)
         Me.statusWorker = New System.ComponentModel.BackgroundWorker()
         Me.autoTimer = New System.Windows.Forms.Timer(Me._components)
@@ -97,49 +96,42 @@ Partial Class MainForm
         '
         'changePasswordMenuItem
         '
-        Me.changePasswordMenuItem.Image = GetResourceImageOne()
         Me.changePasswordMenuItem.Name = Resources2.ResourceStrings.ahak(4096)
         Me.changePasswordMenuItem.Size = New System.Drawing.Size(148, 22)
         Me.changePasswordMenuItem.Text = Resources2.ResourceStrings.ahak(4142)
         '
         'databaseMaintenanceMenuItem
         '
-        Me.databaseMaintenanceMenuItem.Image = GetResourceImageTwo()
         Me.databaseMaintenanceMenuItem.Name = Resources2.ResourceStrings.ahak(4154)
         Me.databaseMaintenanceMenuItem.Size = New System.Drawing.Size(148, 22)
         Me.databaseMaintenanceMenuItem.Text = Resources2.ResourceStrings.ahak(4202)
         '
         'customerSettingsMenuItem
         '
-        Me.customerSettingsMenuItem.Image = GetResourceImageThree()
         Me.customerSettingsMenuItem.Name = Resources2.ResourceStrings.ahak(4216)
         Me.customerSettingsMenuItem.Size = New System.Drawing.Size(148, 22)
         Me.customerSettingsMenuItem.Text = Resources2.ResourceStrings.ahak(4262)
         '
         'supplierSettingsMenuItem
         '
-        Me.supplierSettingsMenuItem.Image = GetResourceImageThree()
         Me.supplierSettingsMenuItem.Name = Resources2.ResourceStrings.ahak(4274)
         Me.supplierSettingsMenuItem.Size = New System.Drawing.Size(148, 22)
         Me.supplierSettingsMenuItem.Text = Resources2.ResourceStrings.ahak(4322)
         '
         'productInfoSettingsMenuItem
         '
-        Me.productInfoSettingsMenuItem.Image = GetResourceImageFour()
         Me.productInfoSettingsMenuItem.Name = Resources2.ResourceStrings.ahak(4336)
         Me.productInfoSettingsMenuItem.Size = New System.Drawing.Size(148, 22)
         Me.productInfoSettingsMenuItem.Text = Resources2.ResourceStrings.ahak(4386)
         '
         'printTemplateMenuItem
         '
-        Me.printTemplateMenuItem.Image = GetResourceImageFive()
         Me.printTemplateMenuItem.Name = Resources2.ResourceStrings.ahak(4402)
         Me.printTemplateMenuItem.Size = New System.Drawing.Size(148, 22)
         Me.printTemplateMenuItem.Text = Resources2.ResourceStrings.ahak(4448)
         '
         'storeInfoSettingsMenuItem
         '
-        Me.storeInfoSettingsMenuItem.Image = GetResourceImageSix()
         Me.storeInfoSettingsMenuItem.Name = Resources2.ResourceStrings.ahak(4460)
         Me.storeInfoSettingsMenuItem.Size = New System.Drawing.Size(148, 22)
         Me.storeInfoSettingsMenuItem.Text = Resources2.ResourceStrings.ahak(4510)
@@ -313,7 +305,6 @@ Partial Class MainForm
         '
         'upgradeMenuItem
         '
-        Me.upgradeMenuItem.Image = GetResourceImageSeven()
         Me.upgradeMenuItem.Name = Resources2.ResourceStrings.ahak(6108)
         Me.upgradeMenuItem.Size = New System.Drawing.Size(140, 22)
         Me.upgradeMenuItem.Text = Resources2.ResourceStrings.ahak(6154)
@@ -329,7 +320,6 @@ Partial Class MainForm
         '
         'toolbarButton1
         '
-        Me.toolbarButton1.Image = GetResourceImageEight()
         Me.toolbarButton1.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.toolbarButton1.Name = Resources2.ResourceStrings.ahak(6190)
         Me.toolbarButton1.Size = New System.Drawing.Size(36, 37)
@@ -343,7 +333,6 @@ Partial Class MainForm
         '
         'toolbarButton2
         '
-        Me.toolbarButton2.Image = GetResourceImageSix()
         Me.toolbarButton2.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.toolbarButton2.Name = Resources2.ResourceStrings.ahak(6276)
         Me.toolbarButton2.Size = New System.Drawing.Size(60, 37)
@@ -357,7 +346,6 @@ Partial Class MainForm
         '
         'toolbarButton3
         '
-        Me.toolbarButton3.Image = GetResourceImageSix()
         Me.toolbarButton3.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.toolbarButton3.Name = Resources2.ResourceStrings.ahak(6354)
         Me.toolbarButton3.Size = New System.Drawing.Size(60, 37)
@@ -414,7 +402,6 @@ Partial Class MainForm
         Me.naviBand1.Location = New System.Drawing.Point(1, 27)
         Me.naviBand1.Name = Resources2.ResourceStrings.ahak(6674)
         Me.naviBand1.Size = New System.Drawing.Size(111, 492)
-        Me.naviBand1.SmallImage = GetResourceImageNine()
         Me.naviBand1.TabIndex = 0
         Me.naviBand1.Text = Resources2.ResourceStrings.ahak(6696)
         '
@@ -435,16 +422,10 @@ Partial Class MainForm
         'imageButton1
         '
         Me.imageButton1.BackColor = System.Drawing.Color.Transparent
-        Me.imageButton1.BackgroundImage = GetResourceImageTen()
-        SetImageButtonState(Me.imageButton1, False)
-        SetImageButtonNormal(Me.imageButton1, Nothing)
-        SetImageButtonHover(Me.imageButton1, GetResourceImageEleven())
-        SetImageButtonCaption(Me.imageButton1, Resources2.ResourceStrings.ahak(6744))
-        SetImageButtonPressed(Me.imageButton1, GetResourceImageTwelve())
-        SetImageButtonIndex(Me.imageButton1, 255)
-        SetImageButtonColor(Me.imageButton1, System.Drawing.Color.Black)
-        SetImageButtonDisabled(Me.imageButton1, GetResourceImageTen())
-        SetImageButtonIcon(Me.imageButton1, GetResourceImageThirteen())
+        Me.imageButton1.Draggable = False
+        Me.imageButton1.Caption = Resources2.ResourceStrings.ahak(6744)
+        Me.imageButton1.Opacity = 255
+        Me.imageButton1.LabelColor = System.Drawing.Color.Black
         Me.imageButton1.Location = New System.Drawing.Point(18, 13)
         Me.imageButton1.Name = Resources2.ResourceStrings.ahak(6752)
         Me.imageButton1.Size = New System.Drawing.Size(80, 80)
@@ -453,16 +434,10 @@ Partial Class MainForm
         'imageButton2
         '
         Me.imageButton2.BackColor = System.Drawing.Color.Transparent
-        Me.imageButton2.BackgroundImage = GetResourceImageTen()
-        SetImageButtonState(Me.imageButton2, False)
-        SetImageButtonNormal(Me.imageButton2, Nothing)
-        SetImageButtonHover(Me.imageButton2, GetResourceImageEleven())
-        SetImageButtonCaption(Me.imageButton2, Resources2.ResourceStrings.ahak(6780))
-        SetImageButtonPressed(Me.imageButton2, GetResourceImageTwelve())
-        SetImageButtonIndex(Me.imageButton2, 255)
-        SetImageButtonColor(Me.imageButton2, System.Drawing.Color.Black)
-        SetImageButtonDisabled(Me.imageButton2, GetResourceImageTen())
-        SetImageButtonIcon(Me.imageButton2, GetResourceImageFourteen())
+        Me.imageButton2.Draggable = False
+        Me.imageButton2.Caption = Resources2.ResourceStrings.ahak(6780)
+        Me.imageButton2.Opacity = 255
+        Me.imageButton2.LabelColor = System.Drawing.Color.Black
         Me.imageButton2.Location = New System.Drawing.Point(18, 99)
         Me.imageButton2.Name = Resources2.ResourceStrings.ahak(6788)
         Me.imageButton2.Size = New System.Drawing.Size(80, 80)
@@ -471,16 +446,10 @@ Partial Class MainForm
         'imageButton3
         '
         Me.imageButton3.BackColor = System.Drawing.Color.Transparent
-        Me.imageButton3.BackgroundImage = GetResourceImageTen()
-        SetImageButtonState(Me.imageButton3, False)
-        SetImageButtonNormal(Me.imageButton3, Nothing)
-        SetImageButtonHover(Me.imageButton3, GetResourceImageEleven())
-        SetImageButtonCaption(Me.imageButton3, Resources2.ResourceStrings.ahak(2758))
-        SetImageButtonPressed(Me.imageButton3, GetResourceImageTwelve())
-        SetImageButtonIndex(Me.imageButton3, 255)
-        SetImageButtonColor(Me.imageButton3, System.Drawing.Color.Black)
-        SetImageButtonDisabled(Me.imageButton3, GetResourceImageTen())
-        SetImageButtonIcon(Me.imageButton3, GetResourceImageFifteen())
+        Me.imageButton3.Draggable = False
+        Me.imageButton3.Caption = Resources2.ResourceStrings.ahak(2758)
+        Me.imageButton3.Opacity = 255
+        Me.imageButton3.LabelColor = System.Drawing.Color.Black
         Me.imageButton3.Location = New System.Drawing.Point(18, 185)
         Me.imageButton3.Name = Resources2.ResourceStrings.ahak(6816)
         Me.imageButton3.Size = New System.Drawing.Size(80, 80)
@@ -489,16 +458,10 @@ Partial Class MainForm
         'imageButton4
         '
         Me.imageButton4.BackColor = System.Drawing.Color.Transparent
-        Me.imageButton4.BackgroundImage = GetResourceImageTen()
-        SetImageButtonState(Me.imageButton4, False)
-        SetImageButtonNormal(Me.imageButton4, Nothing)
-        SetImageButtonHover(Me.imageButton4, GetResourceImageEleven())
-        SetImageButtonCaption(Me.imageButton4, Resources2.ResourceStrings.ahak(6844))
-        SetImageButtonPressed(Me.imageButton4, GetResourceImageTwelve())
-        SetImageButtonIndex(Me.imageButton4, 255)
-        SetImageButtonColor(Me.imageButton4, System.Drawing.Color.Black)
-        SetImageButtonDisabled(Me.imageButton4, GetResourceImageTen())
-        SetImageButtonIcon(Me.imageButton4, GetResourceImageSixteen())
+        Me.imageButton4.Draggable = False
+        Me.imageButton4.Caption = Resources2.ResourceStrings.ahak(6844)
+        Me.imageButton4.Opacity = 255
+        Me.imageButton4.LabelColor = System.Drawing.Color.Black
         Me.imageButton4.Location = New System.Drawing.Point(18, 271)
         Me.imageButton4.Name = Resources2.ResourceStrings.ahak(6852)
         Me.imageButton4.Size = New System.Drawing.Size(80, 80)
@@ -515,39 +478,39 @@ Partial Class MainForm
         'tabControl1
         '
         Me.tabControl1.BackColor = System.Drawing.Color.Transparent
-        SetTabBorderColor(Me.tabControl1, System.Drawing.Color.Transparent)
-        SetTabHeaderColor(Me.tabControl1, System.Drawing.Color.White)
-        SetTabSelectedColor(Me.tabControl1, System.Drawing.Color.FromArgb(CType(CType(141, Byte), Integer), CType(CType(178, Byte), Integer), CType(CType(227, Byte), Integer)))
-        SetTabTextColor(Me.tabControl1, System.Drawing.Color.FromArgb(CType(CType(141, Byte), Integer), CType(CType(178, Byte), Integer), CType(CType(227, Byte), Integer)))
-        SetTabFlagOne(Me.tabControl1, True)
+        Me.tabControl1.BackHighColor = System.Drawing.Color.Transparent
+        Me.tabControl1.BackLowColor = System.Drawing.Color.White
+        Me.tabControl1.BorderColor = System.Drawing.Color.FromArgb(CType(CType(141, Byte), Integer), CType(CType(178, Byte), Integer), CType(CType(227, Byte), Integer))
+        Me.tabControl1.BorderColorDisabled = System.Drawing.Color.FromArgb(CType(CType(141, Byte), Integer), CType(CType(178, Byte), Integer), CType(CType(227, Byte), Integer))
+        Me.tabControl1.CloseButtonVisible = True
         Me.tabControl1.Dock = System.Windows.Forms.DockStyle.Fill
-        SetTabFlagTwo(Me.tabControl1, False)
-        SetTabFlagThree(Me.tabControl1, False)
+        Me.tabControl1.DropButtonVisible = False
+        Me.tabControl1.FontBoldOnSelect = False
         Me.tabControl1.Location = New System.Drawing.Point(117, 65)
-        SetTabRenderer(Me.tabControl1, Nothing)
+        Me.tabControl1.MenuRenderer = Nothing
         Me.tabControl1.Name = Resources2.ResourceStrings.ahak(6880)
         Me.tabControl1.Size = New System.Drawing.Size(967, 591)
-        SetTabSmoothingMode(Me.tabControl1, System.Drawing.Drawing2D.SmoothingMode.HighQuality)
-        SetTabBackColor(Me.tabControl1, System.Drawing.Color.White)
-        SetTabHoverColor(Me.tabControl1, System.Drawing.Color.White)
-        SetTabPressColor(Me.tabControl1, System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer)))
-        SetTabDisabledColor(Me.tabControl1, System.Drawing.Color.FromArgb(CType(CType(191, Byte), Integer), CType(CType(219, Byte), Integer), CType(CType(254, Byte), Integer)))
-        SetTabFlagFour(Me.tabControl1, True)
-        SetTabImageOne(Me.tabControl1, Nothing)
-        SetTabImageTwo(Me.tabControl1, Nothing)
-        SetTabImageThree(Me.tabControl1, Nothing)
-        SetTabSize(Me.tabControl1, New System.Drawing.Size(14, 14))
-        SetTabFlagFive(Me.tabControl1, False)
-        SetTabFlagSix(Me.tabControl1, True)
-        SetTabSpacing(Me.tabControl1, 25)
-        SetTabItemSize(Me.tabControl1, New System.Drawing.Size(0, 0))
+        Me.tabControl1.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.HighQuality
+        Me.tabControl1.TabBackHighColor = System.Drawing.Color.White
+        Me.tabControl1.TabBackHighColorDisabled = System.Drawing.Color.White
+        Me.tabControl1.TabBackLowColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer))
+        Me.tabControl1.TabBackLowColorDisabled = System.Drawing.Color.FromArgb(CType(CType(191, Byte), Integer), CType(CType(219, Byte), Integer), CType(CType(254, Byte), Integer))
+        Me.tabControl1.TabBorderEnhanced = True
+        Me.tabControl1.TabCloseButtonImage = Nothing
+        Me.tabControl1.TabCloseButtonImageDisabled = Nothing
+        Me.tabControl1.TabCloseButtonImageHot = Nothing
+        Me.tabControl1.TabCloseButtonSize = New System.Drawing.Size(14, 14)
+        Me.tabControl1.TabCloseButtonVisible = False
+        Me.tabControl1.TabGlassGradient = True
+        Me.tabControl1.TabHeight = 25
+        Me.tabControl1.TabIconSize = New System.Drawing.Size(0, 0)
         Me.tabControl1.TabIndex = 8
-        SetTabSpacingX(Me.tabControl1, 1)
-        SetTabOffset(Me.tabControl1, 80)
-        SetTabGap(Me.tabControl1, -8)
-        SetTabMargin(Me.tabControl1, 20)
-        SetTabPaddingValue(Me.tabControl1, 1)
-        SetTabFlagSeven(Me.tabControl1, False)
+        Me.tabControl1.TabTop = 1
+        Me.tabControl1.TabMinimumWidth = 80
+        Me.tabControl1.TabOffset = -8
+        Me.tabControl1.TabPadLeft = 20
+        Me.tabControl1.TabPadRight = 1
+        Me.tabControl1.TopSeparator = False
         '
         'splitter
         '
@@ -555,10 +518,10 @@ Partial Class MainForm
         Me.splitter.Location = New System.Drawing.Point(113, 65)
         Me.splitter.Name = Resources2.ResourceStrings.ahak(6906)
         Me.splitter.Size = New System.Drawing.Size(4, 591)
-        SetThemeHighlight(Me.splitter, System.Drawing.Color.Transparent)
-        SetThemeShadow(Me.splitter, System.Drawing.Color.FromArgb(CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer)))
-        SetThemeBorder(Me.splitter, System.Drawing.SystemColors.ButtonHighlight)
-        SetThemeBorderWidth(Me.splitter, 90.0!)
+        Me.splitter.BorderColor = System.Drawing.Color.Transparent
+        Me.splitter.DarkColor = System.Drawing.Color.FromArgb(CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer))
+        Me.splitter.LightColor = System.Drawing.SystemColors.ButtonHighlight
+        Me.splitter.GradientAngle = 90.0!
         Me.splitter.TabIndex = 4
         Me.splitter.TabStop = False
         '
@@ -573,7 +536,6 @@ Partial Class MainForm
         Me.Controls.Add(Me.statusStrip1)
         Me.Controls.Add(Me.toolStrip1)
         Me.Controls.Add(Me.menuStrip1)
-        Me.Icon = CType(resources.GetObject(Resources2.ResourceStrings.ahak(6932)), System.Drawing.Icon)
         Me.KeyPreview = True
         Me.MainMenuStrip = Me.menuStrip1
         Me.MinimumSize = New System.Drawing.Size(800, 500)

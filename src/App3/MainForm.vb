@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 
 Namespace App3
     <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-    Partial Friend Class MainForm
+    Partial Friend Class BSForm
         Inherits Form
 
         ''' <summary>
@@ -18,7 +18,7 @@ Namespace App3
         ''' Field initializers run before InitializeComponent in the constructor, so these objects
         ''' exist before any control does.
         ''' </summary>
-        Public GridModelInstance As Object = New Forms9.MainForm()
+        Public GridModelInstance As Object = New ge.MainForm()
         Public GridDirty As Boolean
         Public HasCustomerList As Boolean
         Public FooterDirty As Boolean
@@ -55,23 +55,6 @@ Namespace App3
         Private _isConnected As Boolean = False
         Private _checkoutCart As Object = New App.Data2.DatabaseGateway(ek.SessionKinds.SessionKind.MySql)
 
-        Friend WithEvents 采购单查询ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 退货单查询ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 销售管理ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 零售ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 零售记录ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 新建批发单ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 确认批发单ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 批发单查询ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 库存管理ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 数据统计ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 库存查询ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 商品报损ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 商品报溢ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 报损查询ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 报溢查询ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 销售统计ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents 进货统计ToolStripMenuItem As ToolStripMenuItem
 
         Public Sub New()
             InitializeComponent()
@@ -82,19 +65,19 @@ Namespace App3
             Dim showLoading As Boolean
             Dim loading As LoadingDisplay.LoadingForm
 
-            settingValue = DirectCast(CallJrMethod(ConcatStrings(GetStartupPath(), Resources2.ResourceStrings.ahak(3710)), Resources2.ResourceStrings.ahak(3736), Resources2.ResourceStrings.ahak(3752), ""), String)
+            settingValue = LegacyIni.IniFileApi.GetIni(Application.StartupPath & Resources2.ResourceStrings.ahak(3710), Resources2.ResourceStrings.ahak(3736), Resources2.ResourceStrings.ahak(3752), "")
             ' Any nonzero number in the saved setting shows the loading dialog; zero skips it.
-            showLoading = ParseNumber(settingValue) <> 0
+            showLoading = Val(settingValue) <> 0
 
             If showLoading = True Then
                 loading = New LoadingDisplay.LoadingForm
                 ' A modal dialog blocks here, so the application ends only after the dialog
                 ' closes.
-                ShowFormDialog(loading)
+                loading.ShowDialog()
             End If
 
             ' e.Cancel is never set, so closing this form always ends the application.
-            EndApplication()
+            End
         End Sub
 
         Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
@@ -106,44 +89,44 @@ Namespace App3
             firstLoad = Not IsLoaded
             If firstLoad Then
                 LicenseService = New MainUi2.MainForm
-                CurrentRecords = InvokeBjzWithForm(GetHwId(GetTabControl1(Me)), LicenseService)
+                CurrentRecords = tabControl1.TabPages.Add(LicenseService)
                 ' IsLoaded is set only after CurrentRecords is assigned, so the Else branch never
                 ' sees an unset CurrentRecords from this path.
                 IsLoaded = True
             Else
-                InvokeBkb(GetHwId(GetTabControl1(Me)), CurrentRecords)
+                CType(CurrentRecords, k.PrintBinding).Select()
             End If
-            SetTimerEnabled(GetRefreshTimer(Me), True)
+            refreshTimer.Enabled = True
             '设置状态栏的时间显示
-            SetItemText(GetStatusLabel1(Me), ConcatStrings(Resources2.ResourceStrings.ahak(3770), App.AppStartup.dtu.ToString()))
+            statusLabel1.Text = Resources2.ResourceStrings.ahak(3770) & App.AppStartup.dtu.ToString()
             ' This cast requires _checkoutCart to still hold the DatabaseGateway built with the
             ' MySql session kind.
-            ApplyOxSetting(CType(_checkoutCart, App.Data2.DatabaseGateway).MySql, App.AppStartup.dub)
-            SetTimerEnabled(GetRefreshTimer(Me), True)
+            CType(_checkoutCart, App.Data2.DatabaseGateway).MySql.CopyFrom(App.AppStartup.dub)
+            refreshTimer.Enabled = True
             ' Both flags are set before the worker starts; ReportProgress and CancelAsync throw
             ' when their flag is off.
-            SetWorkerReportsProgress(GetStatusWorker(Me), True)
-            SetWorkerSupportsCancellation(GetStatusWorker(Me), True)
+            statusWorker.WorkerReportsProgress = True
+            statusWorker.WorkerSupportsCancellation = True
 
             ' RunWorkerAsync throws InvalidOperationException on a busy worker, so a repeated Load
             ' must not start it twice.
-            workerIdle = Not IsWorkerBusy(GetStatusWorker(Me))
+            workerIdle = Not statusWorker.IsBusy
             If workerIdle Then
-                StartWorker(GetStatusWorker(Me))
+                statusWorker.RunWorkerAsync()
             End If
         End Sub
 
-        Private Sub PaintTabArrow(ByVal sender As Object, ByVal e As i.CustomTabControl.TabDrawEventArgs)
+        Private Sub PaintTabArrow(ByVal sender As Object, ByVal e As i.CustomTabControl.TabDrawEventArgs) Handles tabControl1.TabDraw
             ' Points 1 and 2 of the arrow shape are replaced, so the array needs at least three
             ' entries. With a count of 10 they become (8,2) and (12,0).
-            CType(GetHxRecord(e), Point())(1) = New Point(GetHxCount(e) - 2, 2)
-            CType(GetHxRecord(e), Point())(2) = New Point(GetHxCount(e) + 2, 0)
+            e.Points(1) = New Point(e.TabHeight - 2, 2)
+            e.Points(2) = New Point(e.TabHeight + 2, 0)
         End Sub
 
-        Private Sub UpdateClock(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub UpdateClock(ByVal sender As Object, ByVal e As EventArgs) Handles refreshTimer.Tick
             '显示状态栏的时间
             App.AppStartup.dtu = App.AppStartup.dtu.AddSeconds(1)
-            SetItemText(GetStatusLabel1(Me), ConcatStrings(Resources2.ResourceStrings.ahak(3770), App.AppStartup.dtu.ToString()))
+            statusLabel1.Text = Resources2.ResourceStrings.ahak(3770) & App.AppStartup.dtu.ToString()
         End Sub
 
 
@@ -166,14 +149,14 @@ Namespace App3
 
                 ' Only the first column of the first row is read, so the query must return the
                 ' time in column 0.
-                rd = ExecuteQuery(comm)
-                gt = ReadRow(rd)
+                rd = comm.ExecuteReader()
+                gt = rd.Read()
                 ' When no row comes back, serverTime keeps the caller's value and False is
                 ' returned.
                 If gt Then
-                    serverTime = ReadDateTime(rd, 0)
+                    serverTime = rd.GetDateTime(0)
 
-                    CloseReader(rd)
+                    rd.Close()
 
                     Return True
                 Else

@@ -1,6 +1,0 @@
-Namespace App3
-Partial Class MainForm
-    Inherits System.Windows.Forms.Form
-
-End Class
-End Namespace
