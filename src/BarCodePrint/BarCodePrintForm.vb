@@ -42,7 +42,7 @@ Partial Class BarCodePrintForm
 
     Private Sub BarCodePrintForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        My.Forms.MainForm.AlignDirty = False
+        My.Forms.BSForm.AlignDirty = False
 
     End Sub
 

@@ -43,7 +43,7 @@ Partial Class MainForm
     End Sub
 
     Private Sub MainForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        App3.MainForm.ExportSent = False
+        My.Forms.BSForm.ExportSent = False
     End Sub
 
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -43,7 +43,7 @@ Partial Class DataBrowserForm
         End If
     End Sub
     Private Sub Form46_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        My.Forms.MainForm.HasSalesHistory = False
+        My.Forms.BSForm.HasSalesHistory = False
     End Sub
     Private Sub Form46_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
         MyProgress1.PositionControls()

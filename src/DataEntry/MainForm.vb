@@ -8,7 +8,7 @@ Partial Friend Class MainForm
     Private dv As Object, sort As Boolean
 
     Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        My.Forms.MainForm.HasReportHistory = False
+        My.Forms.BSForm.HasReportHistory = False
     End Sub
 
     Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -32,7 +32,7 @@ Partial Class DataEntryForm
 
 
     Private Sub OrderReceisp_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
-        My.Forms.MainForm.HasShopInfo = False
+        My.Forms.BSForm.HasShopInfo = False
     End Sub
     Private Sub OrderReceisp_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         dataGridsp()

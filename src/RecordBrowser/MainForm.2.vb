@@ -9,7 +9,7 @@ Namespace RecordBrowser
         Private _exportSource As Object
 
         Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-            CType(GetBindingForm(GetHostField()), App3.MainForm).IsCartOpen = False
+            My.Forms.BSForm.IsCartOpen = False
         End Sub
 
         Private Sub HandleLoad(ByVal sender As Object, ByVal e As System.EventArgs)

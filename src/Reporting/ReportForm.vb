@@ -16,7 +16,7 @@ Friend Class ReportForm
         AddHandler Me.DataGridView1.CellMouseDown, AddressOf Me.DataGridView1_CellMouseDown
     End Sub
     Private Sub ReportForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        My.Forms.MainForm.HasMaintenance = False
+        My.Forms.BSForm.HasMaintenance = False
     End Sub
     Private Sub ReportForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         InitGridColumns()

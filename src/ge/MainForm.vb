@@ -28,7 +28,7 @@ Partial Class MainForm
     End Sub
 
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        d.AppContext.AppContext.BSForm.GridDirty = False
+        My.Forms.BSForm.GridDirty = False
     End Sub
 
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load

@@ -7,7 +7,7 @@ Partial Friend Class BarCodePrintForm
     Inherits System.Windows.Forms.Form
 
     Private Sub HandleFormClosing(ByVal e As Object, ByVal o As System.Windows.Forms.FormClosingEventArgs)
-        My.Forms.MainForm.HasPrintTemplates = False
+        My.Forms.BSForm.HasPrintTemplates = False
     End Sub
 
     Private Sub HandleFormLoad(ByVal e As Object, ByVal o As System.EventArgs)
