@@ -23,7 +23,6 @@ Partial Friend Class InfoDialog
     '不要使用代码编辑器修改它。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(InfoDialog))
         Me.PngButton1 = New ImageButton()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label9 = New System.Windows.Forms.Label()
@@ -40,12 +39,12 @@ Partial Friend Class InfoDialog
         Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = Global.App.Imaging.ImageResources.BitmapResource1582
-        Me.PngButton1.ButtonImage = Global.App.Imaging.ImageResources.BitmapResource1650
-        Me.PngButton1.ButtonText = ""
-        Me.PngButton1.ButtonIcon = Global.App.Imaging.ImageResources.BitmapResource1616
-        Me.PngButton1.CornerRadius = 255
-        Me.PngButton1.ButtonColor = System.Drawing.Color.White
-        Me.PngButton1.ButtonBackground = Global.App.Imaging.ImageResources.BitmapResource1582
+        Me.PngButton1.FocusedImage = Global.App.Imaging.ImageResources.BitmapResource1650
+        Me.PngButton1.Caption = ""
+        Me.PngButton1.HoverImage = Global.App.Imaging.ImageResources.BitmapResource1616
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.LabelColor = System.Drawing.Color.White
+        Me.PngButton1.NormalImage = Global.App.Imaging.ImageResources.BitmapResource1582
         Me.PngButton1.Location = New System.Drawing.Point(452, 0)
         Me.PngButton1.Name = "PngButton1"
         Me.PngButton1.Size = New System.Drawing.Size(43, 23)
@@ -112,12 +111,12 @@ Partial Friend Class InfoDialog
         'CommandLink1
         '
         Me.CommandLink1.BackColor = System.Drawing.Color.Transparent
-        Me.CommandLink1.ArrowVisible = True
-        Me.CommandLink1.Description = ""
+        Me.CommandLink1.LinkFlag = True
+        Me.CommandLink1.Note = ""
         Me.CommandLink1.Font = New System.Drawing.Font("微软雅黑", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.CommandLink1.Heading = ""
-        Me.CommandLink1.Image = Nothing
-        Me.CommandLink1.ImageSize = New System.Drawing.Size(16, 16)
+        Me.CommandLink1.Title = ""
+        Me.CommandLink1.LinkImage = Nothing
+        Me.CommandLink1.LinkImageSize = New System.Drawing.Size(16, 16)
         Me.CommandLink1.Location = New System.Drawing.Point(398, 245)
         Me.CommandLink1.Name = "CommandLink1"
         Me.CommandLink1.Size = New System.Drawing.Size(81, 29)
@@ -149,7 +148,6 @@ Partial Friend Class InfoDialog
         Me.Controls.Add(Me.Label7)
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.Panel1)
-        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "Form21"
         Me.Resizable = False
         Me.Text = "Form21"
