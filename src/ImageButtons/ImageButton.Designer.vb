@@ -1,4 +1,4 @@
-Namespace ImageButtons
+Namespace dz
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ImageButton
     Inherits System.Windows.Forms.UserControl

@@ -1,4 +1,4 @@
-Namespace ImageButtons
+Namespace dz
 
 Friend Class ImageButton
 
@@ -182,18 +182,19 @@ Friend Class ImageButton
     End Function
 
     ''' <summary>
-    ''' Label1 and Panel2 cover the control, and their clicks don't reach MyBase.MouseClick, so each
-    ''' raises Navigated itself. The sender is the child that was clicked.
+    ''' Label1 and Panel2 cover the control, and their clicks don't reach MyBase.Click or
+    ''' MyBase.MouseClick, so each passes its click on to the control, which raises Navigated.
     ''' </summary>
-    Private Sub Label1_MouseClick(sender As Object, e As EventArgs) Handles Label1.MouseClick
-        RaiseEvent Navigated(sender, e)
+    Private Sub Child_Click(sender As Object, e As EventArgs) Handles Label1.Click, Panel2.Click
+        OnClick(e)
+    End Sub
+
+    Private Sub Child_MouseClick(sender As Object, e As MouseEventArgs) Handles Label1.MouseClick, Panel2.MouseClick
+        Dim child As Control = CType(sender, Control)
+        OnMouseClick(New MouseEventArgs(e.Button, e.Clicks, e.X + child.Left, e.Y + child.Top, e.Delta))
     End Sub
 
     Private Sub MenuButton_MouseClick(sender As Object, e As MouseEventArgs) Handles MyBase.MouseClick
-        RaiseEvent Navigated(sender, e)
-    End Sub
-
-    Private Sub Panel2_MouseClick(sender As Object, e As MouseEventArgs) Handles Panel2.MouseClick
         RaiseEvent Navigated(sender, e)
     End Sub
 

@@ -3,13 +3,29 @@ Imports System.ComponentModel
 
 Namespace TabControls
     <DesignTimeVisible(True)>
-    Partial Friend Class MdiTabControl
+    Partial Friend Class CustomTabControl
         Inherits UserControl
 
 #Region "Properties"
 #Region "PaintEventArgs"
         <Description("Provides data for the MdiTabControl.TabControl.TabPaint event.")>
         Partial Friend Class TabPaintEventArgs : Inherits PaintEventArgs
+
+            Private ReadOnly _isHot As Boolean
+            Private ReadOnly _isSelected As Boolean
+            Private _handled As Boolean
+            Private ReadOnly _tabWidth As Integer
+            Private ReadOnly _tabHeight As Integer
+            Private ReadOnly _tabPath As GraphicsPath
+
+            Public Sub New(graphics As Graphics, clipRect As Rectangle, isSelected As Boolean, isHot As Boolean, tabPath As GraphicsPath, tabWidth As Integer, tabHeight As Integer)
+                MyBase.New(graphics, clipRect)
+                _isSelected = isSelected
+                _isHot = isHot
+                _tabPath = tabPath
+                _tabWidth = tabWidth
+                _tabHeight = tabHeight
+            End Sub
 
 #Region "Properties"
             <Description("Returns the tab's hot state.")> _

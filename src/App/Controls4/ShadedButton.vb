@@ -113,8 +113,14 @@ Partial Class ShadedButton
 		Dim bounds As New Rectangle
 		bounds.Size = New Size(Width - 1, Height - 1)
 		Dim hovered As Boolean = isHovered
-		If hovered Then
+		If hovered And bounds.Width > 0 And bounds.Height > 0 Then
 			e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
+			Using fill As LinearGradientBrush = Visuals.GradientHelpers.CreateGradientBrush(bounds, Visuals.GradientHelpers.ColorTable.SelectButtonColor(_renderMode, _lightColor), Visuals.GradientHelpers.ColorTable.SelectDropDownColor(_renderMode, _shadowColor))
+				e.Graphics.FillRectangle(fill, bounds)
+			End Using
+			Using border As New Pen(CType(Visuals.GradientHelpers.ColorTable.SelectPressedColor(_renderMode, _deepShadowColor), Color))
+				e.Graphics.DrawRectangle(border, bounds)
+			End Using
 			e.Graphics.SmoothingMode = SmoothingMode.Default
 		End If
 		Dim path As New GraphicsPath
@@ -157,4 +163,9 @@ Partial Class ShadedButton
 	End Sub
 
 End Class
+
+Public Enum ButtonStyle
+	Close
+	DropDown
+End Enum
 End Namespace
