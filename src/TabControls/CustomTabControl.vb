@@ -169,10 +169,6 @@ Namespace TabControls
             _closeButton.Location = New Point(Width - _closeButton.Width - 2, TabTop + (TabHeight - _closeButton.Height) \ 2)
         End Sub
 
-        Private Function TabFont(selected As Boolean) As Font
-            Return If(selected AndAlso FontBoldOnSelect, New Font(Font, FontStyle.Bold), Font)
-        End Function
-
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
             e.Graphics.SmoothingMode = SmoothingMode
@@ -193,7 +189,7 @@ Namespace TabControls
             Dim selectedIndex As Integer = -1
             For i As Integer = 0 To _tabPages.Count - 1
                 Dim page As k.PrintBinding = _tabPages(i)
-                Dim textWidth As Integer = TextRenderer.MeasureText(page.Text, TabFont(True)).Width
+                Dim textWidth As Integer = TextRenderer.MeasureText(page.Text, Font).Width
                 Dim tabWidth As Integer = Math.Max(TabMinimumWidth, TabPadLeft + textWidth + TabPadRight)
                 Dim h As Integer = TabHeight
                 Dim points As Point() = {New Point(0, h), New Point(0, 2), New Point(2, 0), New Point(tabWidth - 2, 0), New Point(tabWidth, 2), New Point(tabWidth, h)}
@@ -239,7 +235,9 @@ Namespace TabControls
                 e.Graphics.DrawPath(pen, path)
             End Using
             Dim textBounds As New Rectangle(bounds.Left + TabPadLeft, bounds.Top, bounds.Width - TabPadLeft - TabPadRight, bounds.Height)
-            TextRenderer.DrawText(e.Graphics, page.Text, TabFont(selected), textBounds, ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.EndEllipsis)
+            Using textFont As New Font(Font, If(selected AndAlso FontBoldOnSelect, FontStyle.Bold, Font.Style))
+                TextRenderer.DrawText(e.Graphics, page.Text, textFont, textBounds, ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.EndEllipsis)
+            End Using
         End Sub
 
         Private Function TabAt(location As Point) As k.PrintBinding
