@@ -8,28 +8,28 @@ Namespace App
 ''' and is used late-bound.
 ''' </summary>
 Friend Module AppStartup
-    Public Text1
+    Public dto
     Public Text2
-    Public Text3
-    Public Text4
-    Public Text5
-    Public Text6
+    Public dtq
+    Public dtr
+    Public dts
+    Public dtt
     ''' <summary>
-    ''' Time1 to Time3 each take their own Now reading in Sub New, so they can differ by a few
+    ''' dtu, Time2 and Time3 each take their own Now reading in Sub New, so they can differ by a few
     ''' ticks.
     ''' </summary>
-    Public Time1 As Date
+    Public dtu As Date
     Public Time2 As Date
     Public Time3 As Date
     Public PrimaryGateway
-    Public SecondaryGateway
+    Public dty
     ''' <summary>
     ''' This is the only gateway built with the Local session kind, and it is the one
     ''' RunStartupAction hands the startup item path to.
     ''' </summary>
-    Public SettingsGateway
-    Public PrimaryConfig
-    Public SecondaryConfig
+    Public Database
+    Public dua
+    Public dub
     Public Text7
     Public Text8
     Public Flag1 As Boolean
@@ -37,12 +37,12 @@ Friend Module AppStartup
     Public Text10
     Public Text11
     Public Flag2 As Boolean
-    Public States
-    Public StateInit
-    Public CurrentRow
-    Public CoreBootstrap
-    Public Columns
-    Public Sequence
+    Public CurrentState
+    Public SelectedItem
+    Public SelectedRow
+    Public dum
+    Public dun
+    Public duo
     Public Count1 As Long
     Public Count2 As Long
     Public Count3 As Long
@@ -67,19 +67,19 @@ Friend Module AppStartup
     ''' </summary>
     Sub New()
         ResetCache()
-        Text1 = ""
-        Text3 = ""
-        Text4 = ""
-        Text5 = ""
-        Text6 = ""
-        Time1 = GetCurrentTime()
+        dto = ""
+        dtq = ""
+        dtr = ""
+        dts = ""
+        dtt = ""
+        dtu = GetCurrentTime()
         Time2 = GetCurrentTime()
         Time3 = GetCurrentTime()
         PrimaryGateway = New App.Data2.DatabaseGateway(ek.SessionKinds.SessionKind.Network)
-        SecondaryGateway = New App.Data2.DatabaseGateway(ek.SessionKinds.SessionKind.Network)
-        SettingsGateway = New App.Data2.DatabaseGateway(ek.SessionKinds.SessionKind.Local)
-        PrimaryConfig = New Configuration.ConfigLoader()
-        SecondaryConfig = New Configuration.ConfigLoader()
+        dty = New App.Data2.DatabaseGateway(ek.SessionKinds.SessionKind.Network)
+        Database = New App.Data2.DatabaseGateway(ek.SessionKinds.SessionKind.Local)
+        dua = New Configuration.ConfigLoader()
+        dub = New Configuration.ConfigLoader()
         Text7 = ""
         Text8 = ""
         Flag1 = False
@@ -87,12 +87,12 @@ Friend Module AppStartup
         Text10 = ""
         Text11 = ""
         Flag2 = False
-        States = New Effects.StateMachine()
-        StateInit = New Startup.StateInitializer()
-        CurrentRow = New bg.GridRow()
-        CoreBootstrap = New Core.Bootstrap2()
-        Columns = New gq.ColumnRecord()
-        Sequence = New App.Runtime.StartupSequence()
+        CurrentState = New Effects.StateMachine()
+        SelectedItem = New Startup.StateInitializer()
+        SelectedRow = New Effects.StateMachine()
+        dum = New Core.Bootstrap2()
+        dun = New gq.ColumnRecord()
+        duo = New App.Runtime.StartupSequence()
         Text12 = ""
         Text13 = ""
         Text14 = ""
@@ -108,7 +108,7 @@ Friend Module AppStartup
             ' CombinePaths concatenates with no separator, and Application.StartupPath has no
             ' trailing backslash. The resource string therefore has to begin with its own
             ' backslash.
-            InvokeStartupItem(SettingsGateway, CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(7526)))
+            InvokeStartupItem(Database, CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(7526)))
         Catch ex As Exception
         End Try
         RunSettingsLoad()
@@ -169,6 +169,26 @@ Friend Module AppStartup
             End Try
         End If
         Return result
+    End Function
+
+    ''' <summary>
+    ''' Encrypts text with key into hex (DES through Crypto.PasswordCipher.EncryptHex). The result
+    ''' depends only on text and key, so it can be compared with a value stored earlier.
+    ''' </summary>
+    Public Function dva(text As Object, key As Object) As String
+        Return DirectCast(EncryptTextHex(New Crypto.PasswordCipher(DirectCast(key, String)), text, key), String)
+    End Function
+
+    ''' <summary>
+    ''' Decrypts what dva made with the same key. Text that does not decrypt gives "", so the
+    ''' connection parts decrypted in Sub New can never stop this module from starting.
+    ''' </summary>
+    Public Function dvb(text As Object, key As Object) As String
+        Try
+            Return DirectCast(DecryptTextHex(New Crypto.PasswordCipher(DirectCast(key, String)), text, key), String)
+        Catch ex As Exception
+            Return ""
+        End Try
     End Function
 
     ''' <summary>
@@ -1049,7 +1069,7 @@ Friend Module AppStartup
     End Function
 
     Friend Function GetRegistryRoot() As Object
-        Return d.AppContext.Computer
+        Return My.Computer
     End Function
 
     Friend Function GetRegistry(computer As Object) As Object
@@ -1257,7 +1277,7 @@ Friend Module AppStartup
         Public Text As String
         Public Tag As String
         Public Visible As Boolean
-        Public Label As Sizing.ResizableLabel
+        Public Label As Object
         Public StartPoint As Point
         Public EndPoint As Point
         Public Picture As Image

@@ -4,7 +4,7 @@ Imports App.Settings
 Namespace Tokens
 ''' <summary>
 ''' Data access for the Advertisement and CheckAd tables of the Access database. Every method takes
-''' its connection from App.AppStartup.Gateway.GetOleDbConnection() and none of them closes or
+''' its connection from App.AppStartup.Database.GetOleDbConnection() and none of them closes or
 ''' disposes it. ExecuteReader and ExecuteNonQuery need that connection to be open already. Readers
 ''' are closed before each normal return. Only LoadDataTable catches errors; every other failure
 ''' reaches the caller as an exception.
@@ -23,7 +23,7 @@ Friend Class DataAccess15
         Dim mysqlreader As OleDbDataReader = Nothing
         Dim i As Long
         Dim hasrows As Boolean
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         mysqlstr = "select * from Advertisement where LEFT(ADCode,1)='B' and Status=true;"
         mycommand = New OleDbCommand(mysqlstr, myconnectstring)
         mysqlreader = mycommand.ExecuteReader
@@ -60,7 +60,7 @@ Friend Class DataAccess15
         Dim mysqlreader As OleDbDataReader = Nothing
         Dim i As Long
         Dim hasrows As Boolean
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         mysqlstr = "select * from Advertisement where LEFT(ADCode, 1) = 'B' and Status = true and ADCode<>? and OpenTime<?;"
         mycommand = New OleDbCommand(mysqlstr, myconnectstring)
         ' OLE DB ignores the "?" names and binds in order, so adcode must stay first to fill
@@ -96,7 +96,7 @@ Friend Class DataAccess15
         Dim mysqlreader As OleDbDataReader = Nothing
         Dim i As Long
         Dim hasrows As Boolean
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         ' Period > -1 leaves out rows whose Period is -1; TryReadBatch selects only those rows.
         mysqlstr = "select * from Advertisement where Period<? and Period > - 1 and Status = true and LEFT(ADCode, 1) = 'B' and ADCode<>?;"
         mycommand = New OleDbCommand(mysqlstr, myconnectstring)
@@ -131,7 +131,7 @@ Friend Class DataAccess15
         Dim mysqlreader As OleDbDataReader = Nothing
         Dim i As Long
         Dim hasrows As Boolean
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         mysqlstr = "select * from Advertisement where Period=? and Period>-1 and Status=true and LEFT(ADCode,1)='B' and ADCode<>?;"
         mycommand = New OleDbCommand(mysqlstr, myconnectstring)
         ' Same binding order as TryReadNamedRecord, but this matches Period exactly instead of
@@ -165,7 +165,7 @@ Friend Class DataAccess15
         Dim mysqlreader As OleDbDataReader = Nothing
         Dim i As Long
         Dim hasrows As Boolean
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         ' If no row has the given ADCode, the subquery yields Null and the comparison is never
         ' true. No rows come back and the result is False. The subquery must return at most one
         ' ID.
@@ -200,7 +200,7 @@ Friend Class DataAccess15
         Dim myconnectstring As OleDbConnection
         Dim tablename As String
         Dim s As String
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         ' group by gives one row per distinct OpenTime among the B codes in CheckAd, not the
         ' records themselves.
         s = "select OpenTime from CheckAd where LEFT(ADCode,1)='B' group by OpenTime;"
@@ -219,7 +219,7 @@ Friend Class DataAccess15
         Dim sqlstr As String  'sql查询语句
         Dim myconnectstring As OleDbConnection '查询用的连接全局连接的
 
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         sqlstr = "select * from Advertisement where LEFT(ADCode,1)='B' and OpenTime like ?;"
         tablename = "table"
         ' The value is wrapped in % so it matches anywhere in the field; OLE DB uses % rather than
@@ -237,7 +237,7 @@ Friend Class DataAccess15
         Dim sqlstr As String  'sql查询语句
         Dim myconnectstring As OleDbConnection '查询用的连接全局连接的
 
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         '广告卡自动生成增加设备
         sqlstr = "select Top 1 ADCode from Advertisement where LEFT(ADCode,1)=? Order by id DESC"
         tablename = "table"
@@ -253,7 +253,7 @@ Friend Class DataAccess15
         Dim sqlstr As String  'sql查询语句
         Dim myconnectstring As OleDbConnection '查询用的连接全局连接的
 
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         '广告卡自动生成增加设备
         sqlstr = "select Top 1 ADCode from Advertisement where LEFT(ADCode,1)=? Order by id DESC"
         tablename = "table"
@@ -268,7 +268,7 @@ Friend Class DataAccess15
         Dim tablename As String
         Dim sqlstr As String  'sql查询语句
         Dim myconnectstring As OleDbConnection '查询用的连接全局连接的
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         sqlstr = "select * from Advertisement where LEFT(ADCode,1)='B' and ADCode like ?;"
         tablename = "table"
         ad = LoadDataTable(sqlstr, tablename, myconnectstring, New Object() {"%" & CStr(kxyx) & "%"})
@@ -280,7 +280,7 @@ Friend Class DataAccess15
         Dim tablename As String
         Dim sqlstr As String  'sql查询语句
         Dim myconnectstring As OleDbConnection '查询用的连接全局连接的
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         ' Unlike the other searches, this has no LEFT(ADCode,1)='B' filter, so codes with every
         ' prefix are searched.
         sqlstr = "select * from Advertisement where AdContent like ?;"
@@ -297,7 +297,7 @@ Friend Class DataAccess15
         Dim mycommand As OleDbCommand
         Dim mysqlreader As OleDbDataReader = Nothing
         Dim hasrows As Boolean
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         ' No prefix filter here. TryReadStatusFlag runs the same check limited to codes starting
         ' with B.
         mysqlstr = "select * from Advertisement where items=?;"
@@ -323,7 +323,7 @@ Friend Class DataAccess15
         Dim tablename As String
         Dim sqlstr As String  'sql查询语句
         Dim myconnectstring As OleDbConnection '查询用的连接全局连接的
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         sqlstr = "select * from Advertisement where LEFT(ADCode,1)='B' and AdPrice like ?;"
         tablename = "table"
         ad = LoadDataTable(sqlstr, tablename, myconnectstring, New Object() {"%" & CStr(kxyx) & "%"})
@@ -335,7 +335,7 @@ Friend Class DataAccess15
         Dim tablename As String
         Dim sqlstr As String  'sql查询语句
         Dim myconnectstring As OleDbConnection '查询用的连接全局连接的
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         ' Same query as LoadTableByDate.
         sqlstr = "select * from Advertisement where LEFT(ADCode,1)='B' and ADCode like ?;"
         tablename = "table"
@@ -348,7 +348,7 @@ Friend Class DataAccess15
         Dim tablename As String
         Dim sqlstr As String  'sql查询语句
         Dim myconnectstring As OleDbConnection '查询用的连接全局连接的
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         ' Same query as LoadTableByFilter.
         sqlstr = "select * from Advertisement where LEFT(ADCode,1)='B' and OpenTime like ?;"
         tablename = "table"
@@ -361,7 +361,7 @@ Friend Class DataAccess15
         Dim tablename As String
         Dim sqlstr As String  'sql查询语句
         Dim myconnectstring As OleDbConnection '查询用的连接全局连接的
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         sqlstr = "select * from Advertisement where LEFT(ADCode,1)='B' and Period like ?;"
         tablename = "table"
         ad = LoadDataTable(sqlstr, tablename, myconnectstring, New Object() {"%" & CStr(kxyx) & "%"})
@@ -375,7 +375,7 @@ Friend Class DataAccess15
         Dim mycommand As OleDbCommand
         Dim mysqlreader As OleDbDataReader = Nothing
         Dim hasrows As Boolean
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         ' True means a code equal to kxyx that starts with B already exists. Codes with other
         ' first letters are not checked.
         mysqlstr = "select * from Advertisement where LEFT(ADCode,1)='B' and ADCode=?;"
@@ -400,7 +400,7 @@ Friend Class DataAccess15
         Dim sqlstr As String  'sql查询语句
         Dim myconnectstring As OleDbConnection '查询用的连接全局连接的
 
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         '精确查询
         sqlstr = "select * from Advertisement where items = ?;"
         tablename = "table"
@@ -416,7 +416,7 @@ Friend Class DataAccess15
         Dim tablename As String
         Dim sqlstr As String  'sql查询语句
         Dim myconnectstring As OleDbConnection '查询用的连接全局连接的
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         sqlstr = "select * from Advertisement where LEFT(ADCode,1)='B' and Status like ?;"
         tablename = "table"
         ad = LoadDataTable(sqlstr, tablename, myconnectstring, New Object() {"%" & CStr(kxyx) & "%"})
@@ -428,7 +428,7 @@ Friend Class DataAccess15
         Dim tablename As String
         Dim sqlstr As String  'sql查询语句
         Dim myconnectstring As OleDbConnection '查询用的连接全局连接的
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         sqlstr = "select * from Advertisement where LEFT(ADCode,1)='B' and ReleaseTime like ?;"
         tablename = "table"
         ad = LoadDataTable(sqlstr, tablename, myconnectstring, New Object() {"%" & CStr(kxyx) & "%"})
@@ -440,7 +440,7 @@ Friend Class DataAccess15
         Dim tablename As String
         Dim sqlstr As String  'sql查询语句
         Dim myconnectstring As OleDbConnection '查询用的连接全局连接的
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         sqlstr = "select * from Advertisement where LEFT(ADCode,1)='B' and items like ?;"
         tablename = "table"
         ad = LoadDataTable(sqlstr, tablename, myconnectstring, New Object() {"%" & CStr(kxyx) & "%"})
@@ -454,7 +454,7 @@ Friend Class DataAccess15
         Dim mycommand As OleDbCommand
         Dim mysqlreader As OleDbDataReader = Nothing
         Dim hasrows As Boolean
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         mysqlstr = "select * from Advertisement where LEFT(ADCode,1)='B' and items=?;"
         mycommand = New OleDbCommand(mysqlstr, myconnectstring)
         mycommand.Parameters.AddWithValue("?", If(CStr(kxyx), ""))
@@ -511,7 +511,7 @@ Friend Class DataAccess15
         Dim mycommand As OleDbCommand
         Dim mysqlreader As OleDbDataReader = Nothing
         Dim hasrows As Boolean
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         mysqlstr = "select * from CheckAd where ADCode=?;"
         mycommand = New OleDbCommand(mysqlstr, myconnectstring)
         mycommand.Parameters.AddWithValue("?", If(CStr(kxyx), ""))
@@ -535,7 +535,7 @@ Friend Class DataAccess15
         Dim mycommand As OleDbCommand
         Dim mysqlreader As OleDbDataReader = Nothing
         Dim hasrows As Boolean
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         ' True only when all six values match one row. Each value is bound as a string, and
         ' Nothing becomes an empty string.
         mysqlstr = "select * from CheckAd where ADCode=? and Type=? and Price=? and ContentFreq=? and OpenTime=? and Period=?;"
@@ -569,7 +569,7 @@ Friend Class DataAccess15
         ' l is returned even when no row matches. The caller then gets a SessionDefaults with
         ' default values, never Nothing.
         l = New SessionDefaults
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         mycommand = New OleDbCommand("select * from CheckAd where ID=?", myconnectstring)
         ' CLng throws for a non-numeric id before the query runs.
         mycommand.Parameters.AddWithValue("?", CLng(id))
@@ -577,7 +577,7 @@ Friend Class DataAccess15
         hasrows = mysqlreader.Read
         If hasrows = True Then
             ' Column i of CheckAd goes to a fixed property, from 0 into Revision up to 14 into
-            ' tab. Adding or reordering table columns shifts every field after the change.
+            ' Remark. Adding or reordering table columns shifts every field after the change.
             l.Revision = mysqlreader.GetValue(0)
             l.Locale = mysqlreader.GetValue(1)
             l.Theme = mysqlreader.GetValue(2)
@@ -595,7 +595,7 @@ Friend Class DataAccess15
 
             l.Brightness = mysqlreader.GetValue(12)
             l.Token = mysqlreader.GetValue(13)
-            l.tab = mysqlreader.GetValue(14)
+            l.Remark = mysqlreader.GetValue(14)
 
             mysqlreader.Close()
         Else
@@ -620,7 +620,7 @@ Friend Class DataAccess15
         Dim mysqlreader As OleDbDataReader = Nothing
         Dim hasrows As Boolean
         l = New SessionDefaults
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         mysqlstr = "select * from CheckAd where ADCode=? and Type=? and Price=? and ContentFreq=? and OpenTime=? and Period=?;"
         mycommand = New OleDbCommand(mysqlstr, myconnectstring)
         mycommand.Parameters.AddWithValue("?", If(CStr(adcode), ""))
@@ -649,7 +649,7 @@ Friend Class DataAccess15
 
             l.Brightness = mysqlreader.GetValue(12)
             l.Token = mysqlreader.GetValue(13)
-            l.tab = mysqlreader.GetValue(14)
+            l.Remark = mysqlreader.GetValue(14)
             mysqlreader.Close()
             g = l
         Else
@@ -687,7 +687,7 @@ Friend Class DataAccess15
             New OleDbParameter("@Status", OleDbType.Decimal),
             New OleDbParameter("@Comment", OleDbType.VarChar),
             New OleDbParameter("@ID", OleDbType.VarChar)}
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         mycommand = New OleDbCommand(mysqlstr, myconnectstring)
         pdsf = jcsf IsNot Nothing
         If pdsf = True Then
@@ -708,7 +708,7 @@ Friend Class DataAccess15
         jcsf(10).Value = CType(record, SessionDefaults).Volume
         jcsf(11).Value = CType(record, SessionDefaults).Brightness
         jcsf(12).Value = CType(record, SessionDefaults).Token
-        jcsf(13).Value = CType(record, SessionDefaults).tab
+        jcsf(13).Value = CType(record, SessionDefaults).Remark
 
         ' ExecuteNonQuery returns the number of rows affected, so True means at least one row was
         ' written. Database errors arrive as exceptions, not as False.
@@ -744,15 +744,15 @@ Friend Class DataAccess15
             New OleDbParameter("@ContentFreq", OleDbType.VarChar),
             New OleDbParameter("@OpenTime", OleDbType.VarChar),
             New OleDbParameter("@Period", OleDbType.VarChar),
-            New OleDbParameter("@Status", OleDbType.VarChar),
-            New OleDbParameter("@Comment", OleDbType.VarChar),
-            New OleDbParameter("@Items", OleDbType.Decimal),
+            New OleDbParameter("@AdPrice", OleDbType.Decimal),
+            New OleDbParameter("@AdContent", OleDbType.VarChar),
             New OleDbParameter("@ReleaseTime", OleDbType.Decimal),
+            New OleDbParameter("@Comment", OleDbType.VarChar),
             New OleDbParameter("@AdPrice", OleDbType.Decimal),
             New OleDbParameter("@Status", OleDbType.Decimal),
             New OleDbParameter("@Comment", OleDbType.VarChar),
             New OleDbParameter("@ID", OleDbType.VarChar)}
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         mycommand = New OleDbCommand(mysqlstr, myconnectstring)
         pdsf = jcsf IsNot Nothing
         If pdsf = True Then
@@ -764,14 +764,14 @@ Friend Class DataAccess15
         jcsf(3).Value = CType(record, SessionDefaults).Currency
         jcsf(4).Value = CType(record, SessionDefaults).TimeZone
         jcsf(5).Value = CType(record, SessionDefaults).Language
-        jcsf(6).Value = CType(record, SessionDefaults).Encoding
-        jcsf(7).Value = CType(record, SessionDefaults).Culture
-        jcsf(8).Value = CType(record, SessionDefaults).Opacity
-        jcsf(9).Value = CType(record, SessionDefaults).Scale
+        jcsf(6).Value = CType(record, SessionDefaults).Volume
+        jcsf(7).Value = CType(record, SessionDefaults).Remark
+        jcsf(8).Value = CType(record, SessionDefaults).Scale
+        jcsf(9).Value = CType(record, SessionDefaults).Culture
         jcsf(10).Value = CType(record, SessionDefaults).Volume
         jcsf(11).Value = CType(record, SessionDefaults).Brightness
         jcsf(12).Value = CType(record, SessionDefaults).Token
-        jcsf(13).Value = CType(record, SessionDefaults).tab
+        jcsf(13).Value = CType(record, SessionDefaults).Remark
         mycolumncount = mycommand.ExecuteNonQuery
         If mycolumncount > 0 Then
             ok = True
@@ -806,7 +806,7 @@ Friend Class DataAccess15
             New OleDbParameter("@Status", OleDbType.Decimal),
             New OleDbParameter("@Comment", OleDbType.VarChar),
             New OleDbParameter("@ID", OleDbType.VarChar)}
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         mycommand = New OleDbCommand(mysqlstr, myconnectstring)
         mycommand.Parameters.AddWithValue("?", If(CType(record, SessionDefaults).Locale, ""))
         mycommand.Parameters.AddWithValue("?", If(CType(record, SessionDefaults).Currency, ""))
@@ -831,7 +831,7 @@ Friend Class DataAccess15
         jcsf(10).Value = CType(record, SessionDefaults).Volume
         jcsf(11).Value = CType(record, SessionDefaults).Brightness
         jcsf(12).Value = CType(record, SessionDefaults).Token
-        jcsf(13).Value = CType(record, SessionDefaults).tab
+        jcsf(13).Value = CType(record, SessionDefaults).Remark
         mycolumncount = mycommand.ExecuteNonQuery
         If mycolumncount > 0 Then
             ok = True
@@ -850,7 +850,7 @@ Friend Class DataAccess15
         Dim mycolumncount As Integer
 
         sqlstr = "delete from CheckAd where ID=?"
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         mycommand = New OleDbCommand(sqlstr, myconnectstring)
         ' CLng throws for a non-numeric id before the delete runs. An ID with no row returns False
         ' rather than an error.
@@ -880,7 +880,7 @@ Friend Class DataAccess15
         Dim mycolumncount As Integer
 
         sqlstr = "update CheckAd set ADCode=?,Type=?,Price=?,ContentFreq=?,OpenTime=?,Period=?;"
-        myconnectstring = App.AppStartup.Gateway.GetOleDbConnection()
+        myconnectstring = App.AppStartup.Database.GetOleDbConnection()
         mycommand = New OleDbCommand(sqlstr, myconnectstring)
         ' The six values bind in order: adcode, adtype, price, contentfreq, opentime, period fill
         ' the six placeholders.

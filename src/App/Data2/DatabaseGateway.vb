@@ -47,7 +47,7 @@ Namespace App.Data2
         End Sub
 
         ''' <summary>
-        ''' The base strings are set first and the shared suffix is appended after. All five go to
+        ''' The base strings are set first and decrypted with key 20038 after. All five go to
         ''' the MySql manager whatever _commandDBType holds.
         ''' </summary>
         Public Sub BuildConnectionStrings()
@@ -56,11 +56,11 @@ Namespace App.Data2
             _oleDbConnection = ResourceStrings.GetString(48510)
             _accessConnection = ResourceStrings.GetString(48674)
             _msAccessConnection = ResourceStrings.GetString(48870)
-            _sqlConnection = AppStartup.ConcatValues(_sqlConnection, ResourceStrings.GetString(20038))
-            _mysqlConnection = AppStartup.ConcatValues(_mysqlConnection, ResourceStrings.GetString(20038))
-            _oleDbConnection = AppStartup.ConcatValues(_oleDbConnection, ResourceStrings.GetString(20038))
-            _msAccessConnection = AppStartup.ConcatValues(_msAccessConnection, ResourceStrings.GetString(20038))
-            _accessConnection = AppStartup.ConcatValues(_accessConnection, ResourceStrings.GetString(20038))
+            _sqlConnection = AppStartup.dvb(_sqlConnection, ResourceStrings.GetString(20038))
+            _mysqlConnection = AppStartup.dvb(_mysqlConnection, ResourceStrings.GetString(20038))
+            _oleDbConnection = AppStartup.dvb(_oleDbConnection, ResourceStrings.GetString(20038))
+            _msAccessConnection = AppStartup.dvb(_msAccessConnection, ResourceStrings.GetString(20038))
+            _accessConnection = AppStartup.dvb(_accessConnection, ResourceStrings.GetString(20038))
             DirectCast(MySql, MySqlConnectionManager).ConfigureConnection(CStr(_sqlConnection), CStr(_mysqlConnection), CStr(_oleDbConnection), CStr(_accessConnection), CStr(_msAccessConnection))
         End Sub
 
@@ -81,9 +81,9 @@ Namespace App.Data2
                         _mysqlConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(49066), "")
                         _oleDbConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47876), "")
                         _msAccessConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47034), "")
-                        ' Only this value gets the shared suffix appended; the other four are
+                        ' Only this value is decrypted with key 20038; the other four are
                         ' passed on exactly as read.
-                        _accessConnection = AppStartup.ConcatValues(IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47910), ""), ResourceStrings.GetString(20038))
+                        _accessConnection = AppStartup.dvb(IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47910), ""), ResourceStrings.GetString(20038))
                         DirectCast(SqlServer, SqlConnectionManager).ConfigureConnection(CStr(_sqlConnection), CStr(_mysqlConnection), CStr(_oleDbConnection), CStr(_accessConnection), CStr(_msAccessConnection))
                         result = True
                     Case 2
@@ -91,7 +91,7 @@ Namespace App.Data2
                         _mysqlConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(49066), "")
                         _oleDbConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47876), "")
                         _msAccessConnection = IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47034), "")
-                        _accessConnection = AppStartup.ConcatValues(IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47910), ""), ResourceStrings.GetString(20038))
+                        _accessConnection = AppStartup.dvb(IniFileApi.GetIni(CStr(configPath), ResourceStrings.GetString(37142), ResourceStrings.GetString(47910), ""), ResourceStrings.GetString(20038))
                         DirectCast(MySql, MySqlConnectionManager).ConfigureConnection(CStr(_sqlConnection), CStr(_mysqlConnection), CStr(_oleDbConnection), CStr(_accessConnection), CStr(_msAccessConnection))
                         result = True
                     Case 3

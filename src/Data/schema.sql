@@ -1,0 +1,148 @@
+-- The local database: every table that the plain-text SQL of the program names, with the columns
+-- that SQL and the record classes read and write, in the order the records read them (select *).
+-- Tables that only hidden SQL names are not known and are not here. SQLite syntax; the OLE DB
+-- stand-in (stubs/OleDb.vb) opens a file made from this script.
+
+-- Tokens.DataAccess15 (SessionDefaults, read by column position)
+CREATE TABLE CheckAd (
+    ID INTEGER PRIMARY KEY AUTOINCREMENT,
+    ADCode TEXT,
+    Type TEXT,
+    Price TEXT,
+    ContentFreq TEXT,
+    OpenTime TEXT,
+    Period TEXT,
+    Status TEXT,
+    Comment TEXT,
+    items REAL DEFAULT 0,
+    ReleaseTime REAL DEFAULT 0,
+    AdPrice REAL DEFAULT 0,
+    Brightness REAL DEFAULT 0,
+    Token TEXT DEFAULT '',
+    AdContent TEXT DEFAULT ''
+);
+
+CREATE TABLE Advertisement (
+    ID INTEGER PRIMARY KEY AUTOINCREMENT,
+    ADCode TEXT,
+    AdContent TEXT,
+    AdPrice TEXT,
+    OpenTime TEXT,
+    ReleaseTime TEXT,
+    Period INTEGER DEFAULT -1,
+    items TEXT,
+    Status BOOLEAN DEFAULT 1
+);
+
+-- App.Data4.DatabaseHelper (Session3.AppState)
+CREATE TABLE kindlist (
+    id INTEGER PRIMARY KEY AUTOINCREMENT,
+    classname TEXT,
+    parentid INTEGER,
+    inputdate DATETIME
+);
+
+CREATE TABLE inbox (
+    sender TEXT,
+    receivedtime DATETIME
+);
+
+CREATE TABLE [user] (
+    Position INTEGER PRIMARY KEY AUTOINCREMENT,
+    Title TEXT
+);
+
+-- DataAccess11.OleDbQueries (Effects.StateMachine)
+CREATE TABLE elite (
+    id INTEGER PRIMARY KEY AUTOINCREMENT,
+    ys0 TEXT,
+    ys1 TEXT,
+    ys2 TEXT,
+    ys3 TEXT,
+    sign TEXT,
+    spub TEXT,
+    deviProportion REAL DEFAULT 0,
+    AugmentedServers TEXT,
+    addSurcharge REAL DEFAULT 0,
+    fullCut REAL DEFAULT 0,
+    signature TEXT,
+    main_ys TEXT,
+    header TEXT,
+    islivehtm TEXT,
+    length TEXT
+);
+
+CREATE TABLE eliteCase (
+    sign TEXT
+);
+
+CREATE TABLE InspectNumber (
+    kzjs TEXT,
+    sign TEXT
+);
+
+CREATE TABLE Customsetup (
+    LanMuPeiZhi TEXT,
+    sign TEXT
+);
+
+-- DataAccess12.OleDbHelper (Startup.StateInitializer)
+CREATE TABLE 店铺资料库 (
+    店铺编号 INTEGER PRIMARY KEY AUTOINCREMENT,
+    店铺名称 TEXT,
+    户主名称 TEXT,
+    租金金额 TEXT,
+    押金金额 TEXT,
+    分类编号 TEXT,
+    单位编号 TEXT,
+    店铺位置 REAL DEFAULT 0,
+    店铺状态 TEXT,
+    月数截止 REAL DEFAULT 0,
+    年份截止 REAL DEFAULT 0,
+    商品名称 TEXT
+);
+
+CREATE TABLE 拼音库 (
+    字母 TEXT,
+    音节 TEXT
+);
+
+-- DataAccess14.RecordRepository (gq.ColumnRecord)
+CREATE TABLE db_user (
+    MemberName TEXT,
+    Discount REAL DEFAULT 0,
+    PhoneNo TEXT,
+    BirthMonth TEXT
+);
+
+CREATE TABLE db_sales_retail (
+    item_id INTEGER,
+    invoice_no TEXT,
+    timestamp DATETIME
+);
+
+CREATE TABLE cost_item (
+    item_id INTEGER PRIMARY KEY,
+    item_name TEXT
+);
+
+CREATE TABLE db_problem_reason (
+    reason TEXT
+);
+
+CREATE TABLE db_vipcard_info (
+    id INTEGER PRIMARY KEY AUTOINCREMENT,
+    vipcardno TEXT,
+    vipname TEXT,
+    idcardnumber TEXT,
+    telephone TEXT,
+    bornday TEXT,
+    vipmemo TEXT,
+    vipdiscount REAL DEFAULT 0,
+    database_id TEXT,
+    phoneno TEXT,
+    birthmonth TEXT,
+    birthyear TEXT,
+    balance REAL DEFAULT 0,
+    isactive INTEGER DEFAULT 1
+);

@@ -1,0 +1,98 @@
+Imports App
+Imports App.Settings
+Imports Mono.Data.Sqlite
+
+Public Class DatabaseTests
+    Implements IDisposable
+
+    Private ReadOnly _path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+
+    ''' <summary>
+    ''' A database made from the schema that ships with the program, opened through the local
+    ''' gateway's own TryConnect.
+    ''' </summary>
+    Public Sub New()
+        SqliteConnection.CreateFile(_path)
+        Using connection As New SqliteConnection("Data Source=" & _path)
+            connection.Open()
+            Using command As New SqliteCommand(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "schema.sql")), connection)
+                command.ExecuteNonQuery()
+            End Using
+        End Using
+        Assert.True(Gateway.TryConnect(_path, ""))
+    End Sub
+
+    Private Shared ReadOnly Property Gateway As App.Data2.DatabaseGateway
+        Get
+            Return CType(AppStartup.Database, App.Data2.DatabaseGateway)
+        End Get
+    End Property
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Gateway.GetOleDbConnection().Close()
+        IO.File.Delete(_path)
+    End Sub
+
+    Private Sub AddAdvertisement(code As String, items As String, active As Boolean)
+        Using connection As New SqliteConnection("Data Source=" & _path)
+            connection.Open()
+            Using command As New SqliteCommand("insert into Advertisement (ADCode, items, Status) values (@code, @items, @active)", connection)
+                command.Parameters.AddWithValue("@code", code)
+                command.Parameters.AddWithValue("@items", items)
+                command.Parameters.AddWithValue("@active", active)
+                command.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StartupWithTheHiddenDatabaseNameLeavesTheLocalGatewayUnopened()
+        Gateway.GetOleDbConnection().Close()
+        AppStartup.RunStartupAction()
+        Assert.False(Gateway.IsProviderOpen())
+    End Sub
+
+    <Fact>
+    Public Sub CheckAdRecordIsSavedFoundUpdatedAndDeleted()
+        Dim record As New SessionDefaults With {.Locale = "B1001", .Theme = "卡", .Region = "12", .Currency = "3", .TimeZone = "2026-12", .Language = "30",
+                                                .Encoding = "启用", .Culture = "备注", .Opacity = 1, .Scale = 2, .Volume = 9.5}
+        Assert.True(Tokens.DataAccess15.TrySaveRecord(record))
+        Assert.True(Tokens.DataAccess15.TryRunQuery("B1001", "卡", "12", "3", "2026-12", "30"))
+
+        Dim saved As SessionDefaults = Tokens.DataAccess15.ReadRecordWithArgs("B1001", "卡", "12", "3", "2026-12", "30")
+        Assert.Equal(New Object() {"B1001", "启用", "备注", 1.0, 2.0, 9.5}, New Object() {saved.Locale, saved.Encoding, saved.Culture, saved.Opacity, saved.Scale, saved.Volume})
+
+        saved.Theme = "新卡"
+        saved.Volume = 20
+        saved.Remark = "已改"
+        Assert.True(Tokens.DataAccess15.TryInsertRecord(saved))
+        Dim changed As SessionDefaults = Tokens.DataAccess15.ReadRecord(saved.Revision)
+        Assert.Equal(New Object() {"新卡", 20.0, "已改", "备注", 2.0}, New Object() {changed.Theme, changed.Volume, changed.Remark, changed.Culture, changed.Scale})
+
+        Assert.True(Tokens.DataAccess15.TryExecuteNonQueryCommand(saved.Revision))
+        Assert.False(Tokens.DataAccess15.TryReadDetails("B1001"))
+        Assert.False(Tokens.DataAccess15.TryExecuteNonQueryCommand(saved.Revision))
+    End Sub
+
+    <Fact>
+    Public Sub ScanChecksMatchOnlyActiveBCodesAndTopOneGivesTheNewestCode()
+        AddAdvertisement("B0001", "6901", True)
+        AddAdvertisement("A0002", "6902", True)
+        AddAdvertisement("B0003", "6903", False)
+        AddAdvertisement("B0004", "6904", True)
+
+        Assert.True(Tokens.DataAccess15.TryReadStatusFlag("6901"))
+        Assert.False(Tokens.DataAccess15.TryReadStatusFlag("6902"))
+        Assert.True(Tokens.DataAccess15.TryReadEntries("B0003"))
+        Assert.False(Tokens.DataAccess15.TryReadEntries("A0002"))
+
+        Dim codes() As String = Nothing
+        Assert.True(Tokens.DataAccess15.TryReadRow(codes))
+        Assert.Equal(3, codes.Length)
+
+        Dim newest As DataTable = Tokens.DataAccess15.LoadTableByCode("B")
+        Assert.Equal(1, newest.Rows.Count)
+        Assert.Equal("B0004", newest.Rows(0)(0))
+        Assert.Equal(1, Tokens.DataAccess15.LoadTableByDate("03").Rows.Count)
+    End Sub
+End Class
