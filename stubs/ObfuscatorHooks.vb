@@ -31,4 +31,14 @@ Public Module ObfuscatorHooks
     End Sub
     Public Sub adbu(instance As Object)
     End Sub
+    Public Sub PrepareControl(instance As Object)
+    End Sub
+    Public Sub ApplyDefaults(instance As Object)
+    End Sub
+    Public Sub onq(instance As Object)
+    End Sub
+    Public Sub cyx(instance As Object)
+    End Sub
+    Public Sub lyk(instance As Object)
+    End Sub
 End Module

@@ -114,8 +114,12 @@ Friend Class ProgressView
 
     Sub New()
         InitializeComponent()
-        ' The indicator stays stopped until Active is set to True.
+        ' The indicator stays stopped until the box is shown.
         ProgressIndicator1.Stop()
+    End Sub
+
+    Private Sub ProgressView_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then ProgressIndicator1.Start() Else ProgressIndicator1.Stop()
     End Sub
 
     Private Sub ProgressView_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint

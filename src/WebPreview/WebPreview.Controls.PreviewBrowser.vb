@@ -140,7 +140,7 @@ Friend Class PreviewBrowser
                 ' 404 as a missing file.
                 If Not IsUnderFolder(LastURL, filePath) OrElse Not File.Exists(filePath) Then
                     response.StatusCode = 404
-                    response.StatusDescription = response.StatusCode + "404"
+                    response.StatusDescription = "Not Found"
                     response.ContentType = "text/html"
                     response.ContentEncoding = Encoding.UTF8
 
@@ -165,7 +165,7 @@ Friend Class PreviewBrowser
                     Call Debug.WriteLine($"Unable to read from: '{filePath}', exception error is: {ex.ToString}")
 
                     response.StatusCode = 500
-                    response.StatusDescription = response.StatusCode + "500"
+                    response.StatusDescription = "Internal Server Error"
                     response.ContentType = "text/html"
                     response.ContentEncoding = Encoding.UTF8
 

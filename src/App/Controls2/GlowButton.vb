@@ -94,6 +94,10 @@ Partial Class GlowButton
         Return path
     End Function
 
+    Private Sub GlowButton_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.TextChanged
+        Me.CaptionText = Me.Text
+    End Sub
+
     Public Sub SetStatusText(ByVal text As String)
         Me._statusText = text
         Me.Refresh()
