@@ -26,7 +26,7 @@ Friend Class GridCell
 
     Protected PreferredHeight As Integer = 34
 
-    Public Overridable Property Text() As String
+    Public Overrides Property Text() As String
         Get
             Dim text_old As Boolean = OwningColumn Is Nothing
 
@@ -54,7 +54,7 @@ Friend Class GridCell
         End Set
     End Property
 
-    Public Overridable Property Flagged As Boolean
+    Public Overrides Property Flagged As Boolean
         Get
             Return IsFlagged
         End Get
