@@ -9,7 +9,7 @@ Partial Class TimestampTracker
     Public MaximumValue As Double
     Public AverageValue As Double
     Public SumValue As Double
-    Public 用电情况 = ""
+    Public acxe = ""
 
     Sub New()
         InitializeInstance(Me)

@@ -1,31 +1,31 @@
 Namespace Timing2
     Partial Friend Class TimeStamps
         Public Offset As Long
-        Public CreatedOn As Date
-        Public Title, Note, Remark As Object
-        Public Weight, Scale, Discount, Rate As Double
+        Public EntryDate As Date
+        Public Title, Note, Detail As Object
+        Public Weight, Scale, Amount, Rate As Double
         Public Tag As Object
-        Public UpdatedOn As Date
-        Public Extra As Object
+        Public ModifiedOn As Date
+        Public Remark As Object
 
         Public Sub New()
             Reset()
             adbu(Me)
             Offset = 0
-            ' Now is formatted with a resource pattern and parsed back, so CreatedOn keeps only
+            ' Now is formatted with a resource pattern and parsed back, so EntryDate keeps only
             ' the parts that pattern writes out.
-            CreatedOn = ParseDate(FormatValue(ReadCurrentTime(), Resources2.ResourceStrings.ahak(3860)))
+            EntryDate = ParseDate(FormatValue(ReadCurrentTime(), Resources2.ResourceStrings.ahak(3860)))
             Title = ""
             Note = ""
-            Remark = ""
+            Detail = ""
             Weight = 0
             Scale = 0
-            Discount = 0
+            Amount = 0
             Rate = 0
             Tag = Resources2.ResourceStrings.ahak(53204)
-            ' The clock is read again here, so UpdatedOn can differ from CreatedOn.
-            UpdatedOn = ParseDate(FormatValue(ReadCurrentTime(), Resources2.ResourceStrings.ahak(3860)))
-            Extra = ""
+            ' The clock is read again here, so ModifiedOn can differ from EntryDate.
+            ModifiedOn = ParseDate(FormatValue(ReadCurrentTime(), Resources2.ResourceStrings.ahak(3860)))
+            Remark = ""
         End Sub
 
         Friend Shared Sub Reset()

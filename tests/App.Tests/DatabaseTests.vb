@@ -50,6 +50,8 @@ Public Class DatabaseTests
         Gateway.GetOleDbConnection().Close()
         AppStartup.RunStartupAction()
         Assert.False(Gateway.IsProviderOpen())
+        Assert.False(Gateway.TryConnect(_path & ".absent", ""))
+        Assert.False(IO.File.Exists(_path & ".absent"))
     End Sub
 
     <Fact>
@@ -94,5 +96,26 @@ Public Class DatabaseTests
         Assert.Equal(1, newest.Rows.Count)
         Assert.Equal("B0004", newest.Rows(0)(0))
         Assert.Equal(1, Tokens.DataAccess15.LoadTableByDate("03").Rows.Count)
+    End Sub
+    ''' <summary>
+    ''' The gateway's SQL is hidden, so its list query has no text: FillTable's own Catch shows
+    ''' the error in a message box (closed here) and hands back an empty table.
+    ''' </summary>
+    <Fact>
+    Public Sub StockListWhoseSqlIsHiddenEndsInItsOwnMessageAndAnEmptyTable()
+        Dim shown As New List(Of Form)
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        shown.Add(form)
+                                        form.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Dim table As DataTable = DataAccess6.AccessDataGateway.LoadTable()
+        closer.Stop()
+        Assert.Single(shown)
+        Assert.Equal(0, table.Rows.Count)
+        Assert.Equal(0, table.Columns.Count)
     End Sub
 End Class
