@@ -1277,7 +1277,7 @@ Friend Module AppStartup
         Public Text As String
         Public Tag As String
         Public Visible As Boolean
-        Public Label As Object
+        Public Label As Sizing.ResizableLabel
         Public StartPoint As Point
         Public EndPoint As Point
         Public Picture As Image
