@@ -69,18 +69,19 @@ Namespace System.Data.OleDb
     End Class
 
     Public NotInheritable Class OleDbParameter
-        Public ParameterName As String
-        Public OleDbType As OleDbType = OleDbType.VarChar
         Public Value As Object
+        Friend Inferred As Boolean
+        Private ReadOnly _type As OleDbType
 
+        ' Jet binds by position, so the name is not kept.
         Public Sub New(name As String, type As OleDbType)
-            ParameterName = name
-            OleDbType = type
+            _type = type
         End Sub
 
         Friend Function SqliteValue() As Object
             If Value Is Nothing OrElse IsDBNull(Value) Then Return DBNull.Value
-            Select Case OleDbType
+            If Inferred Then Return Value
+            Select Case _type
                 Case OleDbType.VarChar
                     Return CStr(Value)
                 Case OleDbType.Decimal, OleDbType.Double
@@ -102,12 +103,8 @@ Namespace System.Data.OleDb
         End Sub
 
         Public Function AddWithValue(name As String, value As Object) As OleDbParameter
-            Dim p As New OleDbParameter(name, OleDbType.VarChar)
-            p.Value = value
-            ' AddWithValue takes the value's own type, as OLE DB infers it.
-            If TypeOf value Is Double OrElse TypeOf value Is Decimal OrElse TypeOf value Is Single Then p.OleDbType = OleDbType.Double
-            If TypeOf value Is Long OrElse TypeOf value Is Integer Then p.OleDbType = OleDbType.BigInt
-            If TypeOf value Is Date OrElse TypeOf value Is Boolean Then p.OleDbType = OleDbType.DBTimeStamp
+            ' The value keeps its own type, as OLE DB infers the parameter type from it.
+            Dim p As New OleDbParameter(name, OleDbType.VarChar) With {.Value = value, .Inferred = True}
             Items.Add(p)
             Return p
         End Function
