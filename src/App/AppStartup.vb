@@ -120,12 +120,12 @@ Friend Module AppStartup
     ''' String, DirectCast throws and the members after that point keep their previous values.
     ''' </summary>
     Public Sub LoadSettings()
-        Settings.LogPath = DirectCast(ReadSettingValue(CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(3710)), hh.ResourceStrings.GetString(7566), hh.ResourceStrings.GetString(7580), ""), String)
-        Settings.ConfigPath = DirectCast(ReadSettingValue(CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(3710)), hh.ResourceStrings.GetString(7566), hh.ResourceStrings.GetString(7592), ""), String)
-        Settings.ServerAddress = DirectCast(ReadSettingValue(CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(3710)), hh.ResourceStrings.GetString(7566), hh.ResourceStrings.GetString(7614), ""), String)
-        Settings.DatabaseName = DirectCast(ReadSettingValue(CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(3710)), hh.ResourceStrings.GetString(7566), hh.ResourceStrings.GetString(7644), ""), String)
-        Settings.UserName = DirectCast(ReadSettingValue(CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(3710)), hh.ResourceStrings.GetString(7566), hh.ResourceStrings.GetString(7658), ""), String)
-        Settings.ApiKey = DirectCast(ReadSettingValue(CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(3710)), hh.ResourceStrings.GetString(7566), hh.ResourceStrings.GetString(7674), ""), String)
+        Settings.ReportField1 = DirectCast(ReadSettingValue(CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(3710)), hh.ResourceStrings.GetString(7566), hh.ResourceStrings.GetString(7580), ""), String)
+        Settings.ReportField2 = DirectCast(ReadSettingValue(CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(3710)), hh.ResourceStrings.GetString(7566), hh.ResourceStrings.GetString(7592), ""), String)
+        Settings.ReportField3 = DirectCast(ReadSettingValue(CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(3710)), hh.ResourceStrings.GetString(7566), hh.ResourceStrings.GetString(7614), ""), String)
+        Settings.ReportField4 = DirectCast(ReadSettingValue(CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(3710)), hh.ResourceStrings.GetString(7566), hh.ResourceStrings.GetString(7644), ""), String)
+        Settings.ReportField5 = DirectCast(ReadSettingValue(CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(3710)), hh.ResourceStrings.GetString(7566), hh.ResourceStrings.GetString(7658), ""), String)
+        Settings.PrinterName = DirectCast(ReadSettingValue(CombinePaths(GetStartupPath(), hh.ResourceStrings.GetString(3710)), hh.ResourceStrings.GetString(7566), hh.ResourceStrings.GetString(7674), ""), String)
     End Sub
 
     ''' <summary>
@@ -1261,7 +1261,7 @@ Friend Module AppStartup
     ''' reference to Items, so both copies share the same array.
     ''' </summary>
     Friend Structure WindowLayout
-        Public FormSize As Size
+        Public PageSize As Size
         Public Items() As ControlInfo
     End Structure
 
@@ -1271,15 +1271,15 @@ Friend Module AppStartup
     ''' </summary>
     Friend Structure ControlInfo
         Public Location As Point
-        Public ControlSize As Size
-        Public TextFont As Font
-        Public Name As String
+        Public Size As Size
+        Public Font As Font
+        Public Kind As String
+        Public Source As String
         Public Text As String
-        Public Tag As String
-        Public Visible As Boolean
+        Public Extra As Boolean
         Public Label As Sizing.ResizableLabel
-        Public StartPoint As Point
-        Public EndPoint As Point
+        Public LineStart As Point
+        Public LineEnd As Point
         Public Picture As Image
     End Structure
 
@@ -1287,12 +1287,12 @@ Friend Module AppStartup
     ''' The six values LoadSettings reads from the settings file, all String.
     ''' </summary>
     Friend Structure ServerSettings
-        Public LogPath As String
-        Public ConfigPath As String
-        Public ServerAddress As String
-        Public DatabaseName As String
-        Public UserName As String
-        Public ApiKey As String
+        Public ReportField1 As String
+        Public ReportField2 As String
+        Public ReportField3 As String
+        Public ReportField4 As String
+        Public ReportField5 As String
+        Public PrinterName As String
     End Structure
 End Module
 End Namespace
