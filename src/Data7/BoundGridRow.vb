@@ -48,7 +48,7 @@ Class BoundGridRow
     Public Overloads Overrides Function GetState(ByVal rowIndex_ As Integer) As DataGridViewElementStates
         ' Only unflagged rows with a bound item are checked, so header rows always keep their base
         ' state.
-        Dim isChecked As Boolean = Not Me.m_flagged AndAlso Me.m_boundItem IsNot Nothing AndAlso Me.BoundItem.__nb0c3d2965848f0e50b34bfdc()
+        Dim isChecked As Boolean = Not Me.m_flagged AndAlso Me.m_boundItem IsNot Nothing AndAlso Me.BoundItem.Flagged
 
         If isChecked Then
             ' The mask keeps only the Selected bit of the base state and clears every other state
@@ -96,7 +96,7 @@ Class BoundGridRow
             e.FillRectangle(lineBrush, rowBounds.Left + startX - gridView.HorizontalScrollingOffset + columnsWidth - 1, rowBounds.Top, 1, rowBounds.Height)
         End If
 
-        Dim isLocked As Boolean = Me.BoundItem.__nb0c3d2965848f0e50b34bfdc()
+        Dim isLocked As Boolean = Me.BoundItem.Flagged
 
         If isLocked Then
 

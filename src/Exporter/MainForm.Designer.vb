@@ -78,12 +78,12 @@ Partial Class MainForm
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.SetAccentColor(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton1.SetCaptionText("导出")
-        Me.CrystalButton1.SetGradientAlpha(192)
-        Me.CrystalButton1.SetMaxAlpha(255)
-        Me.CrystalButton1.SetBorderAlpha(255)
-        Me.CrystalButton1.SetBorderColor(System.Drawing.Color.Black)
+        Me.CrystalButton1.AccentColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.CaptionText = "导出"
+        Me.CrystalButton1.GradientAlpha = 192
+        Me.CrystalButton1.MaxAlpha = 255
+        Me.CrystalButton1.BorderAlpha = 255
+        Me.CrystalButton1.BorderColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font("微软雅黑", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(303, 97)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)

@@ -84,12 +84,12 @@ Partial Class SearchPanel
         '
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = Global.App.Imaging.ImageResources.BitmapResource1758
-        Me.PngButton1.NormalImage = Global.App.Imaging.ImageResources.BitmapResource1758
-        Me.PngButton1.ButtonText = "搜索商品名称"
+        Me.PngButton1.FocusedImage = Global.App.Imaging.ImageResources.BitmapResource1758
+        Me.PngButton1.Caption = "搜索商品名称"
         Me.PngButton1.HoverImage = Global.App.Imaging.ImageResources.BitmapResource1778
-        Me.PngButton1.ButtonOpacity = 255
-        Me.PngButton1.ButtonBackColor = System.Drawing.Color.White
-        Me.PngButton1.DisabledImage = Global.App.Imaging.ImageResources.BitmapResource1758
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.LabelColor = System.Drawing.Color.White
+        Me.PngButton1.NormalImage = Global.App.Imaging.ImageResources.BitmapResource1758
         Me.PngButton1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PngButton1.Location = New System.Drawing.Point(0, 0)
