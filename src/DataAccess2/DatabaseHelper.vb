@@ -70,11 +70,10 @@ Namespace DataAccess2
             If pa IsNot Nothing Then
                 com.Parameters.AddRange(pa)
             End If
-            pa(0).Value = CType(record, SmsRecord).XuHao
-            pa(1).Value = CType(record, SmsRecord).TianJiaRiQi
-            pa(2).Value = CType(record, SmsRecord).ShouJiHao
-            pa(3).Value = CType(record, SmsRecord).YanZhengMa
-            pa(4).Value = CType(record, SmsRecord).ShiBieMa
+            pa(0).Value = CType(record, SmsRecord).TianJiaRiQi
+            pa(1).Value = CType(record, SmsRecord).ShouJiHao
+            pa(2).Value = CType(record, SmsRecord).YanZhengMa
+            pa(3).Value = CType(record, SmsRecord).ShiBieMa
             If com.ExecuteNonQuery() > 0 Then
                 Return True
             End If
@@ -89,11 +88,10 @@ Namespace DataAccess2
             If pa IsNot Nothing Then
                 com.Parameters.AddRange(pa)
             End If
-            pa(0).Value = CType(record, SmsRecord).XuHao
-            pa(1).Value = CType(record, SmsRecord).TianJiaRiQi
-            pa(2).Value = CType(record, SmsRecord).ShouJiHao
-            pa(3).Value = CType(record, SmsRecord).YanZhengMa
-            pa(4).Value = CType(record, SmsRecord).ShiBieMa
+            pa(0).Value = CType(record, SmsRecord).TianJiaRiQi
+            pa(1).Value = CType(record, SmsRecord).ShouJiHao
+            pa(2).Value = CType(record, SmsRecord).YanZhengMa
+            pa(3).Value = CType(record, SmsRecord).ShiBieMa
             If com.ExecuteNonQuery() > 0 Then
                 Return True
             End If

@@ -532,25 +532,22 @@ Namespace MessageDialogs
 
         Private Shared Sub BtnClick(ByVal sender As Object, ByVal e As EventArgs) Handles CmdOk.Click, CmdYes.Click, CmdNo.Click, CmdCancel.Click, CmdAbort.Click, CmdRetry.Click, CmdIgnore.Click
             Dim Btn As Button = DirectCast(sender, Button)
-            ' The caption is the only link from the clicked button to its result. Each caption set
-            ' in SetLoadEntireButton must use the same resource index as its case here. A caption
-            ' that matches no case leaves resultValue as it was.
-            Dim ty As String = DirectCast(GetButtonText(Btn), String)
-
-            Select Case ty
-                Case Resources2.ResourceStrings.ahak(7398)
+            ' The clicked button itself gives its result, so buttons whose captions are the same
+            ' text still answer apart.
+            Select Case True
+                Case Btn Is CmdRetry
                     resultValue = DialogResult.Retry
-                Case Resources2.ResourceStrings.ahak(7414)
+                Case Btn Is CmdIgnore
                     resultValue = DialogResult.Ignore
-                Case Resources2.ResourceStrings.ahak(7432)
+                Case Btn Is CmdOk
                     resultValue = DialogResult.OK
-                Case Resources2.ResourceStrings.ahak(7382)
+                Case Btn Is CmdAbort
                     resultValue = DialogResult.Abort
-                Case Resources2.ResourceStrings.ahak(7442)
+                Case Btn Is CmdCancel
                     resultValue = DialogResult.Cancel
-                Case Resources2.ResourceStrings.ahak(7472)
+                Case Btn Is CmdNo
                     resultValue = DialogResult.No
-                Case Resources2.ResourceStrings.ahak(7460)
+                Case Btn Is CmdYes
                     resultValue = DialogResult.Yes
             End Select
 

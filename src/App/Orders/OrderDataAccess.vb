@@ -4,7 +4,7 @@ Imports Resources2
 Namespace App.Orders
     ''' <summary>
     ''' Shared order queries built from numbered resource strings. Methods without a connection
-    ''' argument take one from AppStartup.Database. Those with one use the caller's connection as
+    ''' argument take one from AppStartup.dty. Those with one use the caller's connection as
     ''' is.
     ''' </summary>
     Friend Class OrderDataAccess
@@ -17,7 +17,7 @@ Namespace App.Orders
             Dim Display_StrSQL As String
             Dim Display_表名 As String
             Dim Display_MySqlcon As MySql.Data.MySqlClient.MySqlConnection
-            Display_MySqlcon = AppStartup.Database.GetMySqlConnection()
+            Display_MySqlcon = AppStartup.dty.GetMySqlConnection()
 
             ' CType throws InvalidCastException unless both arguments are DateTimePicker controls.
             ' Both dates are formatted with resource string 3860 and spliced into the SQL text,
@@ -63,8 +63,8 @@ Namespace App.Orders
             Dim cmd As MySql.Data.MySqlClient.MySqlCommand
             Dim reader As MySql.Data.MySqlClient.MySqlDataReader
 
-            ' The connection comes from AppStartup.Database and must be open before ExecuteReader.
-            MySqlcon = AppStartup.Database.GetMySqlConnection()
+            ' The connection comes from AppStartup.dty and must be open before ExecuteReader.
+            MySqlcon = AppStartup.dty.GetMySqlConnection()
             StrSQL = ResourceStrings.GetString(20402) & EscapeSql(关键字) & ResourceStrings.GetString(7784)
             cmd = New MySql.Data.MySqlClient.MySqlCommand(StrSQL, MySqlcon)
             reader = cmd.ExecuteReader()
@@ -90,7 +90,7 @@ Namespace App.Orders
             Dim cmd As MySql.Data.MySqlClient.MySqlCommand
             Dim reader As MySql.Data.MySqlClient.MySqlDataReader
 
-            MySqlcon = AppStartup.Database.GetMySqlConnection()
+            MySqlcon = AppStartup.dty.GetMySqlConnection()
             StrSQL = ResourceStrings.GetString(20466) & EscapeSql(关键字) & ResourceStrings.GetString(7784)
             cmd = New MySql.Data.MySqlClient.MySqlCommand(StrSQL, MySqlcon)
             reader = cmd.ExecuteReader()
@@ -132,19 +132,18 @@ Namespace App.Orders
                 New MySql.Data.MySqlClient.MySqlParameter(ResourceStrings.GetString(14366), MySql.Data.MySqlClient.MySqlDbType.VarChar),
                 New MySql.Data.MySqlClient.MySqlParameter(ResourceStrings.GetString(20736), MySql.Data.MySqlClient.MySqlDbType.VarChar)}
 
-            MySqlcon = AppStartup.Database.GetMySqlConnection()
+            MySqlcon = AppStartup.dty.GetMySqlConnection()
             cmd = New MySql.Data.MySqlClient.MySqlCommand(StrSQL, MySqlcon)
 
             If myparam IsNot Nothing Then
                 cmd.Parameters.AddRange(myparam)
             End If
 
-            myparam(0).Value = CType(K, OrderInfo).XuHao
-            myparam(1).Value = CType(K, OrderInfo).TianJiaRiQi
-            myparam(2).Value = CType(K, OrderInfo).DingDanHao
-            myparam(3).Value = CType(K, OrderInfo).BiaoMing
-            myparam(4).Value = CType(K, OrderInfo).ZhangHao
-            myparam(5).Value = CType(K, OrderInfo).DingDanZhuangTai
+            myparam(0).Value = CType(K, OrderInfo).TianJiaRiQi
+            myparam(1).Value = CType(K, OrderInfo).DingDanHao
+            myparam(2).Value = CType(K, OrderInfo).BiaoMing
+            myparam(3).Value = CType(K, OrderInfo).ZhangHao
+            myparam(4).Value = CType(K, OrderInfo).DingDanZhuangTai
 
             ' ExecuteNonQuery returns the affected row count. False means no row was changed, not
             ' that an error occurred; errors throw.
@@ -169,19 +168,18 @@ Namespace App.Orders
                 New MySql.Data.MySqlClient.MySqlParameter(ResourceStrings.GetString(14366), MySql.Data.MySqlClient.MySqlDbType.VarChar),
                 New MySql.Data.MySqlClient.MySqlParameter(ResourceStrings.GetString(20736), MySql.Data.MySqlClient.MySqlDbType.VarChar)}
 
-            MySqlcon = AppStartup.Database.GetMySqlConnection()
+            MySqlcon = AppStartup.dty.GetMySqlConnection()
             cmd = New MySql.Data.MySqlClient.MySqlCommand(StrSQL, MySqlcon)
 
             If myparam IsNot Nothing Then
                 cmd.Parameters.AddRange(myparam)
             End If
 
-            myparam(0).Value = CType(K, OrderInfo).XuHao
-            myparam(1).Value = CType(K, OrderInfo).TianJiaRiQi
-            myparam(2).Value = CType(K, OrderInfo).DingDanHao
-            myparam(3).Value = CType(K, OrderInfo).BiaoMing
-            myparam(4).Value = CType(K, OrderInfo).ZhangHao
-            myparam(5).Value = CType(K, OrderInfo).DingDanZhuangTai
+            myparam(0).Value = CType(K, OrderInfo).TianJiaRiQi
+            myparam(1).Value = CType(K, OrderInfo).DingDanHao
+            myparam(2).Value = CType(K, OrderInfo).BiaoMing
+            myparam(3).Value = CType(K, OrderInfo).ZhangHao
+            myparam(4).Value = CType(K, OrderInfo).DingDanZhuangTai
 
             Return cmd.ExecuteNonQuery() > 0
 
@@ -195,7 +193,7 @@ Namespace App.Orders
             Dim cmd As MySql.Data.MySqlClient.MySqlCommand
 
             StrSQL = ResourceStrings.GetString(20902) & EscapeSql(关键字) & ResourceStrings.GetString(7784)
-            MySqlcon = AppStartup.Database.GetMySqlConnection()
+            MySqlcon = AppStartup.dty.GetMySqlConnection()
             cmd = New MySql.Data.MySqlClient.MySqlCommand(StrSQL, MySqlcon)
 
             ' Returns False when no row matched the escaped key.
