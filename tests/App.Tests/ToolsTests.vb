@@ -141,15 +141,6 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
-    Public Sub RestoreWhoseDataPathIsHiddenEndsInItsConnectionMessageBeforeAnyFileIsChosen()
-        Using form As New Exporting.MainForm()
-            form.Show()
-            Assert.Equal({"|"}, Answering(Sub() MouseClick(form.CrystalButton1), keep:=form))
-            Assert.True(form.CrystalButton1.Enabled)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub CompactionWritesTheRowsToTheNewFileAndRefusesATargetThatExists()
         Dim source As String = Path.Combine(_folder, "live.mdb")
         Dim target As String = Path.Combine(_folder, "tmp.MDB")
@@ -170,12 +161,21 @@ Public Class ToolsTests
         Assert.False(repair.CompactJetDatabase(source & ".absent", Path.Combine(_folder, "other.MDB"), ""))
     End Sub
 
+    ''' <summary>
+    ''' The restore's database path is a hidden string and the repair's paths are blank in the
+    ''' source: both name the program folder, which does not open, so neither reaches a file.
+    ''' </summary>
     <Fact>
-    Public Sub RepairWhosePathsAreBlankEndsInItsConnectionMessage()
-        Using form As New DatabaseRepairTool.RepairForm()
-            form.Show()
-            Assert.Equal({"|提示"}, Answering(Sub() MouseClick(form.CrystalButton1), keep:=form))
-            Assert.True(form.CrystalButton1.Enabled)
+    Public Sub RestoreAndRepairEndInTheirConnectionMessagesBeforeTouchingAFile()
+        Using restore As New Exporting.MainForm()
+            restore.Show()
+            Assert.Equal({"|"}, Answering(Sub() MouseClick(restore.CrystalButton1), keep:=restore))
+            Assert.True(restore.CrystalButton1.Enabled)
+        End Using
+        Using repair As New DatabaseRepairTool.RepairForm()
+            repair.Show()
+            Assert.Equal({"|提示"}, Answering(Sub() MouseClick(repair.CrystalButton1), keep:=repair))
+            Assert.True(repair.CrystalButton1.Enabled)
         End Using
     End Sub
 
