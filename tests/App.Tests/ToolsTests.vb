@@ -89,29 +89,6 @@ Public Class ToolsTests
         GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
     End Sub
 
-    ''' <summary>
-    ''' The copy-out connects with its own password, which the OLE DB stand-in cannot tell apart
-    ''' from the path while the connection string's key parts are hidden strings.
-    ''' </summary>
-    <Fact(Skip:="waits on the OLE DB stand-in telling the path from the password that follows it")>
-    Public Sub CopyOutWritesTheDatabaseToTheChosenFileAsACopyThatOpens()
-        Dim live As String = Path.Combine(Application.StartupPath, "Data.mdb")
-        Dim target As String = Path.Combine(_folder, "对账.xls")
-        MakeDatabase(live, "B1", "B2")
-        Try
-            Using form As New Exporter.MainForm()
-                form.Show()
-                Dim shown = Answering(Sub() MouseClick(form.CrystalButton1), target, form)
-                Assert.Equal({"file dialog", "导出成功|提示"}, shown)
-                Assert.True(form.CrystalButton1.Enabled)
-            End Using
-            Assert.Equal({"B1", "B2"}, Codes(target))
-        Finally
-            CType(AppStartup.Database, App.Data2.DatabaseGateway).GetOleDbConnection().Close()
-            File.Delete(live)
-        End Try
-    End Sub
-
     <Fact>
     Public Sub CopyOutWithoutADatabaseEndsInItsConnectionMessageAndWritesNothing()
         Dim target As String = Path.Combine(_folder, "对账.xls")
