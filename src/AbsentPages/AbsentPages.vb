@@ -44,18 +44,6 @@ Friend Class MainForm
 End Class
 End Namespace
 
-Namespace WC_PrintTemplate
-Friend Class 打印模板
-    Inherits Form
-End Class
-End Namespace
-
-Namespace ft
-Friend Class ProgressDialog
-    Inherits Form
-End Class
-End Namespace
-
 Namespace ci
 Friend Class ExportPanel
     Inherits Form

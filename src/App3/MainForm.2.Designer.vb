@@ -7,7 +7,7 @@ Partial Class BSForm
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents NaviBar1 As BS.NavigationBar.NaviBar
     Friend WithEvents splitter As LayoutHosts.Splitter3D
-    Friend WithEvents TabControl1 As i.CustomTabControl
+    Friend WithEvents TabControl1 As TabControls.CustomTabControl
     Friend WithEvents refreshTimer As System.Windows.Forms.Timer
     Friend WithEvents statusLabel1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents NaviBand1 As BS.NavigationBar.NaviBand

@@ -173,12 +173,12 @@ Namespace App3
         End Sub
 
         Private Sub ShowProgressDialog(ByVal e As Object, ByVal o As System.EventArgs) Handles databaseMaintenanceMenuItem.Click
-            Dim hr As ft.ProgressDialog
+            Dim hr As DatabaseRepairTool.RepairForm
 
             ' The registry path is written before the dialog is built, on every call.
             App.AppStartup.WriteRegistryPath(Resources2.ResourceStrings.ahak(4000))
 
-            hr = New ft.ProgressDialog
+            hr = New DatabaseRepairTool.RepairForm
             hr.ShowDialog()
         End Sub
 
@@ -208,7 +208,7 @@ Namespace App3
         ''' </summary>
         Private Sub OnPageSettingsClicked(ByVal e As Object, ByVal o As System.EventArgs) Handles productInfoSettingsMenuItem.Click
             If Not Me.IsCartOpen Then
-                Me.CartItems = New RecordBrowser.MainForm
+                Me.CartItems = NewPage("RecordBrowser.MainForm")
                 Me.CartTotals = tabControl1.TabPages.Add(Me.CartItems)
                 Me.IsCartOpen = True
             Else
@@ -223,11 +223,11 @@ Namespace App3
         ''' </summary>
         Private Sub OnTemplateChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles printTemplateMenuItem.Click
             If Me.PendingOrders Is Nothing Then
-                Me.PendingOrders = New WC_PrintTemplate.打印模板
+                Me.PendingOrders = New MainUi.MainForm
                 Me.OrderHistory = tabControl1.TabPages.Add(Me.PendingOrders)
                 Me.HasPendingOrders = True
             ElseIf Me.PendingOrders.IsDisposed Then
-                Me.PendingOrders = New WC_PrintTemplate.打印模板
+                Me.PendingOrders = New MainUi.MainForm
                 Me.OrderHistory = tabControl1.TabPages.Add(Me.PendingOrders)
                 Me.HasPendingOrders = True
             Else
@@ -242,7 +242,7 @@ Namespace App3
 
         Private Sub OnGridModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles newPurchaseOrderMenuItem.Click
             If Not Me.GridDirty Then
-                Me.GridModelInstance = New ge.MainForm
+                Me.GridModelInstance = NewPage("ge.MainForm")
                 Me.GridModelRef = tabControl1.TabPages.Add(Me.GridModelInstance)
                 Me.GridDirty = True
             Else
@@ -252,7 +252,7 @@ Namespace App3
 
         Private Sub OnHeaderModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles confirmPurchaseMenuItem.Click
             If Not Me.HasCustomerList Then
-                Me.HeaderModelInstance = New App.Export.PurchaseOrderForm
+                Me.HeaderModelInstance = NewPage("App.Export.PurchaseOrderForm")
                 Me.CustomerList = tabControl1.TabPages.Add(Me.HeaderModelInstance)
                 AddHandler CType(Me.HeaderModelInstance, Form).FormClosed, Sub() Me.HasCustomerList = False
                 Me.HasCustomerList = True
@@ -263,7 +263,7 @@ Namespace App3
 
         Private Sub OnFontModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles newReturnOrderMenuItem.Click
             If Not Me.AuditSent Then
-                Me.AuditRequest = New Reporting3.MainForm
+                Me.AuditRequest = NewPage("Reporting3.MainForm")
                 Me.AuditResponse = tabControl1.TabPages.Add(Me.AuditRequest)
                 Me.AuditSent = True
             Else
@@ -273,7 +273,7 @@ Namespace App3
 
         Private Sub OnColorModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles confirmReturnMenuItem.Click
             If Not Me.ColorDirty Then
-                Me.ColorModelInstance = New App2.DataImportForm
+                Me.ColorModelInstance = NewPage("App2.DataImportForm")
                 Me.ColorModelRef = tabControl1.TabPages.Add(Me.ColorModelInstance)
                 AddHandler CType(Me.ColorModelInstance, Form).FormClosed, Sub() Me.ColorDirty = False
                 Me.ColorDirty = True
@@ -306,9 +306,9 @@ Namespace App3
 
         Private Sub OnMarginModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles retailMenuItem.Click
             ' Only the binding is kept in a field. The form itself lives in this local variable.
-            Dim barCodeForm As App.Import.BarCodePrintForm
+            Dim barCodeForm As Form
             If Not Me.HasPrintTemplates Then
-                barCodeForm = New App.Import.BarCodePrintForm
+                barCodeForm = NewPage("App.Import.BarCodePrintForm")
                 Me.MarginModelRef = tabControl1.TabPages.Add(barCodeForm)
                 Me.HasPrintTemplates = True
             Else
@@ -317,9 +317,9 @@ Namespace App3
         End Sub
 
         Private Sub OnAlignModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles retailRecordsMenuItem.Click
-            Dim barCodeForm As BarCodePrint.BarCodePrintForm
+            Dim barCodeForm As Form
             If Not Me.AlignDirty Then
-                barCodeForm = New BarCodePrint.BarCodePrintForm
+                barCodeForm = NewPage("BarCodePrint.BarCodePrintForm")
                 Me.AlignModelRef = tabControl1.TabPages.Add(barCodeForm)
                 Me.AlignDirty = True
             Else
@@ -328,9 +328,9 @@ Namespace App3
         End Sub
 
         Private Sub OnSpacingModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles newWholesaleOrderMenuItem.Click
-            Dim entryForm As DataEntry.MainForm
+            Dim entryForm As Form
             If Not Me.HasReportHistory Then
-                entryForm = New DataEntry.MainForm
+                entryForm = NewPage("DataEntry.MainForm")
                 Me.InvoiceRequest = tabControl1.TabPages.Add(entryForm)
                 Me.HasReportHistory = True
             Else

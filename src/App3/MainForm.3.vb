@@ -21,7 +21,7 @@ Partial Friend Class BSForm
     Private Sub OnSaveClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles confirmWholesaleMenuItem.Click
 
         If Not HasSalesItems Then
-            Dim form As New App.Forms7.PurchaseOrderForm
+            Dim form As Form = NewPage("App.Forms7.PurchaseOrderForm")
             PaymentRequest = tabControl1.TabPages.Add(form)
             AddHandler form.FormClosed, Sub() HasSalesItems = False
             ' The flag is set only after InvokeBjzWithForm returns. If that call throws, the flag
@@ -38,7 +38,7 @@ Partial Friend Class BSForm
     Private Sub OnLoadClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles wholesaleOrderQueryMenuItem.Click
 
         If Not HasSalesHistory Then
-            Dim form As New DataBrowser4.DataBrowserForm
+            Dim form As Form = NewPage("DataBrowser4.DataBrowserForm")
             SalesHistory = tabControl1.TabPages.Add(form)
             HasSalesHistory = True
         Else
@@ -49,7 +49,7 @@ Partial Friend Class BSForm
     Private Sub OnRefreshClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles inventoryQueryMenuItem.Click
 
         If Not HasExpenseItems Then
-            Dim form As New App.Forms2.MainForm
+            Dim form As Form = NewPage("App.Forms2.MainForm")
             ExpenseItems = tabControl1.TabPages.Add(form)
             AddHandler form.FormClosed, Sub() HasExpenseItems = False
             HasExpenseItems = True
@@ -61,7 +61,7 @@ Partial Friend Class BSForm
     Private Sub OnCloseClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles productLossMenuItem.Click
 
         If Not HasShopInfo Then
-            Dim form As New DataEntryApp.DataEntryForm
+            Dim form As Form = NewPage("DataEntryApp.DataEntryForm")
             ShopInfo = tabControl1.TabPages.Add(form)
             HasShopInfo = True
         Else
@@ -76,7 +76,7 @@ Partial Friend Class BSForm
     Private Sub OnPrintClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles productGainMenuItem.Click
 
         If Not HasMaintenance Then
-            Dim form As New Reporting.ReportForm
+            Dim form As Form = NewPage("Reporting.ReportForm")
             ImportRequest = tabControl1.TabPages.Add(form)
             HasMaintenance = True
         Else
@@ -87,7 +87,7 @@ Partial Friend Class BSForm
     Private Sub OnExportClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles lossQueryMenuItem.Click
 
         If Not ExportSent Then
-            Dim form As New DataBrowser.MainForm
+            Dim form As Form = NewPage("DataBrowser.MainForm")
             BackupItems = tabControl1.TabPages.Add(form)
             ExportSent = True
         Else
@@ -160,7 +160,7 @@ Partial Friend Class BSForm
         If Not GridDirty Then
             ' The form object is kept in a field here, unlike the handlers that use a local. The
             ' same pair is used by OnRowChanged.
-            GridModelInstance = New ge.MainForm
+            GridModelInstance = NewPage("ge.MainForm")
             GridModelRef = tabControl1.TabPages.Add(GridModelInstance)
             GridDirty = True
         Else
@@ -175,7 +175,7 @@ Partial Friend Class BSForm
     Public Sub ReloadCustomers()
 
         If Not HasMaintenance Then
-            Dim form As New Reporting.ReportForm
+            Dim form As Form = NewPage("Reporting.ReportForm")
             ImportRequest = tabControl1.TabPages.Add(form)
             HasMaintenance = True
         Else
@@ -186,7 +186,7 @@ Partial Friend Class BSForm
     Public Sub PrepareOrder()
 
         If Not IsCartOpen Then
-            CartItems = New RecordBrowser.MainForm
+            CartItems = NewPage("RecordBrowser.MainForm")
             CartTotals = tabControl1.TabPages.Add(CartItems)
             IsCartOpen = True
         Else
@@ -199,7 +199,7 @@ Partial Friend Class BSForm
         If Not AuditSent Then
             ' The form is kept in AuditRequest while the returned value goes to AuditResponse.
             ' Only AuditResponse is passed to InvokeBkb.
-            AuditRequest = New Reporting3.MainForm
+            AuditRequest = NewPage("Reporting3.MainForm")
             AuditResponse = tabControl1.TabPages.Add(AuditRequest)
             AuditSent = True
         Else
@@ -212,7 +212,7 @@ Partial Friend Class BSForm
         ' Shares HasShopInfo and ShopInfo with OnCloseClicked, so both open or reuse one
         ' DataEntryForm.
         If Not HasShopInfo Then
-            Dim form As New DataEntryApp.DataEntryForm
+            Dim form As Form = NewPage("DataEntryApp.DataEntryForm")
             ShopInfo = tabControl1.TabPages.Add(form)
             HasShopInfo = True
         Else
@@ -223,7 +223,7 @@ Partial Friend Class BSForm
     Public Sub RefreshStock()
 
         If Not HasPrintTemplates Then
-            Dim form As New App.Import.BarCodePrintForm
+            Dim form As Form = NewPage("App.Import.BarCodePrintForm")
             MarginModelRef = tabControl1.TabPages.Add(form)
             HasPrintTemplates = True
         Else
@@ -234,7 +234,7 @@ Partial Friend Class BSForm
     Public Sub LoadInventory()
 
         If Not HasReportHistory Then
-            Dim form As New DataEntry.MainForm
+            Dim form As Form = NewPage("DataEntry.MainForm")
             InvoiceRequest = tabControl1.TabPages.Add(form)
             HasReportHistory = True
         Else
@@ -247,7 +247,7 @@ Partial Friend Class BSForm
         ' Shares HasExpenseItems and ExpenseItems with OnRefreshClicked, so both open or reuse one
         ' form.
         If Not HasExpenseItems Then
-            Dim form As New App.Forms2.MainForm
+            Dim form As Form = NewPage("App.Forms2.MainForm")
             ExpenseItems = tabControl1.TabPages.Add(form)
             AddHandler form.FormClosed, Sub() HasExpenseItems = False
             HasExpenseItems = True
@@ -289,7 +289,7 @@ Partial Friend Class BSForm
         ' Shares GridDirty and GridModelRef with InitializeRequests. Despite its name, GridDirty
         ' only records that this form was opened.
         If Not GridDirty Then
-            GridModelInstance = New ge.MainForm
+            GridModelInstance = NewPage("ge.MainForm")
             GridModelRef = tabControl1.TabPages.Add(GridModelInstance)
             GridDirty = True
         Else
@@ -302,7 +302,7 @@ Partial Friend Class BSForm
         ' Shares HasPrintTemplates and MarginModelRef with RefreshStock, so both open or reuse one
         ' BarCodePrintForm.
         If Not HasPrintTemplates Then
-            Dim form As New App.Import.BarCodePrintForm
+            Dim form As Form = NewPage("App.Import.BarCodePrintForm")
             MarginModelRef = tabControl1.TabPages.Add(form)
             HasPrintTemplates = True
         Else

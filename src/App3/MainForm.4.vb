@@ -7,7 +7,7 @@ Namespace App3
         Private Sub ProcessRequest(ByVal sender As Object, ByVal e As System.EventArgs) Handles imageButton3.Click
             Dim isFirstOpen As Boolean = Not Me.HasReportHistory
             If isFirstOpen Then
-                Dim entryForm As New DataEntry.MainForm()
+                Dim entryForm As Form = NewPage("DataEntry.MainForm")
                 Me.InvoiceRequest = tabControl1.TabPages.Add(entryForm)
                 ' Set only after the call returns, so if opening the page throws, the flag stays
                 ' False and the next request tries again.
@@ -22,7 +22,7 @@ Namespace App3
         Private Sub ProcessLookup(ByVal sender As Object, ByVal e As System.EventArgs) Handles imageButton4.Click
             Dim isFirstOpen As Boolean = Not Me.HasExpenseItems
             If isFirstOpen Then
-                Dim lookupForm As New App.Forms2.MainForm()
+                Dim lookupForm As Form = NewPage("App.Forms2.MainForm")
                 Me.ExpenseItems = tabControl1.TabPages.Add(lookupForm)
                 AddHandler lookupForm.FormClosed, Sub() Me.HasExpenseItems = False
                 Me.HasExpenseItems = True

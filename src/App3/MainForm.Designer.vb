@@ -66,7 +66,7 @@ Partial Class BSForm
         Me.autoTimer = New System.Windows.Forms.Timer(Me._components)
         Me.worker = New System.ComponentModel.BackgroundWorker()
         Me.toolTip = New System.Windows.Forms.ToolTip(Me._components)
-        Me.tabControl1 = New i.CustomTabControl()
+        Me.tabControl1 = New TabControls.CustomTabControl()
         Me.splitter = New LayoutHosts.Splitter3D()
         Me.menuStrip1.SuspendLayout()
         Me.toolStrip1.SuspendLayout()

@@ -18,20 +18,20 @@ Namespace App3
         ''' Field initializers run before InitializeComponent in the constructor, so these objects
         ''' exist before any control does.
         ''' </summary>
-        Public GridModelInstance As Object = New ge.MainForm()
+        Public GridModelInstance As Object = NewPage("ge.MainForm")
         Public GridDirty As Boolean
         Public HasCustomerList As Boolean
         Public FooterDirty As Boolean
         Public AuditSent As Boolean
         Public ColorDirty As Boolean
         Public BorderDirty As Boolean
-        Public PrinterService As Object = New App.Import.BarCodePrintForm()
+        Public PrinterService As Object = NewPage("App.Import.BarCodePrintForm")
         Public HasPrintTemplates As Boolean
         Public AlignDirty As Boolean
         Public HasReportHistory As Boolean
         Public HasSalesItems As Boolean
         Public HasSalesHistory As Boolean
-        Public InventoryState As Object = New App.Forms2.MainForm()
+        Public InventoryState As Object = NewPage("App.Forms2.MainForm")
         Public HasExpenseItems As Boolean
         Public ExpenseHistory
         Public HasShopInfo As Boolean
@@ -116,7 +116,7 @@ Namespace App3
             End If
         End Sub
 
-        Private Sub PaintTabArrow(ByVal sender As Object, ByVal e As i.CustomTabControl.TabDrawEventArgs) Handles tabControl1.TabDraw
+        Private Sub PaintTabArrow(ByVal sender As Object, ByVal e As TabControls.CustomTabControl.TabDrawEventArgs) Handles tabControl1.TabDraw
             ' Points 1 and 2 of the arrow shape are replaced, so the array needs at least three
             ' entries. With a count of 10 they become (8,2) and (12,0).
             e.Points(1) = New Point(e.TabHeight - 2, 2)

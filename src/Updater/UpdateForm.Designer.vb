@@ -111,12 +111,12 @@ Namespace Updater
             '
             Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
             Me.PngButton1.BackColor = System.Drawing.Color.Transparent
-            Me.PngButton1.baseImage = Nothing
-            Me.PngButton1.baseText = ""
-            Me.PngButton1.baseImageold = Nothing
-            Me.PngButton1.baseImageTransparent = 255
-            Me.PngButton1.baseColor = System.Drawing.Color.White
-            Me.PngButton1.baseBackImage = Nothing
+            Me.PngButton1.FocusedImage = Nothing
+            Me.PngButton1.Caption = ""
+            Me.PngButton1.HoverImage = Nothing
+            Me.PngButton1.Opacity = 255
+            Me.PngButton1.LabelColor = System.Drawing.Color.White
+            Me.PngButton1.NormalImage = Nothing
             Me.PngButton1.Location = New System.Drawing.Point(386, 0)
             Me.PngButton1.Name = "PngButton1"
             Me.PngButton1.Size = New System.Drawing.Size(43, 23)
@@ -135,10 +135,10 @@ Namespace Updater
             'CommandLink1
             '
             Me.CommandLink1.LinkFlag = True
-            Me.CommandLink1.LinkTitle = ""
+            Me.CommandLink1.Note = ""
             Me.CommandLink1.Enabled = False
             Me.CommandLink1.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-            Me.CommandLink1.Note = "更新提示"
+            Me.CommandLink1.Title = "更新提示"
             Me.CommandLink1.LinkImage = App.Imaging.ImageResources.BitmapResource790
             Me.CommandLink1.LinkImageSize = New System.Drawing.Size(16, 16)
             Me.CommandLink1.Location = New System.Drawing.Point(336, 6)

@@ -39,7 +39,6 @@ Namespace Updater
         Private buff(100) As Chunk
         Private long_index As Long = 0
         Private 获取文件列表 As Manifest
-        Private 导入数据 As New UPDataStructure.ImportData
         Private structure_updata As Bootstrapper
 
         ''' <summary>

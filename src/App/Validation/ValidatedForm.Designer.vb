@@ -150,11 +150,11 @@ Partial Friend Class ValidatedForm
         'CommandLink1
         '
         Me.CommandLink1.BackColor = System.Drawing.Color.LightSkyBlue
-        Me.CommandLink1.ShowPic = True
-        Me.CommandLink1.ExtraMsg = ""
+        Me.CommandLink1.LinkFlag = True
+        Me.CommandLink1.Note = ""
         Me.CommandLink1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CommandLink1.Description = "更换验证码"
-        Me.CommandLink1.Image = Nothing
+        Me.CommandLink1.Title = "更换验证码"
+        Me.CommandLink1.LinkImage = Nothing
         Me.CommandLink1.Location = New System.Drawing.Point(121, 278)
         Me.CommandLink1.Name = "CommandLink1"
         Me.CommandLink1.Size = New System.Drawing.Size(243, 39)
