@@ -160,6 +160,7 @@ Namespace App3
 
                     Return True
                 Else
+                    rd.Close()
                     Return False
                 End If
 
