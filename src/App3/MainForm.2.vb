@@ -6,8 +6,9 @@ Namespace App3
 
         ''' <summary>
         ''' Page handlers below use these fields in sets: the form, the value returned by
-        ''' InvokeBjzWithForm, and a flag saying the page was created. The stored value is later
-        ''' cast to k.PrintBinding, so it must be the one InvokeBjzWithForm returned.
+        ''' TabPages.Add, and a flag saying the page was created. The stored value is later
+        ''' cast to k.PrintBinding, so it must be the one TabPages.Add returned. Where the page
+        ''' does not clear its flag when it closes, its FormClosed clears it, so it opens again.
         ''' </summary>
         Public PendingOrders As Object
         Public OrderHistory As Object
@@ -37,8 +38,8 @@ Namespace App3
             Try
                 Me._isValid = CType(Me._checkoutCart, App.Data2.DatabaseGateway).IsProviderOpen()
                 If Me._isValid Then
-                    ' Reached only when CheckSnb succeeded. Both calls use the connection returned
-                    ' by GetSnf.
+                    ' Reached only when the connection opened. Both calls use the gateway's MySQL
+                    ' connection.
                     TryGetServerTime(App.AppStartup.dtu, CType(Me._checkoutCart, App.Data2.DatabaseGateway).GetMySqlConnection())
                     Me._cachedTimeSource = AccountStorage.AccountDataAccess.LoadAccountByKey(App.AppStartup.dtr, CType(Me._checkoutCart, App.Data2.DatabaseGateway).GetMySqlConnection())
                 End If
@@ -48,7 +49,7 @@ Namespace App3
 
         Private Sub OnLoadDataCompleted(ByVal e As Object, ByVal o As System.ComponentModel.RunWorkerCompletedEventArgs) Handles statusWorker.RunWorkerCompleted
             If Me._isValid Then
-                statusLabel2.Text = (Resources2.ResourceStrings.ahak(3832))
+                statusLabel2.Text = Resources2.ResourceStrings.ahak(3832)
                 autoTimer.Enabled = True
                 ' 10110 ms gives a tick about every 10.1 seconds.
                 autoTimer.Interval = 10110
@@ -81,7 +82,7 @@ Namespace App3
             Else
                 ' The check failed, so the status label shows the failure text and the status
                 ' worker starts instead. No expiry check is made on this path.
-                statusLabel2.Text = (Resources2.ResourceStrings.ahak(3902))
+                statusLabel2.Text = Resources2.ResourceStrings.ahak(3902)
                 statusWorker.WorkerReportsProgress = True
                 statusWorker.WorkerSupportsCancellation = True
                 If Not statusWorker.IsBusy Then
@@ -117,7 +118,7 @@ Namespace App3
 
         Private Sub OnSaveCompleted(ByVal e As Object, ByVal o As System.ComponentModel.RunWorkerCompletedEventArgs) Handles worker.RunWorkerCompleted
             If Not Me._isConnected Then
-                statusLabel2.Text = (Resources2.ResourceStrings.ahak(3902))
+                statusLabel2.Text = Resources2.ResourceStrings.ahak(3902)
                 statusWorker.WorkerReportsProgress = True
                 statusWorker.WorkerSupportsCancellation = True
                 If Not statusWorker.IsBusy Then
@@ -203,8 +204,8 @@ Namespace App3
         End Sub
 
         ''' <summary>
-        ''' First call creates the page form and adds it through InvokeBjzWithForm. Later calls pass
-        ''' the stored binding to InvokeBkb instead of building a new form.
+        ''' First call creates the page form and adds it through TabPages.Add. Later calls pass
+        ''' the stored binding's Select instead of building a new form.
         ''' </summary>
         Private Sub OnPageSettingsClicked(ByVal e As Object, ByVal o As System.EventArgs) Handles productInfoSettingsMenuItem.Click
             If Not Me.IsCartOpen Then

@@ -16,7 +16,8 @@ Partial Friend Class BSForm
 
     ''' <summary>
     ''' Pattern for every handler here: on the first call, build the form and keep the returned
-    ''' value; on later calls, hand that value back to InvokeBkb instead of building another form.
+    ''' value; on later calls, select that value instead of building another form. Where the page
+    ''' does not clear its flag when it closes, its FormClosed clears it, so it opens again.
     ''' </summary>
     Private Sub OnSaveClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles confirmWholesaleMenuItem.Click
 
@@ -24,11 +25,11 @@ Partial Friend Class BSForm
             Dim form As Form = NewPage("App.Forms7.PurchaseOrderForm")
             PaymentRequest = tabControl1.TabPages.Add(form)
             AddHandler form.FormClosed, Sub() HasSalesItems = False
-            ' The flag is set only after InvokeBjzWithForm returns. If that call throws, the flag
+            ' The flag is set only after TabPages.Add returns. If that call throws, the flag
             ' stays False and the next click builds a fresh form.
             HasSalesItems = True
         Else
-            ' PaymentRequest is a public Object. It must still hold what InvokeBjzWithForm
+            ' PaymentRequest is a public Object. It must still hold what TabPages.Add
             ' returned, because CType to k.PrintBinding throws InvalidCastException for any other
             ' type.
             CType(PaymentRequest, k.PrintBinding).Select()
@@ -198,7 +199,7 @@ Partial Friend Class BSForm
 
         If Not AuditSent Then
             ' The form is kept in AuditRequest while the returned value goes to AuditResponse.
-            ' Only AuditResponse is passed to InvokeBkb.
+            ' Only AuditResponse is selected later.
             AuditRequest = NewPage("Reporting3.MainForm")
             AuditResponse = tabControl1.TabPages.Add(AuditRequest)
             AuditSent = True
