@@ -130,11 +130,11 @@ Partial Class CaptchaForm
         'CommandLink1
         '
         Me.CommandLink1.BackColor = System.Drawing.Color.LightSkyBlue
-        Me.CommandLink1.LinkEnabled = True
-        Me.CommandLink1.LinkText = "现在注册并登陆"
+        Me.CommandLink1.LinkFlag = True
+        Me.CommandLink1.Title = "现在注册并登陆"
         Me.CommandLink1.Font = New System.Drawing.Font("宋体", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CommandLink1.LinkDescription = "点击注册并登陆后，您将自动同意服务协议和隐私条款"
-        Me.CommandLink1.LinkIcon = Nothing
+        Me.CommandLink1.Note = "点击注册并登陆后，您将自动同意服务协议和隐私条款"
+        Me.CommandLink1.LinkImage = Nothing
         Me.CommandLink1.Location = New System.Drawing.Point(125, 298)
         Me.CommandLink1.Name = "CommandLink1"
         Me.CommandLink1.Size = New System.Drawing.Size(181, 39)

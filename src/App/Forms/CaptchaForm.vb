@@ -79,7 +79,7 @@ Partial Class CaptchaForm
 
         Dim brr As Brush = New SolidBrush(Color.FromArgb(166, 8, 8))
 
-        grap.Clear(System.Drawing.ColorTranslator.FromHtml("#000000"))
+        grap.Clear(System.Drawing.ColorTranslator.FromHtml("#FFFFFF"))
 
         Dim chars As Char() = code.ToCharArray()
         For c As Integer = 0 To chars.Length - 1
@@ -116,11 +116,11 @@ Partial Class CaptchaForm
 
         If DirectCast(CaptchaAnswer, String).ToLower() = MyTextBox5.Text.Trim().ToLower() Then
             Dim db As New DatabaseGateway(ek.SessionKinds.SessionKind.MySql)
-            db.MySql.CopyFrom(AppStartup.DatabaseConfig)
+            db.MySql.CopyFrom(AppStartup.dua)
 
             If db.IsProviderOpen() Then
                 Dim count As Long = 0
-                count = MySqlHelper.GetRecordId(AppStartup.DeviceId, db.GetMySqlConnection())
+                count = MySqlHelper.GetRecordId(AppStartup.dto, db.GetMySqlConnection())
 
                 If count >= 3 Then
                     Dim dlg As New WelcomeDialog(ResourceStrings.GetString(19958), ResourceStrings.GetString(3964))
@@ -128,7 +128,7 @@ Partial Class CaptchaForm
                     dlg.ShowDialog()
                     CaptchaAnswer = CreateCode(4)
                     ImportCodePicture(DirectCast(CaptchaAnswer, String))
-                ElseIf MySqlHelper.CheckRecordExists(AppStartup.Combine(MyTextBox1.Text.Trim(), MyTextBox1.Text.Trim()), db.GetMySqlConnection()) Then
+                ElseIf MySqlHelper.CheckRecordExists(AppStartup.dva(MyTextBox1.Text.Trim(), MyTextBox1.Text.Trim()), db.GetMySqlConnection()) Then
                     Dim dlg As New WelcomeDialog(ResourceStrings.GetString(19982), ResourceStrings.GetString(3964))
                     dlg.TopMost = True
                     dlg.ShowDialog()
@@ -147,7 +147,7 @@ Partial Class CaptchaForm
                         Me.MyTextBox3.Enabled = False
                         Me.MyTextBox4.Enabled = False
                         Me.MyTextBox5.Enabled = False
-                        Me.CommandLink1.LinkDescription = ResourceStrings.GetString(20002)
+                        Me.CommandLink1.Note = ResourceStrings.GetString(20002)
 
                         Me.BackgroundWorker1.RunWorkerAsync()
                     End If
@@ -176,10 +176,10 @@ Partial Class CaptchaForm
 
         Try
 
-            Dim cuI As String = ai.Encryptor.Encrypt(Me.MyTextBox1.Text)
+            Dim cuI As String = ai.Encryptor.edt(Me.MyTextBox1.Text)
             cuI = cuI.Replace(ResourceStrings.GetString(13466), "")
 
-            Dim Tttt As String = Servicephp.BSService.Module1.ws.add(Me.MyTextBox1.Text & ResourceStrings.GetString(19632) & cuI & ResourceStrings.GetString(19632) & AppStartup.Combine(Me.MyTextBox1.Text, Me.MyTextBox1.Text) & ResourceStrings.GetString(19632) & CStr(cpa) & ResourceStrings.GetString(19632) & Me.MyTextBox3.Text.Trim() & ResourceStrings.GetString(19632) & AppStartup.Combine(Me.MyTextBox3.Text, Me.MyTextBox3.Text) & ResourceStrings.GetString(19632) & CStr(AppStartup.DeviceId) & ResourceStrings.GetString(19632) & AppStartup.Combine(Me.MyTextBox1.Text, ResourceStrings.GetString(20038)), ResourceStrings.GetString(20072))
+            Dim Tttt As String = Servicephp.BSService.Module1.ws.add(Me.MyTextBox1.Text & ResourceStrings.GetString(19632) & cuI & ResourceStrings.GetString(19632) & AppStartup.dva(Me.MyTextBox1.Text, Me.MyTextBox1.Text) & ResourceStrings.GetString(19632) & CStr(cpa) & ResourceStrings.GetString(19632) & Me.MyTextBox3.Text.Trim() & ResourceStrings.GetString(19632) & AppStartup.dva(Me.MyTextBox3.Text, Me.MyTextBox3.Text) & ResourceStrings.GetString(19632) & CStr(AppStartup.dto) & ResourceStrings.GetString(19632) & AppStartup.dva(Me.MyTextBox1.Text, ResourceStrings.GetString(20038)), ResourceStrings.GetString(20072))
 
             registering = Tttt
 
@@ -201,7 +201,7 @@ Partial Class CaptchaForm
         Me.MyTextBox3.Enabled = True
         Me.MyTextBox4.Enabled = True
         Me.MyTextBox5.Enabled = True
-        Me.CommandLink1.LinkDescription = "点击注册并登陆后，您将自动同意服务协议和隐私条款"
+        Me.CommandLink1.Note = "点击注册并登陆后，您将自动同意服务协议和隐私条款"
 
         If DirectCast(registering, String) = ResourceStrings.GetString(20100) Then
             Dim dlg As New WelcomeDialog(ResourceStrings.GetString(20100), ResourceStrings.GetString(3964))

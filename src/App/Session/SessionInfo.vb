@@ -16,7 +16,7 @@ Class SessionInfo
         Token = ""
         Rate = 0
         Offset = 0
-        Created = Format(Now, "yyyy-mm-dd hh:mm:ss")
+        Created = Format(Now, "yyyy-MM-dd HH:mm:ss")
         Owner = ""
     End Sub
 End Class

@@ -78,12 +78,12 @@ Partial Class RegistrationForm
         'CrystalButton1
         '
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.SetAccentColor(System.Drawing.Color.FromArgb(126, 216, 218))
-        Me.CrystalButton1.SetCaptionText("Button")
-        Me.CrystalButton1.SetGradientAlpha(192)
-        Me.CrystalButton1.SetMaxAlpha(255)
-        Me.CrystalButton1.SetBorderAlpha(255)
-        Me.CrystalButton1.SetBorderColor(System.Drawing.Color.FromArgb(60, 60, 60))
+        Me.CrystalButton1.AccentColor = System.Drawing.Color.FromArgb(126, 216, 218)
+        Me.CrystalButton1.CaptionText = "Button"
+        Me.CrystalButton1.GradientAlpha = 192
+        Me.CrystalButton1.MaxAlpha = 255
+        Me.CrystalButton1.BorderAlpha = 255
+        Me.CrystalButton1.BorderColor = System.Drawing.Color.FromArgb(60, 60, 60)
         Me.CrystalButton1.Font = New System.Drawing.Font("微软雅黑", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(364, 274)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -239,7 +239,6 @@ Partial Class RegistrationForm
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.BsProgressBar1)
-        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "RegistrationForm"

@@ -13,7 +13,7 @@ Partial Class RegistrationForm
     Private _extraData As Object
     Private _context As Object
     Private _hardwareIdPointer As IntPtr
-    Private _database As App.Data2.DatabaseGateway
+    Private _database As New App.Data2.DatabaseGateway(CType(2, ek.SessionKinds.SessionKind))
     Private _remoteDatabaseOpen As Boolean
     Public Shared _generatedCode As String = ""
 
@@ -92,7 +92,9 @@ Partial Class RegistrationForm
         Dim lastIndex As Integer = -1
         Dim rnd As New Random()
         Dim count As Integer = 0
-        Do While count < 4
+        ' The repeat test below takes back an entry equal to the one before it, so a charset of
+        ' fewer than two entries could never fill the code: it gives no code.
+        Do While count < 4 And chars.Length > 1
             If Not (lastIndex = -1) Then
                 Dim now As DateTime = DateTime.Now
                 Dim seed As Integer = CInt(now.Ticks Mod 2147483647L)
@@ -114,6 +116,7 @@ Partial Class RegistrationForm
     End Function
 
     Private Sub DrawCode(ByVal code As String)
+        If code = "" Then Exit Sub
         Dim width As Integer = code.Length * 14
         Dim image As New Bitmap(width, 21)
         Dim g As Graphics = Graphics.FromImage(image)
@@ -180,7 +183,7 @@ Partial Class RegistrationForm
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         _localDatabaseOpen = _database.IsProviderOpen()
         GetServerTime(App.AppStartup.dtu, _database.GetMySqlConnection())
-        _remoteDatabaseOpen = App.AppStartup.dtz.IsProviderOpen()
+        _remoteDatabaseOpen = App.AppStartup.Database.IsProviderOpen()
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
