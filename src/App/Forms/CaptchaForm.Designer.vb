@@ -131,9 +131,9 @@ Partial Class CaptchaForm
         '
         Me.CommandLink1.BackColor = System.Drawing.Color.LightSkyBlue
         Me.CommandLink1.LinkFlag = True
-        Me.CommandLink1.Title = "现在注册并登陆"
+        Me.CommandLink1.Note = "现在注册并登陆"
         Me.CommandLink1.Font = New System.Drawing.Font("宋体", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CommandLink1.Note = "点击注册并登陆后，您将自动同意服务协议和隐私条款"
+        Me.CommandLink1.Title = "点击注册并登陆后，您将自动同意服务协议和隐私条款"
         Me.CommandLink1.LinkImage = Nothing
         Me.CommandLink1.Location = New System.Drawing.Point(125, 298)
         Me.CommandLink1.Name = "CommandLink1"
@@ -201,18 +201,18 @@ Partial Class CaptchaForm
         '
         'LoadingCircle1
         '
-        Me.LoadingCircle1.SpinnerActive = False
+        Me.LoadingCircle1.Active = False
         Me.LoadingCircle1.BackColor = System.Drawing.Color.Transparent
-        Me.LoadingCircle1.SpinnerColor = System.Drawing.Color.DarkGray
-        Me.LoadingCircle1.SpinnerOuterRadius = 5
+        Me.LoadingCircle1.Color = System.Drawing.Color.DarkGray
+        Me.LoadingCircle1.InnerCircleRadius = 5
         Me.LoadingCircle1.Location = New System.Drawing.Point(314, 304)
         Me.LoadingCircle1.Name = "LoadingCircle1"
-        Me.LoadingCircle1.SpinnerInnerRadius = 12
-        Me.LoadingCircle1.SpinnerSpeed = 11
-        Me.LoadingCircle1.SpinnerStep = 100
+        Me.LoadingCircle1.NumberSpoke = 12
+        Me.LoadingCircle1.OuterCircleRadius = 11
+        Me.LoadingCircle1.RotationSpeed = 100
         Me.LoadingCircle1.Size = New System.Drawing.Size(56, 29)
-        Me.LoadingCircle1.SpinnerDelay = 2
-        Me.LoadingCircle1.SpinnerStyle = dj.LoadingCircle.CircleStyle.Standard
+        Me.LoadingCircle1.SpokeThickness = 2
+        Me.LoadingCircle1.StylePreset = dj.LoadingCircle.CircleStyle.Standard
         Me.LoadingCircle1.TabIndex = 102
         Me.LoadingCircle1.Text = "LoadingCircle1"
         Me.LoadingCircle1.Visible = False

@@ -141,13 +141,13 @@ Partial Class CaptchaForm
 
                     If Me.BackgroundWorker1.IsBusy = False Then
                         LoadingCircle1.Visible = True
-                        LoadingCircle1.SpinnerActive = True
+                        LoadingCircle1.Active = True
 
                         Me.CommandLink1.Enabled = False
                         Me.MyTextBox3.Enabled = False
                         Me.MyTextBox4.Enabled = False
                         Me.MyTextBox5.Enabled = False
-                        Me.CommandLink1.Note = ResourceStrings.GetString(20002)
+                        Me.CommandLink1.Title = ResourceStrings.GetString(20002)
 
                         Me.BackgroundWorker1.RunWorkerAsync()
                     End If
@@ -195,13 +195,13 @@ Partial Class CaptchaForm
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
 
         LoadingCircle1.Visible = False
-        LoadingCircle1.SpinnerActive = False
+        LoadingCircle1.Active = False
 
         Me.CommandLink1.Enabled = True
         Me.MyTextBox3.Enabled = True
         Me.MyTextBox4.Enabled = True
         Me.MyTextBox5.Enabled = True
-        Me.CommandLink1.Note = "点击注册并登陆后，您将自动同意服务协议和隐私条款"
+        Me.CommandLink1.Title = "点击注册并登陆后，您将自动同意服务协议和隐私条款"
 
         If DirectCast(registering, String) = ResourceStrings.GetString(20100) Then
             Dim dlg As New WelcomeDialog(ResourceStrings.GetString(20100), ResourceStrings.GetString(3964))

@@ -176,12 +176,12 @@ Partial Class RegistrationForm
         '
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = App.Imaging.ImageResources.BitmapResource1582()
-        Me.PngButton1.qos(App.Imaging.ImageResources.BitmapResource1650())
-        Me.PngButton1.qou("")
-        Me.PngButton1.qoq(App.Imaging.ImageResources.BitmapResource1616())
-        Me.PngButton1.qoy(255)
-        Me.PngButton1.qow(System.Drawing.Color.White)
-        Me.PngButton1.qoo(App.Imaging.ImageResources.BitmapResource1582())
+        Me.PngButton1.FocusedImage = App.Imaging.ImageResources.BitmapResource1650()
+        Me.PngButton1.Caption = ""
+        Me.PngButton1.HoverImage = App.Imaging.ImageResources.BitmapResource1616()
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.LabelColor = System.Drawing.Color.White
+        Me.PngButton1.NormalImage = App.Imaging.ImageResources.BitmapResource1582()
         Me.PngButton1.Location = New System.Drawing.Point(557, 0)
         Me.PngButton1.Name = "PngButton1"
         Me.PngButton1.Size = New System.Drawing.Size(43, 24)
