@@ -124,12 +124,11 @@ Namespace AccountStorage
                 mycommand.Parameters.AddRange(parameters)
             End If
             Dim rec As aw.AccountCredentials = CType(w, aw.AccountCredentials)
-            parameters(0).Value = rec.XuHao
-            parameters(1).Value = rec.ZhuCeRiQi
-            parameters(2).Value = rec.DaoQiRiQi
-            parameters(3).Value = rec.ZhangHao
-            parameters(4).Value = rec.MiMa
-            parameters(5).Value = rec.YouXiang
+            parameters(0).Value = rec.ZhuCeRiQi
+            parameters(1).Value = rec.DaoQiRiQi
+            parameters(2).Value = rec.ZhangHao
+            parameters(3).Value = rec.MiMa
+            parameters(4).Value = rec.YouXiang
             If mycommand.ExecuteNonQuery > 0 Then
                 Return True
             Else
@@ -156,12 +155,11 @@ Namespace AccountStorage
                 mycommand.Parameters.AddRange(parameters)
             End If
             Dim rec As aw.AccountCredentials = CType(w, aw.AccountCredentials)
-            parameters(0).Value = rec.XuHao
-            parameters(1).Value = rec.ZhuCeRiQi
-            parameters(2).Value = rec.DaoQiRiQi
-            parameters(3).Value = rec.ZhangHao
-            parameters(4).Value = rec.MiMa
-            parameters(5).Value = rec.YouXiang
+            parameters(0).Value = rec.ZhuCeRiQi
+            parameters(1).Value = rec.DaoQiRiQi
+            parameters(2).Value = rec.ZhangHao
+            parameters(3).Value = rec.MiMa
+            parameters(4).Value = rec.YouXiang
             If mycommand.ExecuteNonQuery > 0 Then
                 Return True
             Else
