@@ -145,16 +145,15 @@ Namespace CustomerData
             End If
             ' Values are set after AddRange. The collection holds these same parameter objects, so
             ' the values are still used.
-            parameters(0).Value = CType(customer, CustomerAccount).SerialNumber
-            parameters(1).Value = CType(customer, CustomerAccount).KeHuMingCheng
-            parameters(2).Value = CType(customer, CustomerAccount).KeHuBianMa
-            parameters(3).Value = CType(customer, CustomerAccount).LianXiRenXingMing
-            parameters(4).Value = CType(customer, CustomerAccount).LianXiRenDianHua
-            parameters(5).Value = CType(customer, CustomerAccount).Address
-            parameters(6).Value = CType(customer, CustomerAccount).QiTaLianXiFangShi
-            parameters(7).Value = CType(customer, CustomerAccount).OpenDate
-            parameters(8).Value = CType(customer, CustomerAccount).Balance
-            parameters(9).Value = CType(customer, CustomerAccount).Remarks
+            parameters(0).Value = CType(customer, CustomerAccount).KeHuMingCheng
+            parameters(1).Value = CType(customer, CustomerAccount).KeHuBianMa
+            parameters(2).Value = CType(customer, CustomerAccount).LianXiRenXingMing
+            parameters(3).Value = CType(customer, CustomerAccount).LianXiRenDianHua
+            parameters(4).Value = CType(customer, CustomerAccount).Address
+            parameters(5).Value = CType(customer, CustomerAccount).QiTaLianXiFangShi
+            parameters(6).Value = CType(customer, CustomerAccount).OpenDate
+            parameters(7).Value = CType(customer, CustomerAccount).Balance
+            parameters(8).Value = CType(customer, CustomerAccount).Remarks
             ' True only when at least one row was written.
             If command.ExecuteNonQuery() > 0 Then
                 Return True
@@ -182,16 +181,15 @@ Namespace CustomerData
             If parameters IsNot Nothing Then
                 command.Parameters.AddRange(parameters)
             End If
-            parameters(0).Value = CType(customer, CustomerAccount).SerialNumber
-            parameters(1).Value = CType(customer, CustomerAccount).KeHuMingCheng
-            parameters(2).Value = CType(customer, CustomerAccount).KeHuBianMa
-            parameters(3).Value = CType(customer, CustomerAccount).LianXiRenXingMing
-            parameters(4).Value = CType(customer, CustomerAccount).LianXiRenDianHua
-            parameters(5).Value = CType(customer, CustomerAccount).Address
-            parameters(6).Value = CType(customer, CustomerAccount).QiTaLianXiFangShi
-            parameters(7).Value = CType(customer, CustomerAccount).OpenDate
-            parameters(8).Value = CType(customer, CustomerAccount).Balance
-            parameters(9).Value = CType(customer, CustomerAccount).Remarks
+            parameters(0).Value = CType(customer, CustomerAccount).KeHuMingCheng
+            parameters(1).Value = CType(customer, CustomerAccount).KeHuBianMa
+            parameters(2).Value = CType(customer, CustomerAccount).LianXiRenXingMing
+            parameters(3).Value = CType(customer, CustomerAccount).LianXiRenDianHua
+            parameters(4).Value = CType(customer, CustomerAccount).Address
+            parameters(5).Value = CType(customer, CustomerAccount).QiTaLianXiFangShi
+            parameters(6).Value = CType(customer, CustomerAccount).OpenDate
+            parameters(7).Value = CType(customer, CustomerAccount).Balance
+            parameters(8).Value = CType(customer, CustomerAccount).Remarks
             If command.ExecuteNonQuery() > 0 Then
                 Return True
             Else

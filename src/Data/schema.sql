@@ -132,7 +132,7 @@ CREATE TABLE db_problem_reason (
 
 CREATE TABLE db_vipcard_info (
     id INTEGER PRIMARY KEY AUTOINCREMENT,
-    vipcardno TEXT,
+    vipcardno TEXT UNIQUE,
     vipname TEXT,
     idcardnumber TEXT,
     telephone TEXT,

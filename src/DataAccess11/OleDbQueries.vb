@@ -205,13 +205,12 @@ Friend Class OleDbQueries
               New OleDbParameter("ys1", OleDbType.VarChar),
               New OleDbParameter("ys2", OleDbType.VarChar),
               New OleDbParameter("ys3", OleDbType.VarChar),
-              New OleDbParameter("sign", OleDbType.VarChar),
-              New OleDbParameter("spub", OleDbType.VarChar),
-              New OleDbParameter("deviProportion", OleDbType.Decimal),
               New OleDbParameter("AugmentedServers", OleDbType.VarChar),
               New OleDbParameter("addSurcharge", OleDbType.Decimal),
               New OleDbParameter("fullCut", OleDbType.Decimal),
-              New OleDbParameter("signature", OleDbType.VarChar)}
+              New OleDbParameter("deviProportion", OleDbType.Decimal),
+              New OleDbParameter("signature", OleDbType.VarChar),
+              New OleDbParameter("sign", OleDbType.VarChar)}
         conn = App.AppStartup.Database.GetOleDbConnection
         command = New OleDbCommand(sql, conn)
 
@@ -223,13 +222,12 @@ Friend Class OleDbQueries
         parameters(1).Value = CType(record, Effects.StateMachine).Title
         parameters(2).Value = CType(record, Effects.StateMachine).Prefix
         parameters(3).Value = CType(record, Effects.StateMachine).Suffix
-        parameters(4).Value = CType(record, Effects.StateMachine).Notes
-        parameters(5).Value = CType(record, Effects.StateMachine).Summary
-        parameters(6).Value = CType(record, Effects.StateMachine).Ratio
-        parameters(7).Value = CType(record, Effects.StateMachine).Caption
-        parameters(8).Value = CType(record, Effects.StateMachine).Weight
-        parameters(9).Value = CType(record, Effects.StateMachine).Scale
-        parameters(10).Value = CType(record, Effects.StateMachine).Footer
+        parameters(4).Value = CType(record, Effects.StateMachine).Caption
+        parameters(5).Value = CType(record, Effects.StateMachine).Weight
+        parameters(6).Value = CType(record, Effects.StateMachine).Scale
+        parameters(7).Value = CType(record, Effects.StateMachine).Ratio
+        parameters(8).Value = CType(record, Effects.StateMachine).Footer
+        parameters(9).Value = CType(record, Effects.StateMachine).Notes
 
         If command.ExecuteNonQuery > 0 Then
             Return 1

@@ -267,17 +267,15 @@ Friend Class OleDbHelper
         Dim con As OleDb.OleDbConnection
 
         Q = "update 店铺资料库 set 户主名称=@0,租金金额=@1,押金金额=@2,分类编号=@3,店铺位置=@5,店铺状态=@6,月数截止=@7,年份截止=@8 where 店铺名称=@陆"
-        paras = New OleDb.OleDbParameter() {New OleDb.OleDbParameter("@陆", OleDb.OleDbType.VarChar),
-                                            New OleDb.OleDbParameter("@0", OleDb.OleDbType.VarChar),
+        paras = New OleDb.OleDbParameter() {New OleDb.OleDbParameter("@0", OleDb.OleDbType.VarChar),
                                             New OleDb.OleDbParameter("@1", OleDb.OleDbType.VarChar),
                                             New OleDb.OleDbParameter("@2", OleDb.OleDbType.VarChar),
                                             New OleDb.OleDbParameter("@3", OleDb.OleDbType.VarChar),
-                                            New OleDb.OleDbParameter("@4", OleDb.OleDbType.VarChar),
                                             New OleDb.OleDbParameter("@5", OleDb.OleDbType.Decimal),
                                             New OleDb.OleDbParameter("@6", OleDb.OleDbType.VarChar),
                                             New OleDb.OleDbParameter("@7", OleDb.OleDbType.Decimal),
                                             New OleDb.OleDbParameter("@8", OleDb.OleDbType.Decimal),
-                                            New OleDb.OleDbParameter("@9", OleDb.OleDbType.VarChar)
+                                            New OleDb.OleDbParameter("@陆", OleDb.OleDbType.VarChar)
                                             }
         con = App.AppStartup.Database.GetOleDbConnection
         Dim cmd As New OleDb.OleDbCommand(Q, con)
@@ -286,17 +284,15 @@ Friend Class OleDbHelper
             cmd.Parameters.AddRange(paras)
         End If
 
-        paras(0).Value = CType(e, Startup.StateInitializer).Label
-        paras(1).Value = CType(e, Startup.StateInitializer).Title
-        paras(2).Value = CType(e, Startup.StateInitializer).Caption
-        paras(3).Value = CType(e, Startup.StateInitializer).Description
-        paras(4).Value = CType(e, Startup.StateInitializer).Prefix
-        paras(5).Value = CType(e, Startup.StateInitializer).Suffix
-        paras(6).Value = CType(e, Startup.StateInitializer).Weight
-        paras(7).Value = CType(e, Startup.StateInitializer).Tag
-        paras(8).Value = CType(e, Startup.StateInitializer).Ratio
-        paras(9).Value = CType(e, Startup.StateInitializer).Scale
-        paras(10).Value = CType(e, Startup.StateInitializer).Note
+        paras(0).Value = CType(e, Startup.StateInitializer).Title
+        paras(1).Value = CType(e, Startup.StateInitializer).Caption
+        paras(2).Value = CType(e, Startup.StateInitializer).Description
+        paras(3).Value = CType(e, Startup.StateInitializer).Prefix
+        paras(4).Value = CType(e, Startup.StateInitializer).Weight
+        paras(5).Value = CType(e, Startup.StateInitializer).Tag
+        paras(6).Value = CType(e, Startup.StateInitializer).Ratio
+        paras(7).Value = CType(e, Startup.StateInitializer).Scale
+        paras(8).Value = CType(e, Startup.StateInitializer).Label
 
         If cmd.ExecuteNonQuery > 0 Then
             Return True

@@ -253,34 +253,34 @@ Class RecordRepository
 
 
         Dim tk(11) As OleDb.OleDbParameter
-        tk(0) = New OleDb.OleDbParameter("@v1", OleDb.OleDbType.VarChar)
-        tk(1) = New OleDb.OleDbParameter("@v2", OleDb.OleDbType.VarChar)
-        tk(2) = New System.Data.OleDb.OleDbParameter("@v3", OleDb.OleDbType.VarChar)
-        tk(3) = New System.Data.OleDb.OleDbParameter("@v4", OleDb.OleDbType.VarChar)
+        tk(0) = New OleDb.OleDbParameter("@v2", OleDb.OleDbType.VarChar)
+        tk(1) = New System.Data.OleDb.OleDbParameter("@v3", OleDb.OleDbType.VarChar)
+        tk(2) = New System.Data.OleDb.OleDbParameter("@v4", OleDb.OleDbType.VarChar)
+        tk(3) = New System.Data.OleDb.OleDbParameter("@v5", OleDb.OleDbType.VarChar)
 
-        tk(4) = New System.Data.OleDb.OleDbParameter("@v5", OleDb.OleDbType.VarChar)
-        tk(5) = New System.Data.OleDb.OleDbParameter("@v6", OleDb.OleDbType.VarChar)
-        tk(6) = New System.Data.OleDb.OleDbParameter("@v7", OleDb.OleDbType.Decimal)
-        tk(7) = New System.Data.OleDb.OleDbParameter("@v8", OleDb.OleDbType.VarChar)
-        tk(8) = New System.Data.OleDb.OleDbParameter("@v9", OleDb.OleDbType.Decimal)
-        tk(9) = New System.Data.OleDb.OleDbParameter("@v10", OleDb.OleDbType.Decimal)
-        tk(10) = New System.Data.OleDb.OleDbParameter("@v11", OleDb.OleDbType.Decimal)
-        tk(11) = New System.Data.OleDb.OleDbParameter("@v12", OleDb.OleDbType.Decimal)
+        tk(4) = New System.Data.OleDb.OleDbParameter("@v6", OleDb.OleDbType.VarChar)
+        tk(5) = New System.Data.OleDb.OleDbParameter("@v7", OleDb.OleDbType.Decimal)
+        tk(6) = New System.Data.OleDb.OleDbParameter("@v8", OleDb.OleDbType.VarChar)
+        tk(7) = New System.Data.OleDb.OleDbParameter("@v9", OleDb.OleDbType.Decimal)
+        tk(8) = New System.Data.OleDb.OleDbParameter("@v10", OleDb.OleDbType.Decimal)
+        tk(9) = New System.Data.OleDb.OleDbParameter("@v11", OleDb.OleDbType.Decimal)
+        tk(10) = New System.Data.OleDb.OleDbParameter("@v12", OleDb.OleDbType.Decimal)
+        tk(11) = New OleDb.OleDbParameter("@v1", OleDb.OleDbType.VarChar)
 
 
-        tk(0).Value = CType(sj, gq.ColumnRecord).CardNo
-        tk(1).Value = CType(sj, gq.ColumnRecord).MemberName
-        tk(2).Value = CType(sj, gq.ColumnRecord).IdCardNumber
-        tk(3).Value = CType(sj, gq.ColumnRecord).Telephone
+        tk(0).Value = CType(sj, gq.ColumnRecord).MemberName
+        tk(1).Value = CType(sj, gq.ColumnRecord).IdCardNumber
+        tk(2).Value = CType(sj, gq.ColumnRecord).Telephone
+        tk(3).Value = CType(sj, gq.ColumnRecord).BornDay
 
-        tk(4).Value = CType(sj, gq.ColumnRecord).BornDay
-        tk(5).Value = CType(sj, gq.ColumnRecord).Memo
-        tk(6).Value = CType(sj, gq.ColumnRecord).Discount
-        tk(7).Value = CType(sj, gq.ColumnRecord).DatabaseId
-        tk(8).Value = CType(sj, gq.ColumnRecord).PhoneNo
-        tk(9).Value = CType(sj, gq.ColumnRecord).BirthMonth
-        tk(10).Value = CType(sj, gq.ColumnRecord).BirthYear
-        tk(11).Value = CType(sj, gq.ColumnRecord).Balance
+        tk(4).Value = CType(sj, gq.ColumnRecord).Memo
+        tk(5).Value = CType(sj, gq.ColumnRecord).Discount
+        tk(6).Value = CType(sj, gq.ColumnRecord).DatabaseId
+        tk(7).Value = CType(sj, gq.ColumnRecord).PhoneNo
+        tk(8).Value = CType(sj, gq.ColumnRecord).BirthMonth
+        tk(9).Value = CType(sj, gq.ColumnRecord).BirthYear
+        tk(10).Value = CType(sj, gq.ColumnRecord).Balance
+        tk(11).Value = CType(sj, gq.ColumnRecord).CardNo
 
         cn = CType(App.AppStartup.Database, App.Data2.DatabaseGateway).GetOleDbConnection
 

@@ -197,7 +197,7 @@ Friend Class OleDbHelper
             NewYear.Note = CStr(DataReader.GetValue(2))
             NewYear.Amount = CDbl(DataReader.GetValue(3))
             NewYear.Total = CDbl(DataReader.GetValue(4))
-            NewYear.gps = CDate(DataReader.GetValue(5))
+            NewYear.OrderDate = CDate(DataReader.GetValue(5))
             NewYear.Remark = CStr(DataReader.GetValue(6))
             DataReader.Close()
             ReadRecord = NewYear
@@ -228,7 +228,7 @@ Friend Class OleDbHelper
         PMS(1).Value = CType(arg_Setup, Records.SessionRecord).Note
         PMS(2).Value = CType(arg_Setup, Records.SessionRecord).Amount
         PMS(3).Value = CType(arg_Setup, Records.SessionRecord).Total
-        PMS(4).Value = CType(arg_Setup, Records.SessionRecord).gps
+        PMS(4).Value = CType(arg_Setup, Records.SessionRecord).OrderDate
         PMS(5).Value = CType(arg_Setup, Records.SessionRecord).Remark
 
         Return Command.ExecuteNonQuery() > 0
@@ -255,7 +255,7 @@ Friend Class OleDbHelper
         PMS(1).Value = CType(arg_Setup, Records.SessionRecord).Note
         PMS(2).Value = CType(arg_Setup, Records.SessionRecord).Amount
         PMS(3).Value = CType(arg_Setup, Records.SessionRecord).Total
-        PMS(4).Value = CType(arg_Setup, Records.SessionRecord).gps
+        PMS(4).Value = CType(arg_Setup, Records.SessionRecord).OrderDate
         PMS(5).Value = CType(arg_Setup, Records.SessionRecord).Remark
 
         Return Command.ExecuteNonQuery() > 0

@@ -131,16 +131,15 @@ Namespace SupplierLedger
                 command.Parameters.AddRange(parameters)
             End If
             Dim info As SupplierRecord = DirectCast(record, SupplierRecord)
-            parameters(0).Value = info.SerialNumber
-            parameters(1).Value = info.GongHuoShangMingCheng
-            parameters(2).Value = info.GongHuoShangBianMa
-            parameters(3).Value = info.LianXiRenXingMing
-            parameters(4).Value = info.LianXiRenDianHua
-            parameters(5).Value = info.GongHuoShangDiZhi
-            parameters(6).Value = info.QiTaLianXiFangShi
-            parameters(7).Value = info.OpeningDate
-            parameters(8).Value = info.Balance
-            parameters(9).Value = info.Remarks
+            parameters(0).Value = info.GongHuoShangMingCheng
+            parameters(1).Value = info.GongHuoShangBianMa
+            parameters(2).Value = info.LianXiRenXingMing
+            parameters(3).Value = info.LianXiRenDianHua
+            parameters(4).Value = info.GongHuoShangDiZhi
+            parameters(5).Value = info.QiTaLianXiFangShi
+            parameters(6).Value = info.OpeningDate
+            parameters(7).Value = info.Balance
+            parameters(8).Value = info.Remarks
             If command.ExecuteNonQuery() > 0 Then
                 Return True
             End If
@@ -166,16 +165,15 @@ Namespace SupplierLedger
                 command.Parameters.AddRange(parameters)
             End If
             Dim info As SupplierRecord = DirectCast(record, SupplierRecord)
-            parameters(0).Value = info.SerialNumber
-            parameters(1).Value = info.GongHuoShangMingCheng
-            parameters(2).Value = info.GongHuoShangBianMa
-            parameters(3).Value = info.LianXiRenXingMing
-            parameters(4).Value = info.LianXiRenDianHua
-            parameters(5).Value = info.GongHuoShangDiZhi
-            parameters(6).Value = info.QiTaLianXiFangShi
-            parameters(7).Value = info.OpeningDate
-            parameters(8).Value = info.Balance
-            parameters(9).Value = info.Remarks
+            parameters(0).Value = info.GongHuoShangMingCheng
+            parameters(1).Value = info.GongHuoShangBianMa
+            parameters(2).Value = info.LianXiRenXingMing
+            parameters(3).Value = info.LianXiRenDianHua
+            parameters(4).Value = info.GongHuoShangDiZhi
+            parameters(5).Value = info.QiTaLianXiFangShi
+            parameters(6).Value = info.OpeningDate
+            parameters(7).Value = info.Balance
+            parameters(8).Value = info.Remarks
             If command.ExecuteNonQuery() > 0 Then
                 Return True
             End If

@@ -26,7 +26,7 @@ Namespace App.Data3
             ' The value is set after AddRange; the collection holds this same parameter object, so
             ' the command still sees it. The cast throws when the argument is not a
             ' State.SessionState.
-            parameters(0).Value = CType(objectClass, State.SessionState).Tag
+            parameters(0).Value = CType(objectClass, State.SessionState).Label
             If command.ExecuteNonQuery > 0 Then
                 Return True
             Else
@@ -50,7 +50,7 @@ Namespace App.Data3
             If parameters IsNot Nothing Then
                 command.Parameters.AddRange(parameters)
             End If
-            parameters(0).Value = CType(objectClass, State.SessionState).Tag
+            parameters(0).Value = CType(objectClass, State.SessionState).Label
             If command.ExecuteNonQuery > 0 Then
                 Return True
             Else

@@ -64,7 +64,7 @@ Namespace App.Data3
             If found Then
                 ' CLng and CStr throw on a database null.
                 record.Counter = CLng(reader.GetValue(0))
-                record.Tag = CStr(reader.GetValue(1))
+                record.Label = CStr(reader.GetValue(1))
                 reader.Close()
                 Return record
             Else
