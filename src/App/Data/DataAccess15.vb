@@ -227,19 +227,19 @@ Partial Friend Class DataAccess15
             command.Parameters.AddRange(parameters)
         End If
 
-        parameters(0).Value = CType(row, bg.GridRow).Code
-        parameters(1).Value = CType(row, bg.GridRow).Name
-        parameters(2).Value = CType(row, bg.GridRow).Category
-        parameters(3).Value = CType(row, bg.GridRow).Spec
-        parameters(4).Value = CType(row, bg.GridRow).Unit
-        parameters(5).Value = CType(row, bg.GridRow).Supplier
-        parameters(6).Value = CType(row, bg.GridRow).Price
-        parameters(7).Value = CType(row, bg.GridRow).Note
+        parameters(0).Value = CType(row, bg.GridRow).Label
+        parameters(1).Value = CType(row, bg.GridRow).Title
+        parameters(2).Value = CType(row, bg.GridRow).Prefix
+        parameters(3).Value = CType(row, bg.GridRow).Suffix
+        parameters(4).Value = CType(row, bg.GridRow).Notes
+        parameters(5).Value = CType(row, bg.GridRow).Summary
+        parameters(6).Value = CType(row, bg.GridRow).Ratio
+        parameters(7).Value = CType(row, bg.GridRow).Caption
 
-        parameters(8).Value = CType(row, bg.GridRow).Cost
-        parameters(9).Value = CType(row, bg.GridRow).Stock
+        parameters(8).Value = CType(row, bg.GridRow).Weight
+        parameters(9).Value = CType(row, bg.GridRow).Scale
 
-        parameters(10).Value = CType(row, bg.GridRow).Barcode
+        parameters(10).Value = CType(row, bg.GridRow).Footer
 
         If command.ExecuteNonQuery() > 0 Then
             Return True
@@ -282,21 +282,21 @@ Partial Friend Class DataAccess15
             command.Parameters.AddRange(parameters)
         End If
 
-        parameters(0).Value = CType(row, bg.GridRow).Code
-        parameters(1).Value = CType(row, bg.GridRow).Name
-        parameters(2).Value = CType(row, bg.GridRow).Category
-        parameters(3).Value = CType(row, bg.GridRow).Spec
-        parameters(4).Value = CType(row, bg.GridRow).Unit
+        parameters(0).Value = CType(row, bg.GridRow).Label
+        parameters(1).Value = CType(row, bg.GridRow).Title
+        parameters(2).Value = CType(row, bg.GridRow).Prefix
+        parameters(3).Value = CType(row, bg.GridRow).Suffix
+        parameters(4).Value = CType(row, bg.GridRow).Notes
 
-        parameters(5).Value = CType(row, bg.GridRow).Supplier
+        parameters(5).Value = CType(row, bg.GridRow).Summary
 
-        parameters(6).Value = CType(row, bg.GridRow).Price
-        parameters(7).Value = CType(row, bg.GridRow).Note
+        parameters(6).Value = CType(row, bg.GridRow).Ratio
+        parameters(7).Value = CType(row, bg.GridRow).Caption
 
-        parameters(8).Value = CType(row, bg.GridRow).Cost
+        parameters(8).Value = CType(row, bg.GridRow).Weight
 
-        parameters(9).Value = CType(row, bg.GridRow).Stock
-        parameters(10).Value = CType(row, bg.GridRow).Barcode
+        parameters(9).Value = CType(row, bg.GridRow).Scale
+        parameters(10).Value = CType(row, bg.GridRow).Footer
 
         If command.ExecuteNonQuery() > 0 Then
             Return True
