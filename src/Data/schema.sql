@@ -14,10 +14,10 @@ CREATE TABLE CheckAd (
     Period TEXT,
     Status TEXT,
     Comment TEXT,
-    items REAL DEFAULT 0,
-    ReleaseTime REAL DEFAULT 0,
-    AdPrice REAL DEFAULT 0,
-    Brightness REAL DEFAULT 0,
+    items DOUBLE DEFAULT 0,
+    ReleaseTime DOUBLE DEFAULT 0,
+    AdPrice DOUBLE DEFAULT 0,
+    Brightness DOUBLE DEFAULT 0,
     Token TEXT DEFAULT '',
     AdContent TEXT DEFAULT ''
 );
@@ -61,10 +61,10 @@ CREATE TABLE elite (
     ys3 TEXT,
     sign TEXT,
     spub TEXT,
-    deviProportion REAL DEFAULT 0,
+    deviProportion DOUBLE DEFAULT 0,
     AugmentedServers TEXT,
-    addSurcharge REAL DEFAULT 0,
-    fullCut REAL DEFAULT 0,
+    addSurcharge DOUBLE DEFAULT 0,
+    fullCut DOUBLE DEFAULT 0,
     signature TEXT,
     main_ys TEXT,
     header TEXT,
@@ -95,10 +95,10 @@ CREATE TABLE 店铺资料库 (
     押金金额 TEXT,
     分类编号 TEXT,
     单位编号 TEXT,
-    店铺位置 REAL DEFAULT 0,
+    店铺位置 DOUBLE DEFAULT 0,
     店铺状态 TEXT,
-    月数截止 REAL DEFAULT 0,
-    年份截止 REAL DEFAULT 0,
+    月数截止 DOUBLE DEFAULT 0,
+    年份截止 DOUBLE DEFAULT 0,
     商品名称 TEXT
 );
 
@@ -110,7 +110,7 @@ CREATE TABLE 拼音库 (
 -- DataAccess14.RecordRepository (gq.ColumnRecord)
 CREATE TABLE db_user (
     MemberName TEXT,
-    Discount REAL DEFAULT 0,
+    Discount DOUBLE DEFAULT 0,
     PhoneNo TEXT,
     BirthMonth TEXT
 );
@@ -138,11 +138,11 @@ CREATE TABLE db_vipcard_info (
     telephone TEXT,
     bornday TEXT,
     vipmemo TEXT,
-    vipdiscount REAL DEFAULT 0,
+    vipdiscount DOUBLE DEFAULT 0,
     database_id TEXT,
     phoneno TEXT,
     birthmonth TEXT,
     birthyear TEXT,
-    balance REAL DEFAULT 0,
+    balance DOUBLE DEFAULT 0,
     isactive INTEGER DEFAULT 1
 );
