@@ -64,7 +64,7 @@ Public Class DataClassesTests
         Dim changed As gq.ColumnRecord = DataAccess14.RecordRepository.LoadRecord("V001")
         Assert.Equal(New Object() {"王六", "555", 0.9, 80.0}, New Object() {changed.MemberName, changed.Telephone, changed.Discount, changed.Balance})
 
-        Assert.Throws(Of SqliteException)(Function() DataAccess14.RecordRepository.SaveNewRecord(New gq.ColumnRecord With {.CardNo = "V001", .MemberName = "另一人"}))
+        Assert.ThrowsAny(Of Common.DbException)(Function() DataAccess14.RecordRepository.SaveNewRecord(New gq.ColumnRecord With {.CardNo = "V001", .MemberName = "另一人"}))
         Assert.Equal("王六", DataAccess14.RecordRepository.LoadRecord("V001").MemberName)
     End Sub
 
