@@ -89,7 +89,7 @@ Friend Module AppStartup
         Flag2 = False
         CurrentState = New Effects.StateMachine()
         SelectedItem = New Startup.StateInitializer()
-        SelectedRow = New Effects.StateMachine()
+        SelectedRow = New bg.GridRow()
         dum = New Core.Bootstrap2()
         dun = New gq.ColumnRecord()
         duo = New App.Runtime.StartupSequence()
