@@ -183,7 +183,7 @@ Partial Class RegistrationForm
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         _localDatabaseOpen = _database.IsProviderOpen()
         GetServerTime(App.AppStartup.dtu, _database.GetMySqlConnection())
-        _remoteDatabaseOpen = App.AppStartup.Database.IsProviderOpen()
+        _remoteDatabaseOpen = App.AppStartup.dtz.IsProviderOpen()
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
