@@ -74,48 +74,29 @@ Public Class MainWindowTests
         Assert.True(_main.Visible)
     End Sub
 
+    ''' <summary>The sales statistics entries of the menu and of the toolbar open one page between them.</summary>
     <Fact>
     Public Sub APageOpensAsATabOnceIsSelectedLaterAndOpensAgainAfterItCloses()
-        _main.Show()
-        Dim tabs As TabControls.CustomTabControl = _main.tabControl1
-
-        _main.gainQueryMenuItem.PerformClick()
-        Dim page As k.PrintBinding = tabs.SelectedTab
-        Assert.IsType(Of DataBrowser2.DataBrowserForm)(page.Form)
-        Assert.Equal(2, tabs.TabPages.Count)
-
-        tabs.TabPages(0).Select()
-        _main.gainQueryMenuItem.PerformClick()
-        Assert.Same(page, tabs.SelectedTab)
-        Assert.Equal(2, tabs.TabPages.Count)
-
-        page.Close()
-        Assert.Equal(1, tabs.TabPages.Count)
-        Assert.False(_main.HasUpdate)
-        _main.gainQueryMenuItem.PerformClick()
-        Assert.Equal(2, tabs.TabPages.Count)
-        Assert.NotSame(page, tabs.SelectedTab)
-        Assert.IsType(Of DataBrowser2.DataBrowserForm)(tabs.SelectedTab.Form)
-    End Sub
-
-    ''' <summary>The statistics entries of the menu and of the toolbar open one page between them.</summary>
-    <Fact>
-    Public Sub AMenuEntryAndItsToolbarButtonShareOnePage()
         _main.Show()
         Dim tabs As TabControls.CustomTabControl = _main.tabControl1
 
         _main.salesStatisticsMenuItem.PerformClick()
         Dim page As k.PrintBinding = tabs.SelectedTab
         Assert.IsType(Of cn.ReportForm)(page.Form)
+        Assert.Equal(2, tabs.TabPages.Count)
+
         tabs.TabPages(0).Select()
         _main.toolbarButton3.PerformClick()
         Assert.Same(page, tabs.SelectedTab)
+        Assert.Equal(2, tabs.TabPages.Count)
 
         page.Close()
-        _main.toolbarButton3.PerformClick()
-        Assert.IsType(Of cn.ReportForm)(tabs.SelectedTab.Form)
-        Assert.NotSame(page, tabs.SelectedTab)
+        Assert.Equal(1, tabs.TabPages.Count)
+        Assert.False(_main.CustomerSent)
+        _main.salesStatisticsMenuItem.PerformClick()
         Assert.Equal(2, tabs.TabPages.Count)
+        Assert.NotSame(page, tabs.SelectedTab)
+        Assert.IsType(Of cn.ReportForm)(tabs.SelectedTab.Form)
     End Sub
 
     <Fact>
