@@ -144,12 +144,12 @@ Partial Class DataEntryForm
         '
         Me.PngButton5.BackColor = System.Drawing.Color.Transparent
         Me.PngButton5.BackgroundImage = ImageResources.BitmapResource34
-        Me.PngButton5.ButtonImage = ImageResources.BitmapResource78
-        Me.PngButton5.ButtonText = ""
-        Me.PngButton5.AltImage = ImageResources.BitmapResource56
-        Me.PngButton5.ButtonOpacity = 255
-        Me.PngButton5.ButtonBackColor = System.Drawing.Color.White
-        Me.PngButton5.HoverImage = ImageResources.BitmapResource34
+        Me.PngButton5.PressedImage = ImageResources.BitmapResource78
+        Me.PngButton5.Caption = ""
+        Me.PngButton5.HoverImage = ImageResources.BitmapResource56
+        Me.PngButton5.Opacity = 255
+        Me.PngButton5.LabelColor = System.Drawing.Color.White
+        Me.PngButton5.NormalImage = ImageResources.BitmapResource34
         Me.PngButton5.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton5.Enabled = False
         Me.PngButton5.Location = New System.Drawing.Point(300, 304)
@@ -162,12 +162,12 @@ Partial Class DataEntryForm
         '
         Me.PngButton4.BackColor = System.Drawing.Color.Transparent
         Me.PngButton4.BackgroundImage = ImageResources.BitmapResource34
-        Me.PngButton4.ButtonImage = ImageResources.BitmapResource78
-        Me.PngButton4.ButtonText = ""
-        Me.PngButton4.AltImage = ImageResources.BitmapResource56
-        Me.PngButton4.ButtonOpacity = 255
-        Me.PngButton4.ButtonBackColor = System.Drawing.Color.White
-        Me.PngButton4.HoverImage = ImageResources.BitmapResource34
+        Me.PngButton4.PressedImage = ImageResources.BitmapResource78
+        Me.PngButton4.Caption = ""
+        Me.PngButton4.HoverImage = ImageResources.BitmapResource56
+        Me.PngButton4.Opacity = 255
+        Me.PngButton4.LabelColor = System.Drawing.Color.White
+        Me.PngButton4.NormalImage = ImageResources.BitmapResource34
         Me.PngButton4.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton4.Enabled = False
         Me.PngButton4.Location = New System.Drawing.Point(300, 264)
@@ -180,12 +180,12 @@ Partial Class DataEntryForm
         '
         Me.PngButton3.BackColor = System.Drawing.Color.Transparent
         Me.PngButton3.BackgroundImage = ImageResources.BitmapResource34
-        Me.PngButton3.ButtonImage = ImageResources.BitmapResource78
-        Me.PngButton3.ButtonText = ""
-        Me.PngButton3.AltImage = ImageResources.BitmapResource56
-        Me.PngButton3.ButtonOpacity = 255
-        Me.PngButton3.ButtonBackColor = System.Drawing.Color.White
-        Me.PngButton3.HoverImage = ImageResources.BitmapResource34
+        Me.PngButton3.PressedImage = ImageResources.BitmapResource78
+        Me.PngButton3.Caption = ""
+        Me.PngButton3.HoverImage = ImageResources.BitmapResource56
+        Me.PngButton3.Opacity = 255
+        Me.PngButton3.LabelColor = System.Drawing.Color.White
+        Me.PngButton3.NormalImage = ImageResources.BitmapResource34
         Me.PngButton3.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton3.Enabled = False
         Me.PngButton3.Location = New System.Drawing.Point(300, 224)
@@ -198,12 +198,12 @@ Partial Class DataEntryForm
         '
         Me.PngButton2.BackColor = System.Drawing.Color.Transparent
         Me.PngButton2.BackgroundImage = ImageResources.BitmapResource34
-        Me.PngButton2.ButtonImage = ImageResources.BitmapResource78
-        Me.PngButton2.ButtonText = ""
-        Me.PngButton2.AltImage = ImageResources.BitmapResource56
-        Me.PngButton2.ButtonOpacity = 255
-        Me.PngButton2.ButtonBackColor = System.Drawing.Color.White
-        Me.PngButton2.HoverImage = ImageResources.BitmapResource34
+        Me.PngButton2.PressedImage = ImageResources.BitmapResource78
+        Me.PngButton2.Caption = ""
+        Me.PngButton2.HoverImage = ImageResources.BitmapResource56
+        Me.PngButton2.Opacity = 255
+        Me.PngButton2.LabelColor = System.Drawing.Color.White
+        Me.PngButton2.NormalImage = ImageResources.BitmapResource34
         Me.PngButton2.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton2.Enabled = False
         Me.PngButton2.Location = New System.Drawing.Point(300, 184)
@@ -216,12 +216,12 @@ Partial Class DataEntryForm
         '
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = ImageResources.BitmapResource34
-        Me.PngButton1.ButtonImage = ImageResources.BitmapResource78
-        Me.PngButton1.ButtonText = ""
-        Me.PngButton1.AltImage = ImageResources.BitmapResource56
-        Me.PngButton1.ButtonOpacity = 255
-        Me.PngButton1.ButtonBackColor = System.Drawing.Color.White
-        Me.PngButton1.HoverImage = ImageResources.BitmapResource34
+        Me.PngButton1.PressedImage = ImageResources.BitmapResource78
+        Me.PngButton1.Caption = ""
+        Me.PngButton1.HoverImage = ImageResources.BitmapResource56
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.LabelColor = System.Drawing.Color.White
+        Me.PngButton1.NormalImage = ImageResources.BitmapResource34
         Me.PngButton1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton1.Enabled = False
         Me.PngButton1.Location = New System.Drawing.Point(300, 144)
@@ -283,7 +283,7 @@ Partial Class DataEntryForm
         Me.MyTextBox12.CustomMenuEnabled = True
         Me.MyTextBox12.Size = New System.Drawing.Size(138, 21)
         Me.MyTextBox12.TabIndex = 11
-        Me.MyTextBox12.DataType = CustomTextBox.TextDataType.Digits
+        Me.MyTextBox12.DataType = CustomTextBox.TextDataType.Key
         '
         'Label12
         '
@@ -304,7 +304,7 @@ Partial Class DataEntryForm
         Me.MyTextBox11.CustomMenuEnabled = True
         Me.MyTextBox11.Size = New System.Drawing.Size(138, 21)
         Me.MyTextBox11.TabIndex = 10
-        Me.MyTextBox11.DataType = CustomTextBox.TextDataType.Number
+        Me.MyTextBox11.DataType = CustomTextBox.TextDataType.Num
         '
         'Label11
         '
@@ -325,7 +325,7 @@ Partial Class DataEntryForm
         Me.MyTextBox10.CustomMenuEnabled = True
         Me.MyTextBox10.Size = New System.Drawing.Size(138, 21)
         Me.MyTextBox10.TabIndex = 9
-        Me.MyTextBox10.DataType = CustomTextBox.TextDataType.Number
+        Me.MyTextBox10.DataType = CustomTextBox.TextDataType.Num
         '
         'Label10
         '
@@ -346,7 +346,7 @@ Partial Class DataEntryForm
         Me.MyTextBox9.CustomMenuEnabled = True
         Me.MyTextBox9.Size = New System.Drawing.Size(138, 21)
         Me.MyTextBox9.TabIndex = 8
-        Me.MyTextBox9.DataType = CustomTextBox.TextDataType.Number
+        Me.MyTextBox9.DataType = CustomTextBox.TextDataType.Num
         '
         'Label9
         '

@@ -57,7 +57,11 @@ Friend Class DataEntryForm
     Private Sub MyTextBox1_TextChanged(sender As Object, e As EventArgs) Handles MyTextBox1.TextChanged
         ' Blank or whitespace-only text clears the name instead of looking it up.
         If MyTextBox1.Text.Trim() <> "" Then
-            MyTextBox2.Text = CStr(AppStartup.ProcessRecords(MyTextBox1.Text.Trim(), 2))
+            ' Where the lookup's COM class is missing, MyTextBox2 keeps its text.
+            Try
+                MyTextBox2.Text = CStr(AppStartup.ProcessRecords(MyTextBox1.Text.Trim(), 2))
+            Catch ex As Exception
+            End Try
         Else
             MyTextBox2.Text = ""
         End If

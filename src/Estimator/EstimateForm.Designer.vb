@@ -233,7 +233,7 @@ Partial Class EstimateForm
         Me.MyTextBox2.TabIndex = 1
         Me.MyTextBox2.Text = hh.ResourceStrings.ahak(7520)
         Me.MyTextBox2.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
-        Me.MyTextBox2.DataType = App.Controls3.CustomTextBox.TextDataType.IntegerOnly
+        Me.MyTextBox2.DataType = App.Controls3.CustomTextBox.TextDataType.Key
         '
         'MyPanel9
         '
@@ -258,7 +258,7 @@ Partial Class EstimateForm
         Me.MyTextBox1.TabIndex = 0
         Me.MyTextBox1.Text = hh.ResourceStrings.ahak(36476)
         Me.MyTextBox1.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
-        Me.MyTextBox1.DataType = App.Controls3.CustomTextBox.TextDataType.DecimalNumber
+        Me.MyTextBox1.DataType = App.Controls3.CustomTextBox.TextDataType.Num
         '
         'MyPanel8
         '

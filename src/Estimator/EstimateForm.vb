@@ -7,6 +7,11 @@ Partial Friend Class EstimateForm
     Private maxid As Long
     Private drr As Object
 
+    Public Sub New(ByVal row As Object)
+        InitializeComponent()
+        sd = row
+    End Sub
+
     Private Sub EstimateForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.BorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         ' KeyPreview lets the form see Escape before the focused text box does.

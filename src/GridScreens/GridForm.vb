@@ -1,9 +1,16 @@
-Imports App.Estimates
 Imports App.Settings
 Imports Tokens
 
 Namespace GridScreens
 Friend Class GridForm
+    Dim row As Object
+    Dim Number As Long
+
+    Public Sub New(ByVal keyword As String, ByVal mode As Long, Optional ByVal flag As Boolean = False)
+        InitializeComponent()
+        row = keyword
+        Number = mode
+    End Sub
 
     Private Sub GridForm_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Dim iRowIndex As Integer
@@ -23,7 +30,7 @@ Friend Class GridForm
             row11 = Get电信收入行(iRowIndex)
             ' An empty Locale means no usable record, so no editor opens.
             If row11.Locale <> "" Then
-                Dim editForm As New EstimateForm(row11)
+                Dim editForm As New Estimator.EstimateForm(row11)
                 If editForm.ShowDialog() = DialogResult.OK Then
                     Me.Close()
                 Else
@@ -77,21 +84,18 @@ Friend Class GridForm
 
     Private Sub GridForm_BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         '对DataGridView控件的操作全部放在这个过程中执行
-        Static refreshArgument As Object
-        Static lastRefreshTime As Long
-        ' m is lastRefreshTime minus one, so the stored values 1, 2 and 3 pick the category, range
-        ' and name loads; any other value loads nothing. Both Static values keep their values
-        ' between runs.
-        Dim m As Long = lastRefreshTime - 1
+        ' Number 1, 2 and 3 pick the category, range and name loads; any other value loads
+        ' nothing.
+        Dim m As Long = Number - 1
         Select Case m
             Case 0
                 ' The grid belongs to the UI thread, so the DataTable is loaded here on the worker
-                ' thread and handed to the grid through Invoke.
-                Me.Invoke(New EventHandler(AddressOf SubControlAsync), DataAccess15.LoadTableByCategory(refreshArgument))
+                ' thread and handed to the grid through Invoke, as the sender with empty EventArgs.
+                Me.Invoke(New EventHandler(AddressOf SubControlAsync), DataAccess15.LoadTableByCategory(row), EventArgs.Empty)
             Case 1
-                Me.Invoke(New EventHandler(AddressOf SubControlAsync), DataAccess15.LoadTableByRange(refreshArgument))
+                Me.Invoke(New EventHandler(AddressOf SubControlAsync), DataAccess15.LoadTableByRange(row), EventArgs.Empty)
             Case 2
-                Me.Invoke(New EventHandler(AddressOf SubControlAsync), DataAccess15.LoadTableByName(refreshArgument))
+                Me.Invoke(New EventHandler(AddressOf SubControlAsync), DataAccess15.LoadTableByName(row), EventArgs.Empty)
         End Select
     End Sub
 
@@ -113,7 +117,7 @@ Friend Class GridForm
             iRowIndex = DataGridView1.CurrentCell.RowIndex '获得当前活动单元格所在行索引
             row11 = Get电信收入行(iRowIndex)
             If row11.Locale <> "" Then
-                Dim editForm As New EstimateForm(row11)
+                Dim editForm As New Estimator.EstimateForm(row11)
                 If editForm.ShowDialog() = DialogResult.OK Then
                     Me.Close()
                 Else

@@ -74,10 +74,10 @@ Partial Class DetailsForm
         Me.Button2.Image = Global.App.Imaging.ImageResources.BitmapResource2076
         Me.Button2.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Button2.Location = New System.Drawing.Point(351, 11)
-        Me.Button2.Name = Global.hh.ResourceStrings.GetString(32964)
+        Me.Button2.Name = hh.ResourceStrings.GetString(32964)
         Me.Button2.Size = New System.Drawing.Size(91, 29)
         Me.Button2.TabIndex = 14
-        Me.Button2.Text = Global.hh.ResourceStrings.GetString(57274)
+        Me.Button2.Text = hh.ResourceStrings.GetString(57274)
         Me.Button2.UseVisualStyleBackColor = True
         '
         'Panel11
@@ -87,7 +87,7 @@ Partial Class DetailsForm
         Me.Panel11.Controls.Add(Me.Button2)
         Me.Panel11.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.Panel11.Location = New System.Drawing.Point(0, 384)
-        Me.Panel11.Name = Global.hh.ResourceStrings.GetString(60360)
+        Me.Panel11.Name = hh.ResourceStrings.GetString(60360)
         Me.Panel11.Size = New System.Drawing.Size(583, 50)
         Me.Panel11.TabIndex = 33
         '
@@ -96,96 +96,96 @@ Partial Class DetailsForm
         Me.Button1.Image = Global.App.Imaging.ImageResources.BitmapResource2004
         Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Button1.Location = New System.Drawing.Point(462, 11)
-        Me.Button1.Name = Global.hh.ResourceStrings.GetString(32946)
+        Me.Button1.Name = hh.ResourceStrings.GetString(32946)
         Me.Button1.Size = New System.Drawing.Size(91, 29)
         Me.Button1.TabIndex = 15
-        Me.Button1.Text = Global.hh.ResourceStrings.GetString(12250)
+        Me.Button1.Text = hh.ResourceStrings.GetString(12250)
         Me.Button1.UseVisualStyleBackColor = True
         '
         'PngButton5
         '
         Me.PngButton5.BackColor = System.Drawing.Color.Transparent
         Me.PngButton5.BackgroundImage = Global.App.Imaging.ImageResources.BitmapResource34
-        Me.PngButton5.DownImage = Global.App.Imaging.ImageResources.BitmapResource78
+        Me.PngButton5.PressedImage = Global.App.Imaging.ImageResources.BitmapResource78
         Me.PngButton5.Caption = ""
         Me.PngButton5.HoverImage = Global.App.Imaging.ImageResources.BitmapResource56
-        Me.PngButton5.Alpha = 255
-        Me.PngButton5.CaptionColor = System.Drawing.Color.White
+        Me.PngButton5.Opacity = 255
+        Me.PngButton5.LabelColor = System.Drawing.Color.White
         Me.PngButton5.NormalImage = Global.App.Imaging.ImageResources.BitmapResource34
         Me.PngButton5.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton5.Location = New System.Drawing.Point(300, 301)
-        Me.PngButton5.Name = Global.hh.ResourceStrings.GetString(60378)
+        Me.PngButton5.Name = hh.ResourceStrings.GetString(60378)
         Me.PngButton5.Size = New System.Drawing.Size(21, 21)
         Me.PngButton5.TabIndex = 60
-        Me.ToolTip1.SetToolTip(Me.PngButton5, Global.hh.ResourceStrings.GetString(57266))
+        Me.ToolTip1.SetToolTip(Me.PngButton5, hh.ResourceStrings.GetString(57266))
         '
         'PngButton4
         '
         Me.PngButton4.BackColor = System.Drawing.Color.Transparent
         Me.PngButton4.BackgroundImage = Global.App.Imaging.ImageResources.BitmapResource34
-        Me.PngButton4.DownImage = Global.App.Imaging.ImageResources.BitmapResource78
+        Me.PngButton4.PressedImage = Global.App.Imaging.ImageResources.BitmapResource78
         Me.PngButton4.Caption = ""
         Me.PngButton4.HoverImage = Global.App.Imaging.ImageResources.BitmapResource56
-        Me.PngButton4.Alpha = 255
-        Me.PngButton4.CaptionColor = System.Drawing.Color.White
+        Me.PngButton4.Opacity = 255
+        Me.PngButton4.LabelColor = System.Drawing.Color.White
         Me.PngButton4.NormalImage = Global.App.Imaging.ImageResources.BitmapResource34
         Me.PngButton4.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton4.Location = New System.Drawing.Point(300, 261)
-        Me.PngButton4.Name = Global.hh.ResourceStrings.GetString(60402)
+        Me.PngButton4.Name = hh.ResourceStrings.GetString(60402)
         Me.PngButton4.Size = New System.Drawing.Size(21, 21)
         Me.PngButton4.TabIndex = 59
-        Me.ToolTip1.SetToolTip(Me.PngButton4, Global.hh.ResourceStrings.GetString(57266))
+        Me.ToolTip1.SetToolTip(Me.PngButton4, hh.ResourceStrings.GetString(57266))
         '
         'PngButton3
         '
         Me.PngButton3.BackColor = System.Drawing.Color.Transparent
         Me.PngButton3.BackgroundImage = Global.App.Imaging.ImageResources.BitmapResource34
-        Me.PngButton3.DownImage = Global.App.Imaging.ImageResources.BitmapResource78
+        Me.PngButton3.PressedImage = Global.App.Imaging.ImageResources.BitmapResource78
         Me.PngButton3.Caption = ""
         Me.PngButton3.HoverImage = Global.App.Imaging.ImageResources.BitmapResource56
-        Me.PngButton3.Alpha = 255
-        Me.PngButton3.CaptionColor = System.Drawing.Color.White
+        Me.PngButton3.Opacity = 255
+        Me.PngButton3.LabelColor = System.Drawing.Color.White
         Me.PngButton3.NormalImage = Global.App.Imaging.ImageResources.BitmapResource34
         Me.PngButton3.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton3.Location = New System.Drawing.Point(300, 221)
-        Me.PngButton3.Name = Global.hh.ResourceStrings.GetString(60426)
+        Me.PngButton3.Name = hh.ResourceStrings.GetString(60426)
         Me.PngButton3.Size = New System.Drawing.Size(21, 21)
         Me.PngButton3.TabIndex = 58
-        Me.ToolTip1.SetToolTip(Me.PngButton3, Global.hh.ResourceStrings.GetString(57266))
+        Me.ToolTip1.SetToolTip(Me.PngButton3, hh.ResourceStrings.GetString(57266))
         '
         'PngButton2
         '
         Me.PngButton2.BackColor = System.Drawing.Color.Transparent
         Me.PngButton2.BackgroundImage = Global.App.Imaging.ImageResources.BitmapResource34
-        Me.PngButton2.DownImage = Global.App.Imaging.ImageResources.BitmapResource78
+        Me.PngButton2.PressedImage = Global.App.Imaging.ImageResources.BitmapResource78
         Me.PngButton2.Caption = ""
         Me.PngButton2.HoverImage = Global.App.Imaging.ImageResources.BitmapResource56
-        Me.PngButton2.Alpha = 255
-        Me.PngButton2.CaptionColor = System.Drawing.Color.White
+        Me.PngButton2.Opacity = 255
+        Me.PngButton2.LabelColor = System.Drawing.Color.White
         Me.PngButton2.NormalImage = Global.App.Imaging.ImageResources.BitmapResource34
         Me.PngButton2.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton2.Location = New System.Drawing.Point(300, 181)
-        Me.PngButton2.Name = Global.hh.ResourceStrings.GetString(60450)
+        Me.PngButton2.Name = hh.ResourceStrings.GetString(60450)
         Me.PngButton2.Size = New System.Drawing.Size(21, 21)
         Me.PngButton2.TabIndex = 57
-        Me.ToolTip1.SetToolTip(Me.PngButton2, Global.hh.ResourceStrings.GetString(57266))
+        Me.ToolTip1.SetToolTip(Me.PngButton2, hh.ResourceStrings.GetString(57266))
         '
         'PngButton1
         '
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = Global.App.Imaging.ImageResources.BitmapResource34
-        Me.PngButton1.DownImage = Global.App.Imaging.ImageResources.BitmapResource78
+        Me.PngButton1.PressedImage = Global.App.Imaging.ImageResources.BitmapResource78
         Me.PngButton1.Caption = ""
         Me.PngButton1.HoverImage = Global.App.Imaging.ImageResources.BitmapResource56
-        Me.PngButton1.Alpha = 255
-        Me.PngButton1.CaptionColor = System.Drawing.Color.White
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.LabelColor = System.Drawing.Color.White
         Me.PngButton1.NormalImage = Global.App.Imaging.ImageResources.BitmapResource34
         Me.PngButton1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton1.Location = New System.Drawing.Point(300, 141)
-        Me.PngButton1.Name = Global.hh.ResourceStrings.GetString(12076)
+        Me.PngButton1.Name = hh.ResourceStrings.GetString(12076)
         Me.PngButton1.Size = New System.Drawing.Size(21, 21)
         Me.PngButton1.TabIndex = 56
-        Me.ToolTip1.SetToolTip(Me.PngButton1, Global.hh.ResourceStrings.GetString(57266))
+        Me.ToolTip1.SetToolTip(Me.PngButton1, hh.ResourceStrings.GetString(57266))
         '
         'Panel3
         '
@@ -225,7 +225,7 @@ Partial Class DetailsForm
         Me.Panel3.Controls.Add(Me.Label1)
         Me.Panel3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel3.Location = New System.Drawing.Point(0, 0)
-        Me.Panel3.Name = Global.hh.ResourceStrings.GetString(2634)
+        Me.Panel3.Name = hh.ResourceStrings.GetString(2634)
         Me.Panel3.Size = New System.Drawing.Size(583, 384)
         Me.Panel3.TabIndex = 40
         '
@@ -235,7 +235,7 @@ Partial Class DetailsForm
         Me.MyTextBox8.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
         Me.MyTextBox8.FormattingEnabled = True
         Me.MyTextBox8.Location = New System.Drawing.Point(89, 302)
-        Me.MyTextBox8.Name = Global.hh.ResourceStrings.GetString(33358)
+        Me.MyTextBox8.Name = hh.ResourceStrings.GetString(33358)
         Me.MyTextBox8.HintText = ""
         Me.MyTextBox8.ShowContextMenu = True
         Me.MyTextBox8.AutoCompleteEnabled = True
@@ -248,7 +248,7 @@ Partial Class DetailsForm
         Me.MyTextBox7.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
         Me.MyTextBox7.FormattingEnabled = True
         Me.MyTextBox7.Location = New System.Drawing.Point(89, 261)
-        Me.MyTextBox7.Name = Global.hh.ResourceStrings.GetString(33390)
+        Me.MyTextBox7.Name = hh.ResourceStrings.GetString(33390)
         Me.MyTextBox7.HintText = ""
         Me.MyTextBox7.ShowContextMenu = True
         Me.MyTextBox7.AutoCompleteEnabled = True
@@ -261,7 +261,7 @@ Partial Class DetailsForm
         Me.MyTextBox6.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
         Me.MyTextBox6.FormattingEnabled = True
         Me.MyTextBox6.Location = New System.Drawing.Point(89, 222)
-        Me.MyTextBox6.Name = Global.hh.ResourceStrings.GetString(33422)
+        Me.MyTextBox6.Name = hh.ResourceStrings.GetString(33422)
         Me.MyTextBox6.HintText = ""
         Me.MyTextBox6.ShowContextMenu = True
         Me.MyTextBox6.AutoCompleteEnabled = True
@@ -274,7 +274,7 @@ Partial Class DetailsForm
         Me.MyTextBox5.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
         Me.MyTextBox5.FormattingEnabled = True
         Me.MyTextBox5.Location = New System.Drawing.Point(89, 182)
-        Me.MyTextBox5.Name = Global.hh.ResourceStrings.GetString(19854)
+        Me.MyTextBox5.Name = hh.ResourceStrings.GetString(19854)
         Me.MyTextBox5.HintText = ""
         Me.MyTextBox5.ShowContextMenu = True
         Me.MyTextBox5.AutoCompleteEnabled = True
@@ -287,7 +287,7 @@ Partial Class DetailsForm
         Me.MyTextBox4.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
         Me.MyTextBox4.FormattingEnabled = True
         Me.MyTextBox4.Location = New System.Drawing.Point(89, 143)
-        Me.MyTextBox4.Name = Global.hh.ResourceStrings.GetString(19768)
+        Me.MyTextBox4.Name = hh.ResourceStrings.GetString(19768)
         Me.MyTextBox4.HintText = ""
         Me.MyTextBox4.ShowContextMenu = True
         Me.MyTextBox4.AutoCompleteEnabled = True
@@ -297,7 +297,7 @@ Partial Class DetailsForm
         'MyTextBox13
         '
         Me.MyTextBox13.Location = New System.Drawing.Point(89, 339)
-        Me.MyTextBox13.Name = Global.hh.ResourceStrings.GetString(33042)
+        Me.MyTextBox13.Name = hh.ResourceStrings.GetString(33042)
         Me.MyTextBox13.PromptText = ""
         Me.MyTextBox13.CustomMenuEnabled = True
         Me.MyTextBox13.Size = New System.Drawing.Size(463, 21)
@@ -308,153 +308,153 @@ Partial Class DetailsForm
         Me.Label14.AutoSize = True
         Me.Label14.BackColor = System.Drawing.Color.Transparent
         Me.Label14.Location = New System.Drawing.Point(30, 343)
-        Me.Label14.Name = Global.hh.ResourceStrings.GetString(33068)
+        Me.Label14.Name = hh.ResourceStrings.GetString(33068)
         Me.Label14.Size = New System.Drawing.Size(29, 12)
         Me.Label14.TabIndex = 54
-        Me.Label14.Text = Global.hh.ResourceStrings.GetString(33034)
+        Me.Label14.Text = hh.ResourceStrings.GetString(33034)
         '
         'MyTextBox14
         '
         Me.MyTextBox14.ForeColor = System.Drawing.Color.Black
         Me.MyTextBox14.FormattingEnabled = True
-        Me.MyTextBox14.Items.AddRange(New Object() {Global.hh.ResourceStrings.GetString(60474), Global.hh.ResourceStrings.GetString(53204)})
+        Me.MyTextBox14.Items.AddRange(New Object() {hh.ResourceStrings.GetString(60474), hh.ResourceStrings.GetString(53204)})
         Me.MyTextBox14.Location = New System.Drawing.Point(414, 181)
-        Me.MyTextBox14.Name = Global.hh.ResourceStrings.GetString(33096)
+        Me.MyTextBox14.Name = hh.ResourceStrings.GetString(33096)
         Me.MyTextBox14.HintText = ""
         Me.MyTextBox14.ShowContextMenu = True
         Me.MyTextBox14.Size = New System.Drawing.Size(138, 20)
         Me.MyTextBox14.TabIndex = 12
-        Me.MyTextBox14.Text = Global.hh.ResourceStrings.GetString(53204)
+        Me.MyTextBox14.Text = hh.ResourceStrings.GetString(53204)
         '
         'Label13
         '
         Me.Label13.AutoSize = True
         Me.Label13.BackColor = System.Drawing.Color.Transparent
         Me.Label13.Location = New System.Drawing.Point(367, 185)
-        Me.Label13.Name = Global.hh.ResourceStrings.GetString(33174)
+        Me.Label13.Name = hh.ResourceStrings.GetString(33174)
         Me.Label13.Size = New System.Drawing.Size(29, 12)
         Me.Label13.TabIndex = 52
-        Me.Label13.Text = Global.hh.ResourceStrings.GetString(60480)
+        Me.Label13.Text = hh.ResourceStrings.GetString(60480)
         '
         'MyTextBox12
         '
         Me.MyTextBox12.Location = New System.Drawing.Point(414, 142)
-        Me.MyTextBox12.Name = Global.hh.ResourceStrings.GetString(33148)
+        Me.MyTextBox12.Name = hh.ResourceStrings.GetString(33148)
         Me.MyTextBox12.PromptText = ""
         Me.MyTextBox12.CustomMenuEnabled = True
         Me.MyTextBox12.Size = New System.Drawing.Size(138, 21)
         Me.MyTextBox12.TabIndex = 11
-        Me.MyTextBox12.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Number
+        Me.MyTextBox12.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Key
         '
         'Label12
         '
         Me.Label12.AutoSize = True
         Me.Label12.BackColor = System.Drawing.Color.Transparent
         Me.Label12.Location = New System.Drawing.Point(367, 146)
-        Me.Label12.Name = Global.hh.ResourceStrings.GetString(33226)
+        Me.Label12.Name = hh.ResourceStrings.GetString(33226)
         Me.Label12.Size = New System.Drawing.Size(41, 12)
         Me.Label12.TabIndex = 50
-        Me.Label12.Text = Global.hh.ResourceStrings.GetString(33086)
+        Me.Label12.Text = hh.ResourceStrings.GetString(33086)
         '
         'MyTextBox11
         '
         Me.MyTextBox11.Location = New System.Drawing.Point(414, 101)
-        Me.MyTextBox11.Name = Global.hh.ResourceStrings.GetString(33200)
+        Me.MyTextBox11.Name = hh.ResourceStrings.GetString(33200)
         Me.MyTextBox11.PromptText = ""
         Me.MyTextBox11.CustomMenuEnabled = True
         Me.MyTextBox11.Size = New System.Drawing.Size(138, 21)
         Me.MyTextBox11.TabIndex = 10
-        Me.MyTextBox11.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Float
+        Me.MyTextBox11.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Num
         '
         'Label11
         '
         Me.Label11.AutoSize = True
         Me.Label11.BackColor = System.Drawing.Color.Transparent
         Me.Label11.Location = New System.Drawing.Point(367, 105)
-        Me.Label11.Name = Global.hh.ResourceStrings.GetString(33280)
+        Me.Label11.Name = hh.ResourceStrings.GetString(33280)
         Me.Label11.Size = New System.Drawing.Size(41, 12)
         Me.Label11.TabIndex = 48
-        Me.Label11.Text = Global.hh.ResourceStrings.GetString(33298)
+        Me.Label11.Text = hh.ResourceStrings.GetString(33298)
         '
         'MyTextBox10
         '
         Me.MyTextBox10.Location = New System.Drawing.Point(414, 61)
-        Me.MyTextBox10.Name = Global.hh.ResourceStrings.GetString(33254)
+        Me.MyTextBox10.Name = hh.ResourceStrings.GetString(33254)
         Me.MyTextBox10.PromptText = ""
         Me.MyTextBox10.CustomMenuEnabled = True
         Me.MyTextBox10.Size = New System.Drawing.Size(138, 21)
         Me.MyTextBox10.TabIndex = 9
-        Me.MyTextBox10.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Float
+        Me.MyTextBox10.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Num
         '
         'Label10
         '
         Me.Label10.AutoSize = True
         Me.Label10.BackColor = System.Drawing.Color.Transparent
         Me.Label10.Location = New System.Drawing.Point(367, 65)
-        Me.Label10.Name = Global.hh.ResourceStrings.GetString(33332)
+        Me.Label10.Name = hh.ResourceStrings.GetString(33332)
         Me.Label10.Size = New System.Drawing.Size(29, 12)
         Me.Label10.TabIndex = 46
-        Me.Label10.Text = Global.hh.ResourceStrings.GetString(33350)
+        Me.Label10.Text = hh.ResourceStrings.GetString(33350)
         '
         'MyTextBox9
         '
         Me.MyTextBox9.Location = New System.Drawing.Point(414, 20)
-        Me.MyTextBox9.Name = Global.hh.ResourceStrings.GetString(33308)
+        Me.MyTextBox9.Name = hh.ResourceStrings.GetString(33308)
         Me.MyTextBox9.PromptText = ""
         Me.MyTextBox9.CustomMenuEnabled = True
         Me.MyTextBox9.Size = New System.Drawing.Size(138, 21)
         Me.MyTextBox9.TabIndex = 8
-        Me.MyTextBox9.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Float
+        Me.MyTextBox9.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Num
         '
         'Label9
         '
         Me.Label9.AutoSize = True
         Me.Label9.BackColor = System.Drawing.Color.Transparent
         Me.Label9.Location = New System.Drawing.Point(367, 24)
-        Me.Label9.Name = Global.hh.ResourceStrings.GetString(21286)
+        Me.Label9.Name = hh.ResourceStrings.GetString(21286)
         Me.Label9.Size = New System.Drawing.Size(29, 12)
         Me.Label9.TabIndex = 44
-        Me.Label9.Text = Global.hh.ResourceStrings.GetString(33382)
+        Me.Label9.Text = hh.ResourceStrings.GetString(33382)
         '
         'Label8
         '
         Me.Label8.AutoSize = True
         Me.Label8.BackColor = System.Drawing.Color.Transparent
         Me.Label8.Location = New System.Drawing.Point(30, 305)
-        Me.Label8.Name = Global.hh.ResourceStrings.GetString(19930)
+        Me.Label8.Name = hh.ResourceStrings.GetString(19930)
         Me.Label8.Size = New System.Drawing.Size(53, 12)
         Me.Label8.TabIndex = 42
-        Me.Label8.Text = Global.hh.ResourceStrings.GetString(60488)
+        Me.Label8.Text = hh.ResourceStrings.GetString(60488)
         '
         'Label7
         '
         Me.Label7.AutoSize = True
         Me.Label7.BackColor = System.Drawing.Color.Transparent
         Me.Label7.Location = New System.Drawing.Point(30, 265)
-        Me.Label7.Name = Global.hh.ResourceStrings.GetString(19878)
+        Me.Label7.Name = hh.ResourceStrings.GetString(19878)
         Me.Label7.Size = New System.Drawing.Size(53, 12)
         Me.Label7.TabIndex = 40
-        Me.Label7.Text = Global.hh.ResourceStrings.GetString(60500)
+        Me.Label7.Text = hh.ResourceStrings.GetString(60500)
         '
         'Label6
         '
         Me.Label6.AutoSize = True
         Me.Label6.BackColor = System.Drawing.Color.Transparent
         Me.Label6.Location = New System.Drawing.Point(30, 225)
-        Me.Label6.Name = Global.hh.ResourceStrings.GetString(12830)
+        Me.Label6.Name = hh.ResourceStrings.GetString(12830)
         Me.Label6.Size = New System.Drawing.Size(53, 12)
         Me.Label6.TabIndex = 38
-        Me.Label6.Text = Global.hh.ResourceStrings.GetString(60512)
+        Me.Label6.Text = hh.ResourceStrings.GetString(60512)
         '
         'Label5
         '
         Me.Label5.AutoSize = True
         Me.Label5.BackColor = System.Drawing.Color.Transparent
         Me.Label5.Location = New System.Drawing.Point(30, 185)
-        Me.Label5.Name = Global.hh.ResourceStrings.GetString(3404)
+        Me.Label5.Name = hh.ResourceStrings.GetString(3404)
         Me.Label5.Size = New System.Drawing.Size(53, 12)
         Me.Label5.TabIndex = 36
-        Me.Label5.Text = Global.hh.ResourceStrings.GetString(60524)
+        Me.Label5.Text = hh.ResourceStrings.GetString(60524)
         '
         'Label4
         '
@@ -462,15 +462,15 @@ Partial Class DetailsForm
         Me.Label4.BackColor = System.Drawing.Color.Transparent
         Me.Label4.ForeColor = System.Drawing.Color.Blue
         Me.Label4.Location = New System.Drawing.Point(30, 145)
-        Me.Label4.Name = Global.hh.ResourceStrings.GetString(3346)
+        Me.Label4.Name = hh.ResourceStrings.GetString(3346)
         Me.Label4.Size = New System.Drawing.Size(53, 12)
         Me.Label4.TabIndex = 34
-        Me.Label4.Text = Global.hh.ResourceStrings.GetString(35248)
+        Me.Label4.Text = hh.ResourceStrings.GetString(35248)
         '
         'MyTextBox3
         '
         Me.MyTextBox3.Location = New System.Drawing.Point(89, 101)
-        Me.MyTextBox3.Name = Global.hh.ResourceStrings.GetString(19724)
+        Me.MyTextBox3.Name = hh.ResourceStrings.GetString(19724)
         Me.MyTextBox3.PromptText = ""
         Me.MyTextBox3.CustomMenuEnabled = True
         Me.MyTextBox3.Size = New System.Drawing.Size(232, 21)
@@ -482,15 +482,15 @@ Partial Class DetailsForm
         Me.Label3.BackColor = System.Drawing.Color.Transparent
         Me.Label3.ForeColor = System.Drawing.Color.Blue
         Me.Label3.Location = New System.Drawing.Point(30, 105)
-        Me.Label3.Name = Global.hh.ResourceStrings.GetString(3254)
+        Me.Label3.Name = hh.ResourceStrings.GetString(3254)
         Me.Label3.Size = New System.Drawing.Size(53, 12)
         Me.Label3.TabIndex = 32
-        Me.Label3.Text = Global.hh.ResourceStrings.GetString(60536)
+        Me.Label3.Text = hh.ResourceStrings.GetString(60536)
         '
         'MyTextBox2
         '
         Me.MyTextBox2.Location = New System.Drawing.Point(89, 60)
-        Me.MyTextBox2.Name = Global.hh.ResourceStrings.GetString(12856)
+        Me.MyTextBox2.Name = hh.ResourceStrings.GetString(12856)
         Me.MyTextBox2.PromptText = ""
         Me.MyTextBox2.CustomMenuEnabled = True
         Me.MyTextBox2.Size = New System.Drawing.Size(232, 21)
@@ -502,15 +502,15 @@ Partial Class DetailsForm
         Me.Label2.BackColor = System.Drawing.Color.Transparent
         Me.Label2.ForeColor = System.Drawing.Color.Blue
         Me.Label2.Location = New System.Drawing.Point(30, 64)
-        Me.Label2.Name = Global.hh.ResourceStrings.GetString(3420)
+        Me.Label2.Name = hh.ResourceStrings.GetString(3420)
         Me.Label2.Size = New System.Drawing.Size(41, 12)
         Me.Label2.TabIndex = 30
-        Me.Label2.Text = Global.hh.ResourceStrings.GetString(33244)
+        Me.Label2.Text = hh.ResourceStrings.GetString(33244)
         '
         'MyTextBox1
         '
         Me.MyTextBox1.Location = New System.Drawing.Point(89, 20)
-        Me.MyTextBox1.Name = Global.hh.ResourceStrings.GetString(12662)
+        Me.MyTextBox1.Name = hh.ResourceStrings.GetString(12662)
         Me.MyTextBox1.PromptText = ""
         Me.MyTextBox1.CustomMenuEnabled = True
         Me.MyTextBox1.Size = New System.Drawing.Size(232, 21)
@@ -522,10 +522,10 @@ Partial Class DetailsForm
         Me.Label1.BackColor = System.Drawing.Color.Transparent
         Me.Label1.ForeColor = System.Drawing.Color.Blue
         Me.Label1.Location = New System.Drawing.Point(30, 24)
-        Me.Label1.Name = Global.hh.ResourceStrings.GetString(3314)
+        Me.Label1.Name = hh.ResourceStrings.GetString(3314)
         Me.Label1.Size = New System.Drawing.Size(53, 12)
         Me.Label1.TabIndex = 28
-        Me.Label1.Text = Global.hh.ResourceStrings.GetString(33486)
+        Me.Label1.Text = hh.ResourceStrings.GetString(33486)
         '
         'DetailsForm
         '
@@ -537,11 +537,11 @@ Partial Class DetailsForm
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = Global.hh.ResourceStrings.GetString(57950)
+        Me.Name = hh.ResourceStrings.GetString(57950)
         Me.ShowIcon = False
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = Global.hh.ResourceStrings.GetString(57950)
+        Me.Text = hh.ResourceStrings.GetString(57950)
         Me.Panel11.ResumeLayout(False)
         Me.Panel3.ResumeLayout(False)
         Me.Panel3.PerformLayout()

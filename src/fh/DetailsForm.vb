@@ -156,6 +156,43 @@ Friend Class DetailsForm
     End Sub
 
     ''' <summary>
+    ''' Fills the five dropdown lists from index 1 on the worker thread, with the code, date and
+    ''' period of the record being edited; each flag tells whether its list found rows.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As DoWorkEventArgs)
+        bunad = DataAccess15.TryReadRow(zhshu)
+        bundwd = DataAccess15.TryReadRecordPair(hydengj, cxbianliang.Locale, cxbianliang.TimeZone)
+        bunxzq = DataAccess15.TryReadNamedRecord(beiz, cxbianliang.Language, cxbianliang.Locale)
+        bundoo = DataAccess15.TryReadSequence(qianb, cxbianliang.Language, cxbianliang.Locale)
+        bundh = DataAccess15.TryReadBatch(wchi, cxbianliang.TimeZone, cxbianliang.Locale)
+    End Sub
+
+    ''' <summary>
+    ''' Each button beside a dropdown reloads the lists; a click while they load is ignored.
+    ''' </summary>
+    Private Sub PngButton1_MouseClick(ByVal sender As System.Object, ByVal e As MouseEventArgs)
+        If Not Me.BackgroundWorker1.IsBusy Then
+            Me.BackgroundWorker1.RunWorkerAsync()
+        End If
+    End Sub
+
+    Private Sub PngButton2_MouseClick(ByVal sender As System.Object, ByVal e As MouseEventArgs)
+        PngButton1_MouseClick(sender, e)
+    End Sub
+
+    Private Sub PngButton3_MouseClick(ByVal sender As System.Object, ByVal e As MouseEventArgs)
+        PngButton1_MouseClick(sender, e)
+    End Sub
+
+    Private Sub PngButton4_MouseClick(ByVal sender As System.Object, ByVal e As MouseEventArgs)
+        PngButton1_MouseClick(sender, e)
+    End Sub
+
+    Private Sub PngButton5_MouseClick(ByVal sender As System.Object, ByVal e As MouseEventArgs)
+        PngButton1_MouseClick(sender, e)
+    End Sub
+
+    ''' <summary>
     ''' Runs on the UI thread, so the dropdowns can be touched here.
     ''' </summary>
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -203,9 +240,12 @@ Friend Class DetailsForm
 
     Private Sub MyTextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyTextBox1.TextChanged
         If MyTextBox1.Text.Trim <> "" Then
-            ' MyTextBox2 is always rewritten from MyTextBox1, and clearing MyTextBox1 clears it
-            ' too.
-            MyTextBox2.Text = CStr(AppStartup.ProcessRecords(MyTextBox1.Text.Trim, 2))
+            ' MyTextBox2 is rewritten from MyTextBox1, and clearing MyTextBox1 clears it too.
+            ' Where the lookup's COM class is missing, MyTextBox2 keeps its text.
+            Try
+                MyTextBox2.Text = CStr(AppStartup.ProcessRecords(MyTextBox1.Text.Trim, 2))
+            Catch ex As Exception
+            End Try
         Else
             MyTextBox2.Text = ""
         End If

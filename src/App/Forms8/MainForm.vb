@@ -31,7 +31,7 @@ Friend Class MainForm
                     e.Handled = True
                     ' A new StartupSequence is assigned before each GridForm opens.
                     Global.App.AppStartup.Sequence = New Global.App.Runtime.StartupSequence()
-                    Dim tz1 As New Global.Models3.GridForm(MyTextBox1.Text.Trim(), 1, False)
+                    Dim tz1 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 1, False)
                     ' ShowDialog blocks, so this box closes only after the grid window is closed.
                     tz1.ShowDialog()
                     Me.Close()
@@ -44,7 +44,7 @@ Friend Class MainForm
                     If Global.Tokens.DataAccess15.TryReadEntries(MyTextBox1.Text.Trim()) Then
                         e.Handled = True
                         Global.App.AppStartup.Sequence = New Global.App.Runtime.StartupSequence()
-                        Dim tz2 As New Global.Models3.GridForm(MyTextBox1.Text.Trim(), 2, False)
+                        Dim tz2 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 2, False)
                         tz2.ShowDialog()
                         Me.Close()
                     End If
@@ -52,7 +52,7 @@ Friend Class MainForm
                     If Global.Tokens.DataAccess15.TryLoadStatusRows(MyTextBox1.Text.Trim()) Then
                         e.Handled = True
                         Global.App.AppStartup.Sequence = New Global.App.Runtime.StartupSequence()
-                        Dim tz3 As New Global.Models3.GridForm(MyTextBox1.Text.Trim(), 3, False)
+                        Dim tz3 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 3, False)
                         tz3.ShowDialog()
                         Me.Close()
                     End If
@@ -74,7 +74,7 @@ Friend Class MainForm
             If sz_qian Then
                 If Global.Tokens.DataAccess15.TryReadStatusFlag(MyTextBox1.Text.Trim()) Then
                     Global.App.AppStartup.Sequence = New Global.App.Runtime.StartupSequence()
-                    Dim tz1 As New Global.Models3.GridForm(MyTextBox1.Text.Trim(), 1, False)
+                    Dim tz1 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 1, False)
                     tz1.ShowDialog()
                     Me.Close()
                 End If
@@ -83,14 +83,14 @@ Friend Class MainForm
                 If zi_qian Then
                     If Global.Tokens.DataAccess15.TryReadEntries(MyTextBox1.Text.Trim()) Then
                         Global.App.AppStartup.Sequence = New Global.App.Runtime.StartupSequence()
-                        Dim tz2 As New Global.Models3.GridForm(MyTextBox1.Text.Trim(), 2, False)
+                        Dim tz2 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 2, False)
                         tz2.ShowDialog()
                         Me.Close()
                     End If
                 Else
                     If Global.Tokens.DataAccess15.TryLoadStatusRows(MyTextBox1.Text.Trim()) Then
                         Global.App.AppStartup.Sequence = New Global.App.Runtime.StartupSequence()
-                        Dim tz3 As New Global.Models3.GridForm(MyTextBox1.Text.Trim(), 3, False)
+                        Dim tz3 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 3, False)
                         tz3.ShowDialog()
                         Me.Close()
                     End If

@@ -26,7 +26,7 @@ Partial Class PasswordForm
         Dim 查询不为空 As Boolean = Me.MyTextBox1.Text.Trim <> ""
         Select Case 查询不为空
             Case True       '查询不为空时才进行查询的操作
-                ' The first character of the trimmed text picks the mode passed to DataLoadForm:
+                ' The first character of the trimmed text picks the mode passed to GridForm:
                 ' digit 1, cased letter 2, anything else 3.
                 Select Case Char.IsDigit(CChar(Mid(Me.MyTextBox1.Text.Trim, 1, 1)))
                     Case True
@@ -37,8 +37,8 @@ Partial Class PasswordForm
                                 ' Handled stops the Enter character from reaching the text box,
                                 ' but only on the path that opens results.
                                 e.Handled = True
-                                Global.App.AppStartup.CurrentStateMachine = New Global.Effects.StateMachine
-                                Dim 数字查询 As New Global.DataLoading.DataLoadForm(Me.MyTextBox1.Text.Trim, 1)
+                                Global.App.AppStartup.CurrentState = New Global.Effects.StateMachine
+                                Dim 数字查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 1)
                                 数字查询.ShowDialog()
                                 ' ShowDialog blocks, so this dialog closes only after the results
                                 ' window is closed.
@@ -52,8 +52,8 @@ Partial Class PasswordForm
                                 Select Case Global.Tokens.DataAccess15.TryReadEntries(Me.MyTextBox1.Text.Trim)
                                     Case True
                                         e.Handled = True
-                                        Global.App.AppStartup.CurrentStateMachine = New Global.Effects.StateMachine
-                                        Dim 字母查询 As New Global.DataLoading.DataLoadForm(Me.MyTextBox1.Text.Trim, 2)
+                                        Global.App.AppStartup.CurrentState = New Global.Effects.StateMachine
+                                        Dim 字母查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 2)
                                         字母查询.ShowDialog()
                                         Me.Close()
                                 End Select
@@ -61,8 +61,8 @@ Partial Class PasswordForm
                                 Select Case Global.Tokens.DataAccess15.TryLoadStatusRows(Me.MyTextBox1.Text.Trim)
                                     Case True
                                         e.Handled = True
-                                        Global.App.AppStartup.CurrentStateMachine = New Global.Effects.StateMachine
-                                        Dim 其他查询 As New Global.DataLoading.DataLoadForm(Me.MyTextBox1.Text.Trim, 3)
+                                        Global.App.AppStartup.CurrentState = New Global.Effects.StateMachine
+                                        Dim 其他查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 3)
                                         其他查询.ShowDialog()
                                         Me.Close()
                                 End Select
@@ -90,8 +90,8 @@ Partial Class PasswordForm
                     Case True
                         Select Case Global.Tokens.DataAccess15.TryReadStatusFlag(Me.MyTextBox1.Text.Trim)
                             Case True
-                                Global.App.AppStartup.CurrentStateMachine = New Global.Effects.StateMachine
-                                Dim 数字查询 As New Global.DataLoading.DataLoadForm(Me.MyTextBox1.Text.Trim, 1)
+                                Global.App.AppStartup.CurrentState = New Global.Effects.StateMachine
+                                Dim 数字查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 1)
                                 数字查询.ShowDialog()
                                 Me.Close()
                         End Select
@@ -100,16 +100,16 @@ Partial Class PasswordForm
                             Case True
                                 Select Case Global.Tokens.DataAccess15.TryReadEntries(Me.MyTextBox1.Text.Trim)
                                     Case True
-                                        Global.App.AppStartup.CurrentStateMachine = New Global.Effects.StateMachine
-                                        Dim 字母查询 As New Global.DataLoading.DataLoadForm(Me.MyTextBox1.Text.Trim, 2)
+                                        Global.App.AppStartup.CurrentState = New Global.Effects.StateMachine
+                                        Dim 字母查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 2)
                                         字母查询.ShowDialog()
                                         Me.Close()
                                 End Select
                             Case Else
                                 Select Case Global.Tokens.DataAccess15.TryLoadStatusRows(Me.MyTextBox1.Text.Trim)
                                     Case True
-                                        Global.App.AppStartup.CurrentStateMachine = New Global.Effects.StateMachine
-                                        Dim 其他查询 As New Global.DataLoading.DataLoadForm(Me.MyTextBox1.Text.Trim, 3)
+                                        Global.App.AppStartup.CurrentState = New Global.Effects.StateMachine
+                                        Dim 其他查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 3)
                                         其他查询.ShowDialog()
                                         Me.Close()
                                 End Select

@@ -183,10 +183,10 @@ Partial Class MainForm
         Me.PngButton5.BackColor = System.Drawing.Color.Transparent
         Me.PngButton5.BackgroundImage = App.Imaging.ImageResources.BitmapResource34()
         Me.PngButton5.PressedImage = App.Imaging.ImageResources.BitmapResource78()
-        Me.PngButton5.ButtonText = ""
+        Me.PngButton5.Caption = ""
         Me.PngButton5.HoverImage = App.Imaging.ImageResources.BitmapResource56()
-        Me.PngButton5.Alpha = 255
-        Me.PngButton5.TextColor = System.Drawing.Color.White
+        Me.PngButton5.Opacity = 255
+        Me.PngButton5.LabelColor = System.Drawing.Color.White
         Me.PngButton5.NormalImage = App.Imaging.ImageResources.BitmapResource34()
         Me.PngButton5.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton5.Location = New System.Drawing.Point(300, 302)
@@ -200,10 +200,10 @@ Partial Class MainForm
         Me.PngButton4.BackColor = System.Drawing.Color.Transparent
         Me.PngButton4.BackgroundImage = App.Imaging.ImageResources.BitmapResource34()
         Me.PngButton4.PressedImage = App.Imaging.ImageResources.BitmapResource78()
-        Me.PngButton4.ButtonText = ""
+        Me.PngButton4.Caption = ""
         Me.PngButton4.HoverImage = App.Imaging.ImageResources.BitmapResource56()
-        Me.PngButton4.Alpha = 255
-        Me.PngButton4.TextColor = System.Drawing.Color.White
+        Me.PngButton4.Opacity = 255
+        Me.PngButton4.LabelColor = System.Drawing.Color.White
         Me.PngButton4.NormalImage = App.Imaging.ImageResources.BitmapResource34()
         Me.PngButton4.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton4.Location = New System.Drawing.Point(300, 262)
@@ -217,10 +217,10 @@ Partial Class MainForm
         Me.PngButton3.BackColor = System.Drawing.Color.Transparent
         Me.PngButton3.BackgroundImage = App.Imaging.ImageResources.BitmapResource34()
         Me.PngButton3.PressedImage = App.Imaging.ImageResources.BitmapResource78()
-        Me.PngButton3.ButtonText = ""
+        Me.PngButton3.Caption = ""
         Me.PngButton3.HoverImage = App.Imaging.ImageResources.BitmapResource56()
-        Me.PngButton3.Alpha = 255
-        Me.PngButton3.TextColor = System.Drawing.Color.White
+        Me.PngButton3.Opacity = 255
+        Me.PngButton3.LabelColor = System.Drawing.Color.White
         Me.PngButton3.NormalImage = App.Imaging.ImageResources.BitmapResource34()
         Me.PngButton3.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton3.Location = New System.Drawing.Point(300, 222)
@@ -234,10 +234,10 @@ Partial Class MainForm
         Me.PngButton2.BackColor = System.Drawing.Color.Transparent
         Me.PngButton2.BackgroundImage = App.Imaging.ImageResources.BitmapResource34()
         Me.PngButton2.PressedImage = App.Imaging.ImageResources.BitmapResource78()
-        Me.PngButton2.ButtonText = ""
+        Me.PngButton2.Caption = ""
         Me.PngButton2.HoverImage = App.Imaging.ImageResources.BitmapResource56()
-        Me.PngButton2.Alpha = 255
-        Me.PngButton2.TextColor = System.Drawing.Color.White
+        Me.PngButton2.Opacity = 255
+        Me.PngButton2.LabelColor = System.Drawing.Color.White
         Me.PngButton2.NormalImage = App.Imaging.ImageResources.BitmapResource34()
         Me.PngButton2.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton2.Location = New System.Drawing.Point(300, 182)
@@ -251,10 +251,10 @@ Partial Class MainForm
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = App.Imaging.ImageResources.BitmapResource34()
         Me.PngButton1.PressedImage = App.Imaging.ImageResources.BitmapResource78()
-        Me.PngButton1.ButtonText = ""
+        Me.PngButton1.Caption = ""
         Me.PngButton1.HoverImage = App.Imaging.ImageResources.BitmapResource56()
-        Me.PngButton1.Alpha = 255
-        Me.PngButton1.TextColor = System.Drawing.Color.White
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.LabelColor = System.Drawing.Color.White
         Me.PngButton1.NormalImage = App.Imaging.ImageResources.BitmapResource34()
         Me.PngButton1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton1.Location = New System.Drawing.Point(300, 142)
@@ -313,7 +313,7 @@ Partial Class MainForm
         Me.MyTextBox12.CustomMenuEnabled = True
         Me.MyTextBox12.Size = New System.Drawing.Size(138, 21)
         Me.MyTextBox12.TabIndex = 11
-        Me.MyTextBox12.DataType = App.Controls3.CustomTextBox.TextDataType.Number
+        Me.MyTextBox12.DataType = App.Controls3.CustomTextBox.TextDataType.Key
         '
         'Label12
         '
@@ -333,7 +333,7 @@ Partial Class MainForm
         Me.MyTextBox11.CustomMenuEnabled = True
         Me.MyTextBox11.Size = New System.Drawing.Size(138, 21)
         Me.MyTextBox11.TabIndex = 10
-        Me.MyTextBox11.DataType = App.Controls3.CustomTextBox.TextDataType.Money
+        Me.MyTextBox11.DataType = App.Controls3.CustomTextBox.TextDataType.Num
         '
         'Label11
         '
@@ -353,7 +353,7 @@ Partial Class MainForm
         Me.MyTextBox10.CustomMenuEnabled = True
         Me.MyTextBox10.Size = New System.Drawing.Size(138, 21)
         Me.MyTextBox10.TabIndex = 9
-        Me.MyTextBox10.DataType = App.Controls3.CustomTextBox.TextDataType.Money
+        Me.MyTextBox10.DataType = App.Controls3.CustomTextBox.TextDataType.Num
         '
         'Label10
         '
@@ -373,7 +373,7 @@ Partial Class MainForm
         Me.MyTextBox9.CustomMenuEnabled = True
         Me.MyTextBox9.Size = New System.Drawing.Size(138, 21)
         Me.MyTextBox9.TabIndex = 8
-        Me.MyTextBox9.DataType = App.Controls3.CustomTextBox.TextDataType.Money
+        Me.MyTextBox9.DataType = App.Controls3.CustomTextBox.TextDataType.Num
         '
         'Label9
         '

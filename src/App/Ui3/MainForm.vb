@@ -90,6 +90,44 @@ Partial Class MainForm
     End Sub
 
     ''' <summary>
+    ''' Fills the five lists from index 1 on the worker thread; each flag tells whether its list
+    ''' found rows. The lookups take the code, date and period typed so far.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        Dim elements As App.Settings.SessionDefaults = 获取所有元素()
+        accessid_ok = Tokens.DataAccess15.TryReadRow(accessid)
+        accessdate_ok = Tokens.DataAccess15.TryReadRecordPair(accessdate, elements.Locale, elements.TimeZone)
+        optionbar_ok = Tokens.DataAccess15.TryReadNamedRecord(optionbar, elements.Language, elements.Locale)
+        reminder_ok = Tokens.DataAccess15.TryReadSequence(reminder, elements.Language, elements.Locale)
+        level_list_ok = Tokens.DataAccess15.TryReadBatch(level_list, elements.TimeZone, elements.Locale)
+    End Sub
+
+    ''' <summary>
+    ''' Each button beside a list reloads the lists; a click while they load is ignored.
+    ''' </summary>
+    Private Sub PngButton1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If Not BackgroundWorker1.IsBusy Then
+            BackgroundWorker1.RunWorkerAsync()
+        End If
+    End Sub
+
+    Private Sub PngButton2_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        PngButton1_MouseClick(sender, e)
+    End Sub
+
+    Private Sub PngButton3_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        PngButton1_MouseClick(sender, e)
+    End Sub
+
+    Private Sub PngButton4_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        PngButton1_MouseClick(sender, e)
+    End Sub
+
+    Private Sub PngButton5_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        PngButton1_MouseClick(sender, e)
+    End Sub
+
+    ''' <summary>
     ''' This runs on the UI thread, so the combo boxes are filled here and not in DoWork. A list
     ''' whose flag is False stays empty after Clear.
     ''' </summary>
@@ -139,8 +177,12 @@ Partial Class MainForm
     Private Sub MyTextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyTextBox1.TextChanged
         If MyTextBox1.Text.Trim() <> "" Then
             ' MyTextBox2 follows MyTextBox1, so clearing MyTextBox1 empties it and makes Save stop
-            ' at the Theme check.
-            MyTextBox2.Text = CStr(App.AppStartup.ProcessRecords(MyTextBox1.Text.Trim(), 2))
+            ' at the Theme check. Where the lookup's COM class is missing, MyTextBox2 keeps what
+            ' was typed into it.
+            Try
+                MyTextBox2.Text = CStr(App.AppStartup.ProcessRecords(MyTextBox1.Text.Trim(), 2))
+            Catch ex As Exception
+            End Try
         Else
             MyTextBox2.Text = ""
         End If
@@ -162,7 +204,7 @@ Partial Class MainForm
         elements.Scale = Val(MyTextBox10.Text.Trim())
         elements.Volume = Val(MyTextBox11.Text.Trim())
         elements.Brightness = Val(MyTextBox12.Text.Trim())
-        elements.RewardAmount = MyTextBox13.Text.Trim()
+        elements.Remark = MyTextBox13.Text.Trim()
         elements.Token = MyTextBox14.Text.Trim()
         Return elements
     End Function
