@@ -20,17 +20,17 @@ Namespace App.Dashboard
             If pageSize < 1 Then '判断单页显示条数
                 pageSize = 10
             End If
-            If IsStringEmpty(columns) Then
+            If String.IsNullOrEmpty(columns) Then
                 columns = ResourceStrings.ahak(45436)
             End If
-            If IsStringEmpty(orderBy) Then
+            If String.IsNullOrEmpty(orderBy) Then
                 orderBy = keyField & ResourceStrings.ahak(45406)
             End If
 
             Dim conn As OleDbConnection = CType(_dbConnection, OleDbConnection)
-            Dim table As String = CStr(FormatString(ResourceStrings.ahak(45442), tableName))
-            Dim countCommand As New OleDbCommand(CStr(FormatStringWithTwoArgs(ResourceStrings.ahak(45478), table, condition)), conn)
-            totalRecords = CInt(ExecuteScalarQuery(countCommand))
+            Dim table As String = CStr(String.Format(ResourceStrings.ahak(45442), tableName))
+            Dim countCommand As New OleDbCommand(CStr(String.Format(ResourceStrings.ahak(45478), table, condition)), conn)
+            totalRecords = CInt(countCommand.ExecuteScalar())
 
             If totalRecords Mod pageSize > 0 Then
                 pageCount = totalRecords \ pageSize + 1
@@ -40,22 +40,22 @@ Namespace App.Dashboard
 
             Dim cmd As OleDbCommand
             If page = 1 Then
-                Dim sql As String = CStr(FormatStringWithArray(ResourceStrings.ahak(45570), New Object() {columns, table, condition, orderBy, pageSize}))
+                Dim sql As String = CStr(String.Format(ResourceStrings.ahak(45570), New Object() {columns, table, condition, orderBy, pageSize}))
                 cmd = New OleDbCommand(sql, conn)
             ElseIf page > pageCount Then
-                Dim sql As String = CStr(FormatStringWithArray(ResourceStrings.ahak(45570), New Object() {columns, table, ResourceStrings.ahak(45664), orderBy, pageSize}))
+                Dim sql As String = CStr(String.Format(ResourceStrings.ahak(45570), New Object() {columns, table, ResourceStrings.ahak(45664), orderBy, pageSize}))
                 cmd = New OleDbCommand(sql, conn)
             Else
                 Dim lastRow As Integer = pageSize * page
                 Dim skip As Integer = lastRow - pageSize
-                Dim ids As String = ReadColumnValues(CStr(FormatStringWithArray(ResourceStrings.ahak(45570), New Object() {keyField, table, condition, orderBy, lastRow})), skip)
-                Dim sql As String = CStr(FormatStringWithArray(ResourceStrings.ahak(45686), New Object() {columns, table, keyField, ids, orderBy}))
+                Dim ids As String = ReadColumnValues(CStr(String.Format(ResourceStrings.ahak(45570), New Object() {keyField, table, condition, orderBy, lastRow})), skip)
+                Dim sql As String = CStr(String.Format(ResourceStrings.ahak(45686), New Object() {columns, table, keyField, ids, orderBy}))
                 cmd = New OleDbCommand(sql, conn)
             End If
 
             Dim da As New OleDbDataAdapter(cmd)
             Dim dt As New DataTable
-            FillDataTable(da, dt)
+            da.Fill(dt)
             Return dt
         End Function
 
@@ -63,15 +63,15 @@ Namespace App.Dashboard
             Dim conn As OleDbConnection = CType(_dbConnection, OleDbConnection)
             Dim cmd As New OleDbCommand(sql, conn)
             Dim values As String = String.Empty
-            Using reader As OleDbDataReader = CType(ExecuteReaderQuery(cmd), OleDbDataReader)
-                While ReadNextRecord(reader)
+            Using reader As OleDbDataReader = CType(cmd.ExecuteReader(), OleDbDataReader)
+                While reader.Read()
                     If skip < 1 Then
-                        values &= ResourceStrings.ahak(14678) & ReadInt32Column(reader, 0).ToString()
+                        values &= ResourceStrings.ahak(14678) & reader.GetInt32(0).ToString()
                     End If
                     skip = skip - 1
                 End While
             End Using
-            Return CStr(SubstringFrom(values, 1))
+            Return CStr(values.Substring(1))
         End Function
 
         Private Sub RaiseMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
@@ -92,54 +92,54 @@ Namespace App.Dashboard
 
         Public Sub RefreshControlState()
             If PagingEnabled Then
-                SetWorkerReportsProgress(InvokeInternalAction(Me), True)
-                SetWorkerSupportsCancellation(InvokeInternalAction(Me), True)
-                If Not GetWorkerIsBusy(InvokeInternalAction(Me)) Then
-                    SetTimerEnabled(GetIntervalTimer(Me), False)
-                    StartProgressIndicator(GetProgressIndicator1(Me))
-                    SetControlVisible(GetToolbarPanel(Me), True)
+                LoadWorker.WorkerReportsProgress = True
+                LoadWorker.WorkerSupportsCancellation = True
+                If Not LoadWorker.IsBusy Then
+                    IntervalTimer.Enabled = False
+                    ProgressIndicator1.Start()
+                    Panel5.Visible = True
                     _rowOffset = 0
                     _currentPage = 1
                     _pageCount = 0
-                    RunWorkerAsync7(InvokeInternalAction(Me))
+                    LoadWorker.RunWorkerAsync()
                 End If
             Else
-                SetWorkerReportsProgress(InvokeInternalQuery(Me), True)
-                SetWorkerSupportsCancellation(InvokeInternalQuery(Me), True)
-                If Not GetWorkerIsBusy(InvokeInternalQuery(Me)) Then
-                    SetTimerEnabled(GetIntervalTimer(Me), False)
-                    StartProgressIndicator(GetProgressIndicator1(Me))
-                    SetControlVisible(GetToolbarPanel(Me), True)
-                    RunWorkerAsync7(InvokeInternalQuery(Me))
+                BackgroundWorker2.WorkerReportsProgress = True
+                BackgroundWorker2.WorkerSupportsCancellation = True
+                If Not BackgroundWorker2.IsBusy Then
+                    IntervalTimer.Enabled = False
+                    ProgressIndicator1.Start()
+                    Panel5.Visible = True
+                    BackgroundWorker2.RunWorkerAsync()
                 End If
             End If
         End Sub
 
         Public Sub RebindData()
             Try
-                SetGridDataSource(GetResultsGrid(Me), Nothing)
+                DataGridView1.DataSource = Nothing
             Catch ex As Exception
             End Try
             If PagingEnabled Then
-                SetWorkerReportsProgress(InvokeInternalAction(Me), True)
-                SetWorkerSupportsCancellation(InvokeInternalAction(Me), True)
-                If Not GetWorkerIsBusy(InvokeInternalAction(Me)) Then
-                    SetTimerEnabled(GetIntervalTimer(Me), False)
-                    StartProgressIndicator(GetProgressIndicator1(Me))
-                    SetControlVisible(GetToolbarPanel(Me), True)
+                LoadWorker.WorkerReportsProgress = True
+                LoadWorker.WorkerSupportsCancellation = True
+                If Not LoadWorker.IsBusy Then
+                    IntervalTimer.Enabled = False
+                    ProgressIndicator1.Start()
+                    Panel5.Visible = True
                     _rowOffset = 0
                     _currentPage = 1
                     _pageCount = 0
-                    RunWorkerAsync7(InvokeInternalAction(Me))
+                    LoadWorker.RunWorkerAsync()
                 End If
             Else
-                SetWorkerReportsProgress(InvokeInternalQuery(Me), True)
-                SetWorkerSupportsCancellation(InvokeInternalQuery(Me), True)
-                If Not GetWorkerIsBusy(InvokeInternalQuery(Me)) Then
-                    SetTimerEnabled(GetIntervalTimer(Me), False)
-                    StartProgressIndicator(GetProgressIndicator1(Me))
-                    SetControlVisible(GetToolbarPanel(Me), True)
-                    RunWorkerAsync7(InvokeInternalQuery(Me))
+                BackgroundWorker2.WorkerReportsProgress = True
+                BackgroundWorker2.WorkerSupportsCancellation = True
+                If Not BackgroundWorker2.IsBusy Then
+                    IntervalTimer.Enabled = False
+                    ProgressIndicator1.Start()
+                    Panel5.Visible = True
+                    BackgroundWorker2.RunWorkerAsync()
                 End If
             End If
         End Sub
@@ -149,12 +149,12 @@ Namespace App.Dashboard
         End Sub
 
         Public Sub ResetView()
-            StartProgressIndicator(GetProgressIndicator1(Me))
-            SetControlVisible(GetToolbarPanel(Me), True)
+            ProgressIndicator1.Start()
+            Panel5.Visible = True
         End Sub
 
         Public Sub EnableEditing()
-            SetTimerEnabled(GetIntervalTimer(Me), True)
+            IntervalTimer.Enabled = True
         End Sub
 
     End Class

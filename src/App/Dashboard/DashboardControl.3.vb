@@ -15,7 +15,7 @@ Partial Friend Class DashboardControl
         If Not LoadWorker.IsBusy Then
             ' The timer stays off for the whole load and is switched back on only in
             ' OnLoadCompleted2.
-            RefreshTimer.Enabled = False
+            IntervalTimer.Enabled = False
             ProgressIndicator1.Start()
             Panel5.Visible = True
             LoadWorker.RunWorkerAsync()
@@ -27,7 +27,7 @@ Partial Friend Class DashboardControl
         LoadWorker.WorkerReportsProgress = True
         LoadWorker.WorkerSupportsCancellation = True
         If Not LoadWorker.IsBusy Then
-            RefreshTimer.Enabled = False
+            IntervalTimer.Enabled = False
             ProgressIndicator1.Start()
             Panel5.Visible = True
             LoadWorker.RunWorkerAsync()
@@ -39,7 +39,7 @@ Partial Friend Class DashboardControl
         LoadWorker.WorkerReportsProgress = True
         LoadWorker.WorkerSupportsCancellation = True
         If Not LoadWorker.IsBusy Then
-            RefreshTimer.Enabled = False
+            IntervalTimer.Enabled = False
             ProgressIndicator1.Start()
             Panel5.Visible = True
             LoadWorker.RunWorkerAsync()
@@ -51,7 +51,7 @@ Partial Friend Class DashboardControl
         LoadWorker.WorkerReportsProgress = True
         LoadWorker.WorkerSupportsCancellation = True
         If Not LoadWorker.IsBusy Then
-            RefreshTimer.Enabled = False
+            IntervalTimer.Enabled = False
             ProgressIndicator1.Start()
             Panel5.Visible = True
             LoadWorker.RunWorkerAsync()
@@ -64,7 +64,7 @@ Partial Friend Class DashboardControl
         LoadWorker.WorkerReportsProgress = True
         LoadWorker.WorkerSupportsCancellation = True
         If Not LoadWorker.IsBusy Then
-            RefreshTimer.Enabled = False
+            IntervalTimer.Enabled = False
             ProgressIndicator1.Start()
             Panel5.Visible = True
             LoadWorker.RunWorkerAsync()
@@ -77,7 +77,7 @@ Partial Friend Class DashboardControl
         LoadWorker.WorkerReportsProgress = True
         LoadWorker.WorkerSupportsCancellation = True
         If Not LoadWorker.IsBusy Then
-            RefreshTimer.Enabled = False
+            IntervalTimer.Enabled = False
             ProgressIndicator1.Start()
             Panel5.Visible = True
             LoadWorker.RunWorkerAsync()
@@ -85,7 +85,7 @@ Partial Friend Class DashboardControl
     End Sub
 
     Private Sub RefreshPanelVisibility(sender As Object, e As EventArgs)
-        RefreshTimer.Enabled = False
+        IntervalTimer.Enabled = False
         ProgressIndicator1.Stop()
         Panel5.Visible = False
     End Sub
@@ -145,8 +145,8 @@ Partial Friend Class DashboardControl
 
     Private Sub OnLoadCompleted2(sender As Object, e As RunWorkerCompletedEventArgs)
         Label7.Text = "" & DataGridView1.RowCount.ToString()
-        RaiseEvent PageState()
-        RefreshTimer.Enabled = True
+        RaiseEvent PageStateChanged()
+        IntervalTimer.Enabled = True
     End Sub
 
     Public Function LoadTableByName(ByVal oSQL As String) As DataTable

@@ -162,7 +162,7 @@ Partial Class DashboardControl
         Dim dt As DataTable = QueryPage(CStr(_lastError), CStr(_displayColumns), CStr(_emptyText), _pagingModeValue, _currentPage, _maxRetries, _pageCount, _totalCount, CStr(_context))
         ' Grid controls may only be touched on the UI thread, so the table is handed over through
         ' Invoke. Invoke blocks this worker until the handler returns.
-        Me.Invoke(New EventHandler(AddressOf OnRowsChanged), New Object() {dt})
+        Me.Invoke(New EventHandler(AddressOf OnDataSourceChanged), New Object() {dt})
     End Sub
 
     Private Sub OnLoadCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -217,7 +217,7 @@ Partial Class DashboardControl
             End Select
 
             ' Raised only after the buttons are set, so handlers see the final enabled state.
-            RaiseEvent PageState()
+            RaiseEvent PageStateChanged()
             ' The timer is re-enabled only when the whole update above succeeds.
             IntervalTimer.Enabled = True
         Catch ex As Exception
@@ -225,7 +225,7 @@ Partial Class DashboardControl
     End Sub
 
     Private Sub OnDataSourceChanged(dt As DataTable, e As EventArgs)
-        ResultsGrid.Fillxp(dt)
+        DataGridView1.DataSource = dt
     End Sub
 
     Private Sub OnRowsAdded(sender As Object, e As System.Windows.Forms.DataGridViewRowsAddedEventArgs)
@@ -236,11 +236,11 @@ Partial Class DashboardControl
                 Dim newColumn As New DataGridViewTextBoxColumn
                 ' Every row header is renumbered from 1 on each add, so the numbers stay
                 ' contiguous. The cost grows with the row count.
-                Dim lastIndex As Integer = ResultsGrid.Public_DataGridView1.Rows.Count - 1
+                Dim lastIndex As Integer = DataGridView1.Rows.Count - 1
                 Dim rowIndex As Integer = 0
                 Do Until rowIndex > lastIndex
                     Dim rowNumber As Integer = rowIndex + 1
-                    ResultsGrid.Public_DataGridView1.Rows(rowIndex).HeaderCell.Value = rowNumber.ToString
+                    DataGridView1.Rows(rowIndex).HeaderCell.Value = rowNumber.ToString
                     rowIndex = rowIndex + 1
                 Loop
         End Select
@@ -254,11 +254,11 @@ Partial Class DashboardControl
                 Dim newColumn As New DataGridViewTextBoxColumn
                 ' The same renumbering runs on removal. Removing row 2 of 4 leaves headers 1, 2,
                 ' 3.
-                Dim lastIndex As Integer = ResultsGrid.Public_DataGridView1.Rows.Count - 1
+                Dim lastIndex As Integer = DataGridView1.Rows.Count - 1
                 Dim rowIndex As Integer = 0
                 Do Until rowIndex > lastIndex
                     Dim rowNumber As Integer = rowIndex + 1
-                    ResultsGrid.Public_DataGridView1.Rows(rowIndex).HeaderCell.Value = rowNumber.ToString
+                    DataGridView1.Rows(rowIndex).HeaderCell.Value = rowNumber.ToString
                     rowIndex = rowIndex + 1
                 Loop
         End Select
