@@ -144,7 +144,7 @@ Partial Class DataEntryForm
         '
         Me.PngButton5.BackColor = System.Drawing.Color.Transparent
         Me.PngButton5.BackgroundImage = ImageResources.BitmapResource34
-        Me.PngButton5.PressedImage = ImageResources.BitmapResource78
+        Me.PngButton5.FocusedImage = ImageResources.BitmapResource78
         Me.PngButton5.Caption = ""
         Me.PngButton5.HoverImage = ImageResources.BitmapResource56
         Me.PngButton5.Opacity = 255
@@ -162,7 +162,7 @@ Partial Class DataEntryForm
         '
         Me.PngButton4.BackColor = System.Drawing.Color.Transparent
         Me.PngButton4.BackgroundImage = ImageResources.BitmapResource34
-        Me.PngButton4.PressedImage = ImageResources.BitmapResource78
+        Me.PngButton4.FocusedImage = ImageResources.BitmapResource78
         Me.PngButton4.Caption = ""
         Me.PngButton4.HoverImage = ImageResources.BitmapResource56
         Me.PngButton4.Opacity = 255
@@ -180,7 +180,7 @@ Partial Class DataEntryForm
         '
         Me.PngButton3.BackColor = System.Drawing.Color.Transparent
         Me.PngButton3.BackgroundImage = ImageResources.BitmapResource34
-        Me.PngButton3.PressedImage = ImageResources.BitmapResource78
+        Me.PngButton3.FocusedImage = ImageResources.BitmapResource78
         Me.PngButton3.Caption = ""
         Me.PngButton3.HoverImage = ImageResources.BitmapResource56
         Me.PngButton3.Opacity = 255
@@ -198,7 +198,7 @@ Partial Class DataEntryForm
         '
         Me.PngButton2.BackColor = System.Drawing.Color.Transparent
         Me.PngButton2.BackgroundImage = ImageResources.BitmapResource34
-        Me.PngButton2.PressedImage = ImageResources.BitmapResource78
+        Me.PngButton2.FocusedImage = ImageResources.BitmapResource78
         Me.PngButton2.Caption = ""
         Me.PngButton2.HoverImage = ImageResources.BitmapResource56
         Me.PngButton2.Opacity = 255
@@ -216,7 +216,7 @@ Partial Class DataEntryForm
         '
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = ImageResources.BitmapResource34
-        Me.PngButton1.PressedImage = ImageResources.BitmapResource78
+        Me.PngButton1.FocusedImage = ImageResources.BitmapResource78
         Me.PngButton1.Caption = ""
         Me.PngButton1.HoverImage = ImageResources.BitmapResource56
         Me.PngButton1.Opacity = 255

@@ -38,8 +38,8 @@ Friend Class DataEntryForm
             result = AccessDataGateway.LoadRecordFromFields(pds.Locale, pds.Currency, pds.TimeZone, pds.Language, pds.Encoding, pds.Culture)
             ' Any linked entry blocks the command; the dialog shows their count and the form stays
             ' open.
-            If result.Count > 0 Then
-                Dim warning As New WelcomeDialog("" & result.Count.ToString() & "", "")
+            If result.Amount1 > 0 Then
+                Dim warning As New WelcomeDialog("" & result.Amount1.ToString() & "", "")
                 warning.ShowDialog()
             ElseIf DataAccess15.TryExecuteNonQueryCommand(pds.Revision.ToString()) Then
                 ' The main list is refreshed before this form closes.

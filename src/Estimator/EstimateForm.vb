@@ -87,7 +87,7 @@ Partial Friend Class EstimateForm
             MyTextBox2.Focus()
             MyTextBox2.SelectionStart = 0
             MyTextBox2.SelectionLength = Len(MyTextBox2.Text)
-        ElseIf Val(MyTextBox2.Text) > DirectCast(drr, bm.WorkerResult).gyf Then
+        ElseIf Val(MyTextBox2.Text) > DirectCast(drr, bm.WorkerResult).Amount1 Then
             Dim limitDialog As New WelcomeDialog(hh.ResourceStrings.ahak(36724), hh.ResourceStrings.ahak(3964))
             limitDialog.ShowDialog()
             MyTextBox2.Focus()
@@ -96,16 +96,16 @@ Partial Friend Class EstimateForm
         Else
             ' The row is filled before DialogResult is set, so the caller sees the values once it
             ' gets OK.
-            DirectCast(App.AppStartup.dul, bg.GridRow).grt = DirectCast(sd, SessionDefaults).Locale
-            DirectCast(App.AppStartup.dul, bg.GridRow).gru = DirectCast(sd, SessionDefaults).Currency
-            DirectCast(App.AppStartup.dul, bg.GridRow).grv = DirectCast(sd, SessionDefaults).TimeZone
-            DirectCast(App.AppStartup.dul, bg.GridRow).grw = DirectCast(sd, SessionDefaults).Language
-            DirectCast(App.AppStartup.dul, bg.GridRow).grx = DirectCast(sd, SessionDefaults).Encoding
-            DirectCast(App.AppStartup.dul, bg.GridRow).grz = DirectCast(sd, SessionDefaults).Culture
-            DirectCast(App.AppStartup.dul, bg.GridRow).gsa = Val(MyTextBox1.Text)
-            DirectCast(App.AppStartup.dul, bg.GridRow).gry = Val(MyTextBox2.Text)
+            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Title = DirectCast(sd, SessionDefaults).Locale
+            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Prefix = DirectCast(sd, SessionDefaults).Currency
+            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Suffix = DirectCast(sd, SessionDefaults).TimeZone
+            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Notes = DirectCast(sd, SessionDefaults).Language
+            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Summary = DirectCast(sd, SessionDefaults).Encoding
+            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Caption = DirectCast(sd, SessionDefaults).Culture
+            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Weight = Val(MyTextBox1.Text)
+            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Ratio = Val(MyTextBox2.Text)
             ' The total is price times quantity, for example 2.5 * 4 = 10.
-            DirectCast(App.AppStartup.dul, bg.GridRow).gsb = Val(MyTextBox1.Text) * Val(MyTextBox2.Text)
+            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Scale = Val(MyTextBox1.Text) * Val(MyTextBox2.Text)
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
         End If
     End Sub
@@ -157,7 +157,7 @@ Partial Friend Class EstimateForm
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, _
     ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-        Me.Label17.Text = CStr(DirectCast(drr, bm.WorkerResult).gyf)
+        Me.Label17.Text = CStr(DirectCast(drr, bm.WorkerResult).Amount1)
         Button1.Enabled = True
     End Sub
 

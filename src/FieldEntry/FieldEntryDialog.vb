@@ -17,24 +17,24 @@ Class FieldEntryDialog
         Me.Close()
     End Sub
     Private Sub 赋值(ByVal data As bm.WorkerResult)
-        Me.MyTextBox1.Text = data.gya
-        Me.MyTextBox2.Text = data.gyb
-        Me.MyTextBox3.Text = data.gyc
-        Me.MyTextBox4.Text = data.gyd
-        Me.MyTextBox5.Text = data.gye
-        ' Box numbers don't follow field order here: gyf fills MyTextBox7 and gyg fills
+        Me.MyTextBox1.Text = data.Key1
+        Me.MyTextBox2.Text = data.Key2
+        Me.MyTextBox3.Text = data.Key3
+        Me.MyTextBox4.Text = data.Key4
+        Me.MyTextBox5.Text = data.Key5
+        ' Box numbers don't follow field order here: Amount1 fills MyTextBox7 and Key6 fills
         ' MyTextBox6.
-        Me.MyTextBox7.Text = CStr(data.gyf)
-        Me.MyTextBox6.Text = data.gyg
-        Me.MyTextBox8.Text = CStr(data.gyh)
-        Me.MyTextBox9.Text = CStr(data.gyi)
-        Me.MyTextBox10.Text = CStr(data.gyj)
-        Me.MyTextBox11.Text = data.gyk
-        Me.MyTextBox12.Text = data.gyl
-        ' MyTextBox14 is hidden, yet still receives gym.
-        Me.MyTextBox14.Text = data.gym
-        Me.MyTextBox13.Text = CStr(data.gyn)
-        Me.MyTextBox15.Text = data.gyo
+        Me.MyTextBox7.Text = CStr(data.Amount1)
+        Me.MyTextBox6.Text = data.Key6
+        Me.MyTextBox8.Text = CStr(data.Amount2)
+        Me.MyTextBox9.Text = CStr(data.Amount3)
+        Me.MyTextBox10.Text = CStr(data.Amount4)
+        Me.MyTextBox11.Text = data.Text1
+        Me.MyTextBox12.Text = data.Text2
+        ' MyTextBox14 is hidden, yet still receives Text3.
+        Me.MyTextBox14.Text = data.Text3
+        Me.MyTextBox13.Text = CStr(data.Amount5)
+        Me.MyTextBox15.Text = data.Text4
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -42,7 +42,7 @@ Class FieldEntryDialog
         If confirm.ShowDialog() = DialogResult.OK Then
             ' Only a True result updates the main window and closes; on failure the dialog stays
             ' open, so the action can be run again.
-            If DataAccess6.AccessDataGateway.ExecuteStatement(Datas.gxz.ToString()) Then
+            If DataAccess6.AccessDataGateway.ExecuteStatement(Datas.Id.ToString()) Then
                 MainWindow.ise(ProgressValue)
                 Dim done As New App.Ui.WelcomeDialog(hh.ResourceStrings.ahak(33532), hh.ResourceStrings.ahak(3964))
                 done.ShowDialog()

@@ -6,12 +6,9 @@ Partial Friend Class MainForm
     '可以使用 Windows 窗体设计器修改它。
     '不要使用代码编辑器修改它。
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub BuildLayout()
+    Private Sub InitializeComponent()
         ' DebuggerStepThrough on this method makes the debugger step over the whole layout build.
         Me.components = New System.ComponentModel.Container()
-        ' Resources are looked up by MainForm's full type name. Renaming the class or its
-        ' namespace without the matching resource file breaks the load of Button1.BackgroundImage.
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm))
         Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker()
         ' The menu is created with Me.components, so it is disposed along with that container.
         Me.cms_phparts = New System.Windows.Forms.ContextMenuStrip(Me.components)
@@ -127,7 +124,7 @@ Partial Friend Class MainForm
         '
         'btnPh_Add
         '
-        Me.btnPh_Add.Image = ReadRecordSource()
+        Me.btnPh_Add.Image = Nothing
         Me.btnPh_Add.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         ' Magenta pixels in the button image are drawn as transparent; the other buttons use the
         ' same rule.
@@ -145,7 +142,7 @@ Partial Friend Class MainForm
         '
         'btnPh_Del
         '
-        Me.btnPh_Del.Image = ReadCategorySource()
+        Me.btnPh_Del.Image = Nothing
         Me.btnPh_Del.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.btnPh_Del.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.btnPh_Del.Name = "btnPh_Del"
@@ -159,7 +156,7 @@ Partial Friend Class MainForm
         '
         'btnPh_Save
         '
-        Me.btnPh_Save.Image = ReadTypeSource()
+        Me.btnPh_Save.Image = Nothing
         Me.btnPh_Save.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.btnPh_Save.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.btnPh_Save.Name = "btnPh_Save"
@@ -173,7 +170,7 @@ Partial Friend Class MainForm
         '
         'btnPh_Print
         '
-        Me.btnPh_Print.Image = ReadStateSource()
+        Me.btnPh_Print.Image = Nothing
         Me.btnPh_Print.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.btnPh_Print.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.btnPh_Print.Name = "btnPh_Print"
@@ -187,10 +184,10 @@ Partial Friend Class MainForm
         Me.Label8.Location = New System.Drawing.Point(809, 39)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(4, 596)
-        SetStyleBorderColor(Me.Label8, System.Drawing.Color.Transparent)
-        SetStyleHoverColor(Me.Label8, System.Drawing.Color.FromArgb(189, 189, 189))
-        SetStyleFillColor(Me.Label8, System.Drawing.SystemColors.ButtonHighlight)
-        SetStyleOpacity(Me.Label8, 90.0!)
+        Me.Label8.BorderColor = System.Drawing.Color.Transparent
+        Me.Label8.DarkColor = System.Drawing.Color.FromArgb(189, 189, 189)
+        Me.Label8.LightColor = System.Drawing.SystemColors.ButtonHighlight
+        Me.Label8.GradientAngle = 90.0!
         Me.Label8.TabIndex = 10
         Me.Label8.TabStop = False
         '
@@ -280,9 +277,9 @@ Partial Friend Class MainForm
         Me.Label2.Location = New System.Drawing.Point(0, 3)
         Me.Label2.MaxLength = 200
         Me.Label2.Name = "Label2"
-        SetFieldOptionsCaption(Me.Label2, "")
-        SetFieldOptionsRequired(Me.Label2, True)
-        SetFieldOptionsReadOnly(Me.Label2, True)
+        Me.Label2.PromptText = ""
+        Me.Label2.ShowPrompt = True
+        Me.Label2.CustomMenuEnabled = True
         Me.Label2.Size = New System.Drawing.Size(149, 21)
         Me.Label2.TabIndex = 0
         Me.Label2.Text = ""
@@ -311,16 +308,13 @@ Partial Friend Class MainForm
         'Button1
         '
         Me.Button1.BackColor = System.Drawing.Color.FromArgb(252, 252, 252)
-        ' The key "Button1.BackgroundImage" must match an entry in the form's resource file, or
-        ' GetObject returns no image.
-        Me.Button1.BackgroundImage = CType(resources.GetObject("Button1.BackgroundImage"), System.Drawing.Image)
-        ApplyExportScale(Me.Button1, 0.0!)
-        ApplyExportFlag(Me.Button1, False)
+        Me.Button1.Percentage = 0.0!
+        Me.Button1.ShowPercentage = False
         Me.Button1.Location = New System.Drawing.Point(276, 162)
         Me.Button1.Name = "Button1"
-        ApplyExportLimit(Me.Button1, 0L)
-        ApplyExportTitle(Me.Button1, "")
-        ApplyExportFooter(Me.Button1, Nothing)
+        Me.Button1.SpinTicks = 0L
+        Me.Button1.Caption = ""
+        Me.Button1.Subtitle = Nothing
         Me.Button1.Size = New System.Drawing.Size(249, 80)
         Me.Button1.TabIndex = 9
         ' It stays hidden until code sets Visible; while hidden it neither draws nor takes mouse
@@ -329,37 +323,37 @@ Partial Friend Class MainForm
         '
         'Dashboard1
         '
-        SetItemAppearanceBold(Me.Dashboard1, True)
-        SetItemAppearanceItalic(Me.Dashboard1, True)
-        SetItemAppearanceUnderline(Me.Dashboard1, True)
-        SetItemAppearanceTitle(Me.Dashboard1, "")
-        SetItemAppearanceSubtitle(Me.Dashboard1, "")
-        SetItemAppearanceHint(Me.Dashboard1, "")
-        SetItemAppearanceFormat(Me.Dashboard1, "")
-        SetItemAppearanceLabel(Me.Dashboard1, "")
-        SetItemAppearanceCaption(Me.Dashboard1, "")
-        SetItemAppearanceTextColor(Me.Dashboard1, System.Drawing.Color.FromArgb(0, 0, 0))
-        SetItemAppearanceFont(Me.Dashboard1, New System.Drawing.Font("宋体", 9.0!))
-        SetItemAppearanceWidth(Me.Dashboard1, 40)
-        SetItemAppearanceBorderColor(Me.Dashboard1, System.Drawing.Color.FromArgb(191, 197, 202))
+        Me.Dashboard1.ShowTopGradient = True
+        Me.Dashboard1.ShowBottomGradient = True
+        Me.Dashboard1.AutoNumber = True
+        Me.Dashboard1.TableName = ""
+        Me.Dashboard1.PrimaryKey = ""
+        Me.Dashboard1.QueryCondition = ""
+        Me.Dashboard1.DisplayColumns = ""
+        Me.Dashboard1.SelectStatement = ""
+        Me.Dashboard1.HeaderText = ""
+        Me.Dashboard1.FontColor = System.Drawing.Color.FromArgb(0, 0, 0)
+        Me.Dashboard1.DisplayFont = New System.Drawing.Font("宋体", 9.0!)
+        Me.Dashboard1.BottomGradientHeight = 40
+        Me.Dashboard1.TopGradientLeftColor = System.Drawing.Color.FromArgb(191, 197, 202)
         ' An alpha of 200 out of 255 draws this colour at about 78% opacity.
-        SetItemAppearanceBackColor(Me.Dashboard1, System.Drawing.Color.FromArgb(200, 96, 155, 173))
-        SetItemAppearanceHoverColor(Me.Dashboard1, System.Drawing.Color.FromArgb(245, 251, 251))
+        Me.Dashboard1.TopLineColor = System.Drawing.Color.FromArgb(200, 96, 155, 173)
+        Me.Dashboard1.TopGradientRightColor = System.Drawing.Color.FromArgb(245, 251, 251)
         ' Right-clicking anywhere in the data panel opens cms_phparts with its print and delete
         ' entries.
         Me.Dashboard1.ContextMenuStrip = Me.cms_phparts
         Me.Dashboard1.Dock = System.Windows.Forms.DockStyle.Fill
-        SetItemAppearanceOffset(Me.Dashboard1, 60000L)
+        Me.Dashboard1.PageCount = 60000L
         Me.Dashboard1.Location = New System.Drawing.Point(0, 0)
         Me.Dashboard1.Name = "Dashboard1"
-        SetItemAppearanceHidden(Me.Dashboard1, True)
-        SetItemAppearanceLocked(Me.Dashboard1, False)
+        Me.Dashboard1.AutoCountRows = True
+        Me.Dashboard1.PagingEnabled = False
         Me.Dashboard1.Size = New System.Drawing.Size(809, 536)
         Me.Dashboard1.TabIndex = 0
-        SetItemAppearanceLevel(Me.Dashboard1, 30)
-        SetItemAppearanceAccentColor(Me.Dashboard1, System.Drawing.Color.FromArgb(191, 197, 202))
-        SetItemAppearanceShadowColor(Me.Dashboard1, System.Drawing.Color.FromArgb(200, 96, 155, 173))
-        SetItemAppearanceGlowColor(Me.Dashboard1, System.Drawing.Color.FromArgb(245, 251, 251))
+        Me.Dashboard1.TopGradientHeight = 30
+        Me.Dashboard1.BottomGradientLeftColor = System.Drawing.Color.FromArgb(191, 197, 202)
+        Me.Dashboard1.BottomLineColor = System.Drawing.Color.FromArgb(200, 96, 155, 173)
+        Me.Dashboard1.BottomGradientRightColor = System.Drawing.Color.FromArgb(245, 251, 251)
         '
         'Panel1
         '
@@ -369,10 +363,10 @@ Partial Friend Class MainForm
         Me.Panel1.Location = New System.Drawing.Point(0, 56)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(809, 4)
-        SetStyleBorderColor(Me.Panel1, System.Drawing.Color.Transparent)
-        SetStyleHoverColor(Me.Panel1, System.Drawing.Color.FromArgb(189, 189, 189))
-        SetStyleFillColor(Me.Panel1, System.Drawing.SystemColors.ButtonHighlight)
-        SetStyleOpacity(Me.Panel1, 90.0!)
+        Me.Panel1.BorderColor = System.Drawing.Color.Transparent
+        Me.Panel1.DarkColor = System.Drawing.Color.FromArgb(189, 189, 189)
+        Me.Panel1.LightColor = System.Drawing.SystemColors.ButtonHighlight
+        Me.Panel1.GradientAngle = 90.0!
         Me.Panel1.TabIndex = 5
         Me.Panel1.TabStop = False
         '
@@ -395,8 +389,8 @@ Partial Friend Class MainForm
         '
         Me.Button4.Location = New System.Drawing.Point(470, 18)
         Me.Button4.Name = "Button4"
-        SetFieldOptionsCaption(Me.Button4, "")
-        SetFieldOptionsReadOnly(Me.Button4, True)
+        Me.Button4.PromptText = ""
+        Me.Button4.CustomMenuEnabled = True
         Me.Button4.Size = New System.Drawing.Size(182, 21)
         Me.Button4.TabIndex = 5
         '
@@ -414,8 +408,8 @@ Partial Friend Class MainForm
         '
         Me.Label33.Location = New System.Drawing.Point(306, 18)
         Me.Label33.Name = "Label33"
-        SetFieldOptionsCaption(Me.Label33, "")
-        SetFieldOptionsReadOnly(Me.Label33, True)
+        Me.Label33.PromptText = ""
+        Me.Label33.CustomMenuEnabled = True
         Me.Label33.Size = New System.Drawing.Size(123, 21)
         Me.Label33.TabIndex = 3
         '
@@ -437,9 +431,9 @@ Partial Friend Class MainForm
         Me.ComboBox1.FormattingEnabled = True
         Me.ComboBox1.Location = New System.Drawing.Point(79, 18)
         Me.ComboBox1.Name = "ComboBox1"
-        SetToggleOptionsCaption(Me.ComboBox1, "")
-        SetToggleOptionsChecked(Me.ComboBox1, True)
-        SetToggleOptionsVisible(Me.ComboBox1, True)
+        Me.ComboBox1.HintText = ""
+        Me.ComboBox1.ShowContextMenu = True
+        Me.ComboBox1.AutoCompleteEnabled = True
         Me.ComboBox1.Size = New System.Drawing.Size(177, 20)
         Me.ComboBox1.TabIndex = 1
         '

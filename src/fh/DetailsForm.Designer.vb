@@ -106,7 +106,7 @@ Partial Class DetailsForm
         '
         Me.PngButton5.BackColor = System.Drawing.Color.Transparent
         Me.PngButton5.BackgroundImage = Global.App.Imaging.ImageResources.BitmapResource34
-        Me.PngButton5.PressedImage = Global.App.Imaging.ImageResources.BitmapResource78
+        Me.PngButton5.FocusedImage = Global.App.Imaging.ImageResources.BitmapResource78
         Me.PngButton5.Caption = ""
         Me.PngButton5.HoverImage = Global.App.Imaging.ImageResources.BitmapResource56
         Me.PngButton5.Opacity = 255
@@ -123,7 +123,7 @@ Partial Class DetailsForm
         '
         Me.PngButton4.BackColor = System.Drawing.Color.Transparent
         Me.PngButton4.BackgroundImage = Global.App.Imaging.ImageResources.BitmapResource34
-        Me.PngButton4.PressedImage = Global.App.Imaging.ImageResources.BitmapResource78
+        Me.PngButton4.FocusedImage = Global.App.Imaging.ImageResources.BitmapResource78
         Me.PngButton4.Caption = ""
         Me.PngButton4.HoverImage = Global.App.Imaging.ImageResources.BitmapResource56
         Me.PngButton4.Opacity = 255
@@ -140,7 +140,7 @@ Partial Class DetailsForm
         '
         Me.PngButton3.BackColor = System.Drawing.Color.Transparent
         Me.PngButton3.BackgroundImage = Global.App.Imaging.ImageResources.BitmapResource34
-        Me.PngButton3.PressedImage = Global.App.Imaging.ImageResources.BitmapResource78
+        Me.PngButton3.FocusedImage = Global.App.Imaging.ImageResources.BitmapResource78
         Me.PngButton3.Caption = ""
         Me.PngButton3.HoverImage = Global.App.Imaging.ImageResources.BitmapResource56
         Me.PngButton3.Opacity = 255
@@ -157,7 +157,7 @@ Partial Class DetailsForm
         '
         Me.PngButton2.BackColor = System.Drawing.Color.Transparent
         Me.PngButton2.BackgroundImage = Global.App.Imaging.ImageResources.BitmapResource34
-        Me.PngButton2.PressedImage = Global.App.Imaging.ImageResources.BitmapResource78
+        Me.PngButton2.FocusedImage = Global.App.Imaging.ImageResources.BitmapResource78
         Me.PngButton2.Caption = ""
         Me.PngButton2.HoverImage = Global.App.Imaging.ImageResources.BitmapResource56
         Me.PngButton2.Opacity = 255
@@ -174,7 +174,7 @@ Partial Class DetailsForm
         '
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = Global.App.Imaging.ImageResources.BitmapResource34
-        Me.PngButton1.PressedImage = Global.App.Imaging.ImageResources.BitmapResource78
+        Me.PngButton1.FocusedImage = Global.App.Imaging.ImageResources.BitmapResource78
         Me.PngButton1.Caption = ""
         Me.PngButton1.HoverImage = Global.App.Imaging.ImageResources.BitmapResource56
         Me.PngButton1.Opacity = 255

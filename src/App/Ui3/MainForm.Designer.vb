@@ -182,7 +182,7 @@ Partial Class MainForm
         '
         Me.PngButton5.BackColor = System.Drawing.Color.Transparent
         Me.PngButton5.BackgroundImage = App.Imaging.ImageResources.BitmapResource34()
-        Me.PngButton5.PressedImage = App.Imaging.ImageResources.BitmapResource78()
+        Me.PngButton5.FocusedImage = App.Imaging.ImageResources.BitmapResource78()
         Me.PngButton5.Caption = ""
         Me.PngButton5.HoverImage = App.Imaging.ImageResources.BitmapResource56()
         Me.PngButton5.Opacity = 255
@@ -199,7 +199,7 @@ Partial Class MainForm
         '
         Me.PngButton4.BackColor = System.Drawing.Color.Transparent
         Me.PngButton4.BackgroundImage = App.Imaging.ImageResources.BitmapResource34()
-        Me.PngButton4.PressedImage = App.Imaging.ImageResources.BitmapResource78()
+        Me.PngButton4.FocusedImage = App.Imaging.ImageResources.BitmapResource78()
         Me.PngButton4.Caption = ""
         Me.PngButton4.HoverImage = App.Imaging.ImageResources.BitmapResource56()
         Me.PngButton4.Opacity = 255
@@ -216,7 +216,7 @@ Partial Class MainForm
         '
         Me.PngButton3.BackColor = System.Drawing.Color.Transparent
         Me.PngButton3.BackgroundImage = App.Imaging.ImageResources.BitmapResource34()
-        Me.PngButton3.PressedImage = App.Imaging.ImageResources.BitmapResource78()
+        Me.PngButton3.FocusedImage = App.Imaging.ImageResources.BitmapResource78()
         Me.PngButton3.Caption = ""
         Me.PngButton3.HoverImage = App.Imaging.ImageResources.BitmapResource56()
         Me.PngButton3.Opacity = 255
@@ -233,7 +233,7 @@ Partial Class MainForm
         '
         Me.PngButton2.BackColor = System.Drawing.Color.Transparent
         Me.PngButton2.BackgroundImage = App.Imaging.ImageResources.BitmapResource34()
-        Me.PngButton2.PressedImage = App.Imaging.ImageResources.BitmapResource78()
+        Me.PngButton2.FocusedImage = App.Imaging.ImageResources.BitmapResource78()
         Me.PngButton2.Caption = ""
         Me.PngButton2.HoverImage = App.Imaging.ImageResources.BitmapResource56()
         Me.PngButton2.Opacity = 255
@@ -250,7 +250,7 @@ Partial Class MainForm
         '
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = App.Imaging.ImageResources.BitmapResource34()
-        Me.PngButton1.PressedImage = App.Imaging.ImageResources.BitmapResource78()
+        Me.PngButton1.FocusedImage = App.Imaging.ImageResources.BitmapResource78()
         Me.PngButton1.Caption = ""
         Me.PngButton1.HoverImage = App.Imaging.ImageResources.BitmapResource56()
         Me.PngButton1.Opacity = 255
