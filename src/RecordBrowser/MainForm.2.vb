@@ -153,8 +153,8 @@ Namespace RecordBrowser
         Private Sub HandleLoadWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
             ' GetDataService runs on the worker thread; Invoke then blocks the worker until the
             ' grid is rebound on the UI thread, because the DataSource must be set from the thread
-            ' that owns the grid. The single array element becomes the table argument.
-            Invoke(New EventHandler(AddressOf HandleTableChanged), New Object() {GetDataService()})
+            ' that owns the grid. The two array elements are the table and the event arguments.
+            Invoke(New EventHandler(AddressOf HandleTableChanged), New Object() {GetDataService(), EventArgs.Empty})
         End Sub
 
         Private Sub HandleRemoveCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -360,7 +360,7 @@ Namespace RecordBrowser
         Private Sub HandleExportWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
             ' ForwardToDataServiceTam is called on the worker thread; only the grid rebinding is
             ' marshalled to the UI thread.
-            Invoke(New EventHandler(AddressOf HandleTableChanged), New Object() {ForwardToDataServiceTam(_exportSource)})
+            Invoke(New EventHandler(AddressOf HandleTableChanged), New Object() {ForwardToDataServiceTam(_exportSource), EventArgs.Empty})
         End Sub
 
         Private Sub HandleExportCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)

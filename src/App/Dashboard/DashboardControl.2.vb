@@ -30,7 +30,10 @@ Namespace App.Dashboard
             Dim conn As OleDbConnection = CType(_dbConnection, OleDbConnection)
             Dim table As String = CStr(String.Format(ResourceStrings.ahak(45442), tableName))
             Dim countCommand As New OleDbCommand(CStr(String.Format(ResourceStrings.ahak(45478), table, condition)), conn)
-            totalRecords = CInt(countCommand.ExecuteScalar())
+            Dim countReader As OleDbDataReader = countCommand.ExecuteReader()
+            countReader.Read()
+            totalRecords = CInt(countReader.GetValue(0))
+            countReader.Close()
 
             If totalRecords Mod pageSize > 0 Then
                 pageCount = totalRecords \ pageSize + 1
@@ -54,9 +57,9 @@ Namespace App.Dashboard
             End If
 
             Dim da As New OleDbDataAdapter(cmd)
-            Dim dt As New DataTable
-            da.Fill(dt)
-            Return dt
+            Dim ds As New DataSet
+            da.Fill(ds, "table")
+            Return ds.Tables("table")
         End Function
 
         Private Function ReadColumnValues(ByVal sql As String, ByVal skip As Integer) As String
@@ -66,7 +69,7 @@ Namespace App.Dashboard
             Using reader As OleDbDataReader = CType(cmd.ExecuteReader(), OleDbDataReader)
                 While reader.Read()
                     If skip < 1 Then
-                        values &= ResourceStrings.ahak(14678) & reader.GetInt32(0).ToString()
+                        values &= ResourceStrings.ahak(14678) & CInt(reader.GetValue(0)).ToString()
                     End If
                     skip = skip - 1
                 End While

@@ -140,7 +140,7 @@ Partial Friend Class DashboardControl
         ' is passed to the UI thread, because grid controls may only be touched there. Invoke
         ' blocks until OnDataSourceChanged returns. DirectCast throws if either field holds a
         ' non-String.
-        Me.Invoke(New EventHandler(AddressOf OnDataSourceChanged), New Object() {LoadTableByName("" & DirectCast(_displayColumns, String) & "" & TableName & "" & DirectCast(_context, String))})
+        Me.Invoke(New EventHandler(AddressOf OnDataSourceChanged), New Object() {LoadTableByName("" & DirectCast(_displayColumns, String) & "" & TableName & "" & DirectCast(_context, String)), EventArgs.Empty})
     End Sub
 
     Private Sub OnLoadCompleted2(sender As Object, e As RunWorkerCompletedEventArgs)

@@ -162,7 +162,7 @@ Partial Class DashboardControl
         Dim dt As DataTable = QueryPage(CStr(_lastError), CStr(_displayColumns), CStr(_emptyText), _pagingModeValue, _currentPage, _maxRetries, _pageCount, _totalCount, CStr(_context))
         ' Grid controls may only be touched on the UI thread, so the table is handed over through
         ' Invoke. Invoke blocks this worker until the handler returns.
-        Me.Invoke(New EventHandler(AddressOf OnDataSourceChanged), New Object() {dt})
+        Me.Invoke(New EventHandler(AddressOf OnDataSourceChanged), New Object() {dt, EventArgs.Empty})
     End Sub
 
     Private Sub OnLoadCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
