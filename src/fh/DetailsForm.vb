@@ -156,15 +156,17 @@ Friend Class DetailsForm
     End Sub
 
     ''' <summary>
-    ''' Fills the five dropdown lists from index 1 on the worker thread, with the code, date and
-    ''' period of the record being edited; each flag tells whether its list found rows.
+    ''' Fills the dropdown lists from index 1 on the worker thread; each flag tells whether its
+    ''' list found rows. Of the five, only the dates in use (MyTextBox5) have a query in the
+    ''' program: DataAccess15.LoadDefaultTable. The other four lists have none and stay empty.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As DoWorkEventArgs)
-        bunad = DataAccess15.TryReadRow(zhshu)
-        bundwd = DataAccess15.TryReadRecordPair(hydengj, cxbianliang.Locale, cxbianliang.TimeZone)
-        bunxzq = DataAccess15.TryReadNamedRecord(beiz, cxbianliang.Language, cxbianliang.Locale)
-        bundoo = DataAccess15.TryReadSequence(qianb, cxbianliang.Language, cxbianliang.Locale)
-        bundh = DataAccess15.TryReadBatch(wchi, cxbianliang.TimeZone, cxbianliang.Locale)
+        Dim dates As DataTable = DataAccess15.LoadDefaultTable()
+        ReDim hydengj(dates.Rows.Count)
+        For i As Integer = 1 To dates.Rows.Count
+            hydengj(i) = dates.Rows(i - 1)(0).ToString()
+        Next
+        bundwd = dates.Rows.Count > 0
     End Sub
 
     ''' <summary>

@@ -164,6 +164,7 @@ Public Class RecordBrowserTests
         Dim dialog As fh.DetailsForm = Shown(New fh.DetailsForm(browser, record, 0))
         Pump(Function() dialog.Button2.Enabled)
         Assert.Equal("卡", dialog.MyTextBox2.Text)
+        Assert.Equal({"2026-12"}, dialog.MyTextBox5.Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToArray())
         dialog.MyTextBox2.Text = "新卡"
         dialog.MyTextBox11.Text = "20"
         ' The profile kept under the same key has hidden SQL: that last step fails on its own,

@@ -90,16 +90,17 @@ Partial Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Fills the five lists from index 1 on the worker thread; each flag tells whether its list
-    ''' found rows. The lookups take the code, date and period typed so far.
+    ''' Fills the lists from index 1 on the worker thread; each flag tells whether its list found
+    ''' rows. Of the five, only the dates in use (MyTextBox5) have a query in the program:
+    ''' Tokens.DataAccess15.LoadDefaultTable. The other four lists have none and stay empty.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        Dim elements As App.Settings.SessionDefaults = 获取所有元素()
-        accessid_ok = Tokens.DataAccess15.TryReadRow(accessid)
-        accessdate_ok = Tokens.DataAccess15.TryReadRecordPair(accessdate, elements.Locale, elements.TimeZone)
-        optionbar_ok = Tokens.DataAccess15.TryReadNamedRecord(optionbar, elements.Language, elements.Locale)
-        reminder_ok = Tokens.DataAccess15.TryReadSequence(reminder, elements.Language, elements.Locale)
-        level_list_ok = Tokens.DataAccess15.TryReadBatch(level_list, elements.TimeZone, elements.Locale)
+        Dim dates As DataTable = Tokens.DataAccess15.LoadDefaultTable()
+        ReDim accessdate(dates.Rows.Count)
+        For i As Integer = 1 To dates.Rows.Count
+            accessdate(i) = dates.Rows(i - 1)(0).ToString()
+        Next
+        accessdate_ok = dates.Rows.Count > 0
     End Sub
 
     ''' <summary>
