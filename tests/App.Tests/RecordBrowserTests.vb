@@ -191,11 +191,24 @@ Public Class RecordBrowserTests
     End Sub
 
     <Fact>
-    Public Sub LookupListShowsTheMatchesForATypedCode()
-        Execute("insert into Advertisement (ADCode, AdContent, AdPrice) values ('B100', '甲', '3'), ('B200', '乙', '4'), ('B101', '丙', '5')")
-        Dim lookup As GridScreens.GridForm = Shown(New GridScreens.GridForm("B10", 2))
-        Pump(Function() Not lookup.BackgroundWorker1.IsBusy AndAlso lookup.DataGridView1.RowCount = 2)
-        Assert.Equal({"B100", "B101"}, lookup.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("ADCode").Value)).ToArray())
+    Public Sub SearchBoxOpensTheLookupListWithTheMatchesForATypedCode()
+        Execute("insert into Advertisement (ADCode, AdContent, AdPrice) values ('B100', '甲', '3'), ('B200', '乙', '4'), ('B1001', '丙', '5')")
+        Dim listed As String() = Nothing
+        Dim watcher As New Timer With {.Interval = 50}
+        AddHandler watcher.Tick, Sub()
+                                     Dim lookup As GridScreens.GridForm = Application.OpenForms.OfType(Of GridScreens.GridForm)().FirstOrDefault()
+                                     If lookup IsNot Nothing AndAlso Not lookup.BackgroundWorker1.IsBusy AndAlso lookup.DataGridView1.RowCount > 0 Then
+                                         listed = lookup.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("ADCode").Value)).ToArray()
+                                         lookup.Close()
+                                     End If
+                                 End Sub
+        watcher.Start()
+        Dim search As App.Security.PasswordForm = Shown(New App.Security.PasswordForm())
+        search.MyTextBox1.Text = "B100"
+        Raise(search.MyTextBox1, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+        watcher.Stop()
+        Assert.Equal({"B100", "B1001"}, listed)
+        Assert.True(search.IsDisposed)
     End Sub
 
     <Fact>
