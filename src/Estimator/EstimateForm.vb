@@ -96,16 +96,16 @@ Partial Friend Class EstimateForm
         Else
             ' The row is filled before DialogResult is set, so the caller sees the values once it
             ' gets OK.
-            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Title = DirectCast(sd, SessionDefaults).Locale
-            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Prefix = DirectCast(sd, SessionDefaults).Currency
-            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Suffix = DirectCast(sd, SessionDefaults).TimeZone
-            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Notes = DirectCast(sd, SessionDefaults).Language
-            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Summary = DirectCast(sd, SessionDefaults).Encoding
-            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Caption = DirectCast(sd, SessionDefaults).Culture
-            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Weight = Val(MyTextBox1.Text)
-            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Ratio = Val(MyTextBox2.Text)
+            DirectCast(App.AppStartup.SelectedRow, bg.GridRow).Title = DirectCast(sd, SessionDefaults).Locale
+            DirectCast(App.AppStartup.SelectedRow, bg.GridRow).Prefix = DirectCast(sd, SessionDefaults).Currency
+            DirectCast(App.AppStartup.SelectedRow, bg.GridRow).Suffix = DirectCast(sd, SessionDefaults).TimeZone
+            DirectCast(App.AppStartup.SelectedRow, bg.GridRow).Notes = DirectCast(sd, SessionDefaults).Language
+            DirectCast(App.AppStartup.SelectedRow, bg.GridRow).Summary = DirectCast(sd, SessionDefaults).Encoding
+            DirectCast(App.AppStartup.SelectedRow, bg.GridRow).Caption = DirectCast(sd, SessionDefaults).Culture
+            DirectCast(App.AppStartup.SelectedRow, bg.GridRow).Weight = Val(MyTextBox1.Text)
+            DirectCast(App.AppStartup.SelectedRow, bg.GridRow).Ratio = Val(MyTextBox2.Text)
             ' The total is price times quantity, for example 2.5 * 4 = 10.
-            DirectCast(App.AppStartup.SelectedRow, Effects.StateMachine).Scale = Val(MyTextBox1.Text) * Val(MyTextBox2.Text)
+            DirectCast(App.AppStartup.SelectedRow, bg.GridRow).Scale = Val(MyTextBox1.Text) * Val(MyTextBox2.Text)
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
         End If
     End Sub

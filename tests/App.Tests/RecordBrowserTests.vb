@@ -218,7 +218,7 @@ Public Class RecordBrowserTests
         ' The stock lookup's SQL is hidden, so its worker fails and the stock shown is the one
         ' already held.
         GetType(Estimator.EstimateForm).GetField("drr", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(dialog, New bm.WorkerResult With {.Amount1 = 5})
-        AppStartup.SelectedRow = New Effects.StateMachine()
+        AppStartup.SelectedRow = New bg.GridRow()
         Shown(dialog)
         Pump(Function() dialog.Button1.Enabled)
         Assert.Equal("5", dialog.Label17.Text)
@@ -235,7 +235,7 @@ Public Class RecordBrowserTests
         Assert.Equal("10", dialog.Label18.Text)
         dialog.Button1.PerformClick()
         Assert.Equal(DialogResult.OK, dialog.DialogResult)
-        Dim row As Effects.StateMachine = DirectCast(AppStartup.SelectedRow, Effects.StateMachine)
+        Dim row As bg.GridRow = DirectCast(AppStartup.SelectedRow, bg.GridRow)
         Assert.Equal({"B100", "件"}, {CStr(row.Title), CStr(row.Prefix)})
         Assert.Equal({2.5, 4.0, 10.0}, {row.Weight, row.Ratio, row.Scale})
     End Sub
