@@ -38,8 +38,8 @@ Friend Class DataEntryForm
             result = AccessDataGateway.LoadRecordFromFields(pds.Locale, pds.Currency, pds.TimeZone, pds.Language, pds.Encoding, pds.Culture)
             ' Any linked entry blocks the command; the dialog shows their count and the form stays
             ' open.
-            If result.Count > 0 Then
-                Dim warning As New WelcomeDialog("" & result.Count.ToString() & "", "")
+            If result.Amount1 > 0 Then
+                Dim warning As New WelcomeDialog("" & result.Amount1.ToString() & "", "")
                 warning.ShowDialog()
             ElseIf DataAccess15.TryExecuteNonQueryCommand(pds.Revision.ToString()) Then
                 ' The main list is refreshed before this form closes.
@@ -57,7 +57,11 @@ Friend Class DataEntryForm
     Private Sub MyTextBox1_TextChanged(sender As Object, e As EventArgs) Handles MyTextBox1.TextChanged
         ' Blank or whitespace-only text clears the name instead of looking it up.
         If MyTextBox1.Text.Trim() <> "" Then
-            MyTextBox2.Text = CStr(AppStartup.ProcessRecords(MyTextBox1.Text.Trim(), 2))
+            ' Where the lookup's COM class is missing, MyTextBox2 keeps its text.
+            Try
+                MyTextBox2.Text = CStr(AppStartup.ProcessRecords(MyTextBox1.Text.Trim(), 2))
+            Catch ex As Exception
+            End Try
         Else
             MyTextBox2.Text = ""
         End If
