@@ -209,7 +209,7 @@ Namespace App3
         ''' </summary>
         Private Sub OnPageSettingsClicked(ByVal e As Object, ByVal o As System.EventArgs) Handles productInfoSettingsMenuItem.Click
             If Not Me.IsCartOpen Then
-                Me.CartItems = NewPage("RecordBrowser.MainForm")
+                Me.CartItems = New RecordBrowser.MainForm
                 Me.CartTotals = tabControl1.TabPages.Add(Me.CartItems)
                 Me.IsCartOpen = True
             Else

@@ -187,7 +187,7 @@ Partial Friend Class BSForm
     Public Sub PrepareOrder()
 
         If Not IsCartOpen Then
-            CartItems = NewPage("RecordBrowser.MainForm")
+            CartItems = New RecordBrowser.MainForm
             CartTotals = tabControl1.TabPages.Add(CartItems)
             IsCartOpen = True
         Else

@@ -74,29 +74,48 @@ Public Class MainWindowTests
         Assert.True(_main.Visible)
     End Sub
 
-    ''' <summary>The sales statistics entries of the menu and of the toolbar open one page between them.</summary>
+    ''' <summary>The home page's third button and the product entry of the menu open one page between them.</summary>
     <Fact>
     Public Sub APageOpensAsATabOnceIsSelectedLaterAndOpensAgainAfterItCloses()
         _main.Show()
         Dim tabs As TabControls.CustomTabControl = _main.tabControl1
+        Dim home As MainUi2.MainForm = CType(tabs.TabPages(0).Form, MainUi2.MainForm)
 
-        _main.salesStatisticsMenuItem.PerformClick()
+        home.CommandLink3.PerformClick()
         Dim page As k.PrintBinding = tabs.SelectedTab
-        Assert.IsType(Of cn.ReportForm)(page.Form)
+        Assert.IsType(Of RecordBrowser.MainForm)(page.Form)
         Assert.Equal(2, tabs.TabPages.Count)
 
         tabs.TabPages(0).Select()
-        _main.toolbarButton3.PerformClick()
+        _main.productInfoSettingsMenuItem.PerformClick()
         Assert.Same(page, tabs.SelectedTab)
         Assert.Equal(2, tabs.TabPages.Count)
 
         page.Close()
         Assert.Equal(1, tabs.TabPages.Count)
-        Assert.False(_main.CustomerSent)
-        _main.salesStatisticsMenuItem.PerformClick()
+        Assert.False(_main.IsCartOpen)
+        home.CommandLink3.PerformClick()
         Assert.Equal(2, tabs.TabPages.Count)
         Assert.NotSame(page, tabs.SelectedTab)
-        Assert.IsType(Of cn.ReportForm)(tabs.SelectedTab.Form)
+        Assert.IsType(Of RecordBrowser.MainForm)(tabs.SelectedTab.Form)
+    End Sub
+
+    ''' <summary>
+    ''' The sales statistics page does not clear its flag itself when it closes; the main window
+    ''' does, so that its entries open it again.
+    ''' </summary>
+    <Fact>
+    Public Sub APageThatKeepsNoFlagOpensAgainAfterItCloses()
+        _main.Show()
+        _main.salesStatisticsMenuItem.PerformClick()
+        Dim page As k.PrintBinding = _main.tabControl1.SelectedTab
+        Assert.IsType(Of cn.ReportForm)(page.Form)
+
+        page.Close()
+        Assert.False(_main.CustomerSent)
+        _main.toolbarButton3.PerformClick()
+        Assert.NotSame(page, _main.tabControl1.SelectedTab)
+        Assert.IsType(Of cn.ReportForm)(_main.tabControl1.SelectedTab.Form)
     End Sub
 
     <Fact>
