@@ -1,7 +1,7 @@
 Imports App
 Imports App.Dialogs
 Imports App.Runtime
-Imports Models3
+Imports GridScreens
 Imports Resources2
 
 Namespace DataEntry
@@ -15,38 +15,38 @@ Namespace DataEntry
         Private Sub ConfigureColumns()
             ' The grid is unbound and its columns are named "0".."9" to match their indexes.
             ' Clearing the columns also drops every row, which is how ResetForm empties the entry.
-            Me.RecordGrid.Columns.Clear()
-            Me.RecordGrid.DataSource = Nothing
-            Me.RecordGrid.Columns.Add(CStr(0), ResourceStrings.GetString(13510))
-            Me.RecordGrid.Columns.Add(CStr(1), ResourceStrings.GetString(33486))
-            Me.RecordGrid.Columns.Add(CStr(2), ResourceStrings.GetString(33478))
-            Me.RecordGrid.Columns.Add(CStr(3), ResourceStrings.GetString(33470))
-            Me.RecordGrid.Columns.Add(CStr(4), ResourceStrings.GetString(33462))
-            Me.RecordGrid.Columns.Add(CStr(5), ResourceStrings.GetString(33454))
-            Me.RecordGrid.Columns.Add(CStr(6), ResourceStrings.GetString(33414))
-            Me.RecordGrid.Columns.Add(CStr(7), ResourceStrings.GetString(33446))
-            Me.RecordGrid.Columns.Add(CStr(8), ResourceStrings.GetString(33298))
-            Me.RecordGrid.Columns.Add(CStr(9), ResourceStrings.GetString(34590))
-            Me.RecordGrid.Columns(0).Width = 40
-            Me.RecordGrid.Columns(1).Width = 160
-            Me.RecordGrid.Columns(2).Width = 60
-            Me.RecordGrid.Columns(3).Width = 60
-            Me.RecordGrid.Columns(4).Width = 60
-            Me.RecordGrid.Columns(5).Width = 60
-            Me.RecordGrid.Columns(6).Width = 60
-            Me.RecordGrid.Columns(7).Width = 60
-            Me.RecordGrid.Columns(8).Width = 60
-            Me.RecordGrid.Columns(9).Width = 70
+            Me.DataGridView1.Columns.Clear()
+            Me.DataGridView1.DataSource = Nothing
+            Me.DataGridView1.Columns.Add(CStr(0), ResourceStrings.GetString(13510))
+            Me.DataGridView1.Columns.Add(CStr(1), ResourceStrings.GetString(33486))
+            Me.DataGridView1.Columns.Add(CStr(2), ResourceStrings.GetString(33478))
+            Me.DataGridView1.Columns.Add(CStr(3), ResourceStrings.GetString(33470))
+            Me.DataGridView1.Columns.Add(CStr(4), ResourceStrings.GetString(33462))
+            Me.DataGridView1.Columns.Add(CStr(5), ResourceStrings.GetString(33454))
+            Me.DataGridView1.Columns.Add(CStr(6), ResourceStrings.GetString(33414))
+            Me.DataGridView1.Columns.Add(CStr(7), ResourceStrings.GetString(33446))
+            Me.DataGridView1.Columns.Add(CStr(8), ResourceStrings.GetString(33298))
+            Me.DataGridView1.Columns.Add(CStr(9), ResourceStrings.GetString(34590))
+            Me.DataGridView1.Columns(0).Width = 40
+            Me.DataGridView1.Columns(1).Width = 160
+            Me.DataGridView1.Columns(2).Width = 60
+            Me.DataGridView1.Columns(3).Width = 60
+            Me.DataGridView1.Columns(4).Width = 60
+            Me.DataGridView1.Columns(5).Width = 60
+            Me.DataGridView1.Columns(6).Width = 60
+            Me.DataGridView1.Columns(7).Width = 60
+            Me.DataGridView1.Columns(8).Width = 60
+            Me.DataGridView1.Columns(9).Width = 70
             ' Only columns 6 (quantity) and 8 (unit price) stay editable. They are the inputs to
             ' the amount in column 9.
-            Me.RecordGrid.Columns(0).ReadOnly = True
-            Me.RecordGrid.Columns(1).ReadOnly = True
-            Me.RecordGrid.Columns(2).ReadOnly = True
-            Me.RecordGrid.Columns(3).ReadOnly = True
-            Me.RecordGrid.Columns(4).ReadOnly = True
-            Me.RecordGrid.Columns(5).ReadOnly = True
-            Me.RecordGrid.Columns(7).ReadOnly = True
-            Me.RecordGrid.Columns(9).ReadOnly = True
+            Me.DataGridView1.Columns(0).ReadOnly = True
+            Me.DataGridView1.Columns(1).ReadOnly = True
+            Me.DataGridView1.Columns(2).ReadOnly = True
+            Me.DataGridView1.Columns(3).ReadOnly = True
+            Me.DataGridView1.Columns(4).ReadOnly = True
+            Me.DataGridView1.Columns(5).ReadOnly = True
+            Me.DataGridView1.Columns(7).ReadOnly = True
+            Me.DataGridView1.Columns(9).ReadOnly = True
         End Sub
 
         ''' <summary>
@@ -57,15 +57,15 @@ Namespace DataEntry
             ' cell reads as 0.
             Dim result As StartupSequence = Nothing
             Dim item As New StartupSequence
-            item.ItemCode = CStr(Me.RecordGrid.Rows(rowIndex).Cells(1).Value)
-            item.Prefix = CStr(Me.RecordGrid.Rows(rowIndex).Cells(2).Value)
-            item.Suffix = CStr(Me.RecordGrid.Rows(rowIndex).Cells(3).Value)
-            item.Notes = CStr(Me.RecordGrid.Rows(rowIndex).Cells(4).Value)
-            item.UnitName = CStr(Me.RecordGrid.Rows(rowIndex).Cells(5).Value)
-            item.Scale = CDbl(Me.RecordGrid.Rows(rowIndex).Cells(6).Value)
-            item.Remark = CStr(Me.RecordGrid.Rows(rowIndex).Cells(7).Value)
-            item.UnitPrice = CDbl(Me.RecordGrid.Rows(rowIndex).Cells(8).Value)
-            item.Amount = CDbl(Me.RecordGrid.Rows(rowIndex).Cells(9).Value)
+            item.ItemCode = CStr(Me.DataGridView1.Rows(rowIndex).Cells(1).Value)
+            item.Prefix = CStr(Me.DataGridView1.Rows(rowIndex).Cells(2).Value)
+            item.Suffix = CStr(Me.DataGridView1.Rows(rowIndex).Cells(3).Value)
+            item.Notes = CStr(Me.DataGridView1.Rows(rowIndex).Cells(4).Value)
+            item.UnitName = CStr(Me.DataGridView1.Rows(rowIndex).Cells(5).Value)
+            item.Scale = CDbl(Me.DataGridView1.Rows(rowIndex).Cells(6).Value)
+            item.Remark = CStr(Me.DataGridView1.Rows(rowIndex).Cells(7).Value)
+            item.UnitPrice = CDbl(Me.DataGridView1.Rows(rowIndex).Cells(8).Value)
+            item.Amount = CDbl(Me.DataGridView1.Rows(rowIndex).Cells(9).Value)
             result = item
             Return result
         End Function
@@ -77,16 +77,16 @@ Namespace DataEntry
             Me.totalQuantity = 0
             Me.totalAmount = 0.0
             Me.TotalCost = 0.0
-            For i As Integer = 0 To Me.RecordGrid.RowCount - 1
+            For i As Integer = 0 To Me.DataGridView1.RowCount - 1
                 ' Row numbers are rewritten on every pass, so they stay 1..n after a deletion.
-                Me.RecordGrid.Rows(i).Cells(0).Value = (i + 1).ToString
+                Me.DataGridView1.Rows(i).Cells(0).Value = (i + 1).ToString
                 ' CLng rounds to the nearest whole number (ties to even) after each row, so
                 ' fractional quantities drift: 1.5 + 1.5 gives 2, then 4, not 3.
-                Me.totalQuantity = CLng(Me.totalQuantity + CDbl(Me.RecordGrid.Rows(i).Cells(6).Value))
+                Me.totalQuantity = CLng(Me.totalQuantity + CDbl(Me.DataGridView1.Rows(i).Cells(6).Value))
                 ' The amount column is always overwritten with quantity times unit price, e.g. 3 ×
                 ' 2.5 stored as "7.5". A non-numeric quantity or price throws here.
-                Me.RecordGrid.Rows(i).Cells(9).Value = (CDbl(Me.RecordGrid.Rows(i).Cells(6).Value) * CDbl(Me.RecordGrid.Rows(i).Cells(8).Value)).ToString
-                Me.totalAmount += CDbl(Me.RecordGrid.Rows(i).Cells(9).Value)
+                Me.DataGridView1.Rows(i).Cells(9).Value = (CDbl(Me.DataGridView1.Rows(i).Cells(6).Value) * CDbl(Me.DataGridView1.Rows(i).Cells(8).Value)).ToString
+                Me.totalAmount += CDbl(Me.DataGridView1.Rows(i).Cells(9).Value)
             Next
             Me.Label4.Text = Format(Me.totalAmount, ResourceStrings.GetString(34616))
         End Sub
@@ -100,32 +100,32 @@ Namespace DataEntry
                     ' The first character picks the lookup mode: digit 1, letter 2, anything else
                     ' 3. If the token check fails, the key is not handled and no dialog opens.
                     If Char.IsDigit(CChar(Mid(Trim(Me.MyTextBox1.Text), 1, 1))) Then
-                        If IsBlankToken(Trim(Me.MyTextBox1.Text)) Then
+                        If Tokens.DataAccess15.TryReadStatusFlag(Trim(Me.MyTextBox1.Text)) Then
                             e.Handled = True
                             ' The shared record is reset before the dialog so that an empty
                             ' ItemCode afterwards means nothing was picked.
                             AppStartup.SelectedRecord = New StartupSequence
-                            codeLookup = New GridForm(Trim(Me.MyTextBox1.Text), 1, Me.OptionCheckBox2.Checked)
+                            codeLookup = New GridForm(Trim(Me.MyTextBox1.Text), 1, Me.CheckBox2.Checked)
                             codeLookup.ShowDialog()
                             If DirectCast(AppStartup.SelectedRecord, StartupSequence).ItemCode <> "" Then
                                 Me.AddRecordRow(DirectCast(AppStartup.SelectedRecord, StartupSequence))
                             End If
                         End If
                     ElseIf Char.IsLower(CChar(Mid(Trim(Me.MyTextBox1.Text), 1, 1))) Or Char.IsUpper(CChar(Mid(Trim(Me.MyTextBox1.Text), 1, 1))) Then
-                        If IsWordToken(Trim(Me.MyTextBox1.Text)) Then
+                        If Tokens.DataAccess15.TryReadEntries(Trim(Me.MyTextBox1.Text)) Then
                             e.Handled = True
                             AppStartup.SelectedRecord = New StartupSequence
-                            nameLookup = New GridForm(Trim(Me.MyTextBox1.Text), 2, Me.OptionCheckBox2.Checked)
+                            nameLookup = New GridForm(Trim(Me.MyTextBox1.Text), 2, Me.CheckBox2.Checked)
                             nameLookup.ShowDialog()
                             If DirectCast(AppStartup.SelectedRecord, StartupSequence).ItemCode <> "" Then
                                 Me.AddRecordRow(DirectCast(AppStartup.SelectedRecord, StartupSequence))
                             End If
                         End If
                     Else
-                        If IsRangeToken(Trim(Me.MyTextBox1.Text)) Then
+                        If Tokens.DataAccess15.TryLoadStatusRows(Trim(Me.MyTextBox1.Text)) Then
                             e.Handled = True
                             AppStartup.SelectedRecord = New StartupSequence
-                            otherLookup = New GridForm(Trim(Me.MyTextBox1.Text), 3, Me.OptionCheckBox2.Checked)
+                            otherLookup = New GridForm(Trim(Me.MyTextBox1.Text), 3, Me.CheckBox2.Checked)
                             otherLookup.ShowDialog()
                             If DirectCast(AppStartup.SelectedRecord, StartupSequence).ItemCode <> "" Then
                                 Me.AddRecordRow(DirectCast(AppStartup.SelectedRecord, StartupSequence))
@@ -159,7 +159,7 @@ Namespace DataEntry
             Me.MyTextBox3.Enabled = False
             Me.MyTextBox5.Enabled = False
             Me.Button1.Enabled = False
-            Me.RecordGrid.Enabled = False
+            Me.DataGridView1.Enabled = False
             Me.Button2.Enabled = False
             Me.MyComboBox1.Enabled = False
         End Sub
@@ -169,7 +169,7 @@ Namespace DataEntry
             Me.MyTextBox3.Enabled = True
             Me.MyTextBox5.Enabled = True
             Me.Button1.Enabled = True
-            Me.RecordGrid.Enabled = True
+            Me.DataGridView1.Enabled = True
             Me.Button2.Enabled = True
             Me.MyComboBox1.Enabled = True
         End Sub
@@ -185,7 +185,7 @@ Namespace DataEntry
             Me.TotalCost = 0.0
             Me.otherTotal = 0.0
             Me.Label4.Text = ResourceStrings.GetString(36476)
-            Me.OptionCheckBox2.Checked = False
+            Me.CheckBox2.Checked = False
             Me.MyComboBox1.Text = ""
         End Sub
 
@@ -198,9 +198,9 @@ Namespace DataEntry
                 Dim rowIndex As Integer = -1
                 ' With no current cell this throws, and the empty Catch turns the click into a
                 ' no-op.
-                rowIndex = Me.RecordGrid.CurrentCell.RowIndex
+                rowIndex = Me.DataGridView1.CurrentCell.RowIndex
                 rowText = ""
-                rowText = CStr(Me.RecordGrid.Rows(rowIndex).Cells(1).Value)
+                rowText = CStr(Me.DataGridView1.Rows(rowIndex).Cells(1).Value)
                 ' Rows with an empty column 1, such as the new-row placeholder, are never offered
                 ' for deletion.
                 hasText = rowText <> ""
@@ -208,7 +208,7 @@ Namespace DataEntry
                     confirmDialog = New StartupDialog(ResourceStrings.GetString(34628) & rowText, ResourceStrings.GetString(12258))
                     confirmed = confirmDialog.ShowDialog() = DialogResult.OK
                     If confirmed Then
-                        Me.RecordGrid.Rows.RemoveAt(rowIndex)
+                        Me.DataGridView1.Rows.RemoveAt(rowIndex)
                     End If
                 End If
             Catch ex As Exception
@@ -227,7 +227,7 @@ Namespace DataEntry
 
         Private Sub OnRefreshState(ByVal sender As Object, ByVal e As EventArgs)
             Dim isChecked As Boolean
-            isChecked = Me.OptionCheckBox2.Checked
+            isChecked = Me.CheckBox2.Checked
             If isChecked Then
                 Me.Label14.Visible = True
             Else

@@ -24,9 +24,7 @@ Partial Friend Class MainForm
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents deleteMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents clearMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents toolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents MtSplitter1 As LayoutHosts.Splitter3D
@@ -51,10 +49,8 @@ Partial Friend Class MainForm
     Friend WithEvents MtSplitter2 As LayoutHosts.Splitter3D
     Friend WithEvents panel4 As System.Windows.Forms.Panel
     Friend WithEvents label16 As System.Windows.Forms.Label
-    Friend WithEvents actionButton As System.Windows.Forms.Button
     Friend WithEvents label14 As System.Windows.Forms.Label
     Friend WithEvents Button2 As System.Windows.Forms.Button
-    Friend WithEvents countLabel As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Panel5 As System.Windows.Forms.Panel
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
