@@ -57,15 +57,15 @@ Namespace DataEntry
             ' cell reads as 0.
             Dim result As StartupSequence = Nothing
             Dim item As New StartupSequence
-            item.ItemCode = CStr(Me.DataGridView1.Rows(rowIndex).Cells(1).Value)
+            item.Title = CStr(Me.DataGridView1.Rows(rowIndex).Cells(1).Value)
             item.Prefix = CStr(Me.DataGridView1.Rows(rowIndex).Cells(2).Value)
             item.Suffix = CStr(Me.DataGridView1.Rows(rowIndex).Cells(3).Value)
             item.Notes = CStr(Me.DataGridView1.Rows(rowIndex).Cells(4).Value)
-            item.UnitName = CStr(Me.DataGridView1.Rows(rowIndex).Cells(5).Value)
+            item.Category = CStr(Me.DataGridView1.Rows(rowIndex).Cells(5).Value)
             item.Scale = CDbl(Me.DataGridView1.Rows(rowIndex).Cells(6).Value)
-            item.Remark = CStr(Me.DataGridView1.Rows(rowIndex).Cells(7).Value)
-            item.UnitPrice = CDbl(Me.DataGridView1.Rows(rowIndex).Cells(8).Value)
-            item.Amount = CDbl(Me.DataGridView1.Rows(rowIndex).Cells(9).Value)
+            item.Unit = CStr(Me.DataGridView1.Rows(rowIndex).Cells(7).Value)
+            item.Count = CDbl(Me.DataGridView1.Rows(rowIndex).Cells(8).Value)
+            item.Price = CDbl(Me.DataGridView1.Rows(rowIndex).Cells(9).Value)
             result = item
             Return result
         End Function
@@ -91,7 +91,16 @@ Namespace DataEntry
             Me.Label4.Text = Format(Me.totalAmount, ResourceStrings.GetString(34616))
         End Sub
 
-        Private Sub HandleKeyPress2(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+        ''' <summary>
+        ''' Adds the item picked in the lookup as a new line: its six keys in columns 1-5 and 7, the
+        ''' quantity in 6 and the unit price in 8; RecalculateTotals numbers it and fills column 9.
+        ''' </summary>
+        Private Sub AddRecordRow(ByVal item As Effects.StateMachine)
+            Me.DataGridView1.Rows.Add("", item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Ratio.ToString, item.Caption, item.Weight.ToString, "")
+            RecalculateTotals()
+        End Sub
+
+        Private Sub HandleKeyPress2(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MyTextBox1.KeyPress
             Dim codeLookup As GridForm
             Dim nameLookup As GridForm
             Dim otherLookup As GridForm
@@ -103,32 +112,32 @@ Namespace DataEntry
                         If Tokens.DataAccess15.TryReadStatusFlag(Trim(Me.MyTextBox1.Text)) Then
                             e.Handled = True
                             ' The shared record is reset before the dialog so that an empty
-                            ' ItemCode afterwards means nothing was picked.
-                            AppStartup.SelectedRecord = New StartupSequence
+                            ' Title afterwards means nothing was picked.
+                            AppStartup.SelectedRow = New Effects.StateMachine
                             codeLookup = New GridForm(Trim(Me.MyTextBox1.Text), 1, Me.CheckBox2.Checked)
                             codeLookup.ShowDialog()
-                            If DirectCast(AppStartup.SelectedRecord, StartupSequence).ItemCode <> "" Then
-                                Me.AddRecordRow(DirectCast(AppStartup.SelectedRecord, StartupSequence))
+                            If DirectCast(AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                                Me.AddRecordRow(AppStartup.SelectedRow)
                             End If
                         End If
                     ElseIf Char.IsLower(CChar(Mid(Trim(Me.MyTextBox1.Text), 1, 1))) Or Char.IsUpper(CChar(Mid(Trim(Me.MyTextBox1.Text), 1, 1))) Then
                         If Tokens.DataAccess15.TryReadEntries(Trim(Me.MyTextBox1.Text)) Then
                             e.Handled = True
-                            AppStartup.SelectedRecord = New StartupSequence
+                            AppStartup.SelectedRow = New Effects.StateMachine
                             nameLookup = New GridForm(Trim(Me.MyTextBox1.Text), 2, Me.CheckBox2.Checked)
                             nameLookup.ShowDialog()
-                            If DirectCast(AppStartup.SelectedRecord, StartupSequence).ItemCode <> "" Then
-                                Me.AddRecordRow(DirectCast(AppStartup.SelectedRecord, StartupSequence))
+                            If DirectCast(AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                                Me.AddRecordRow(AppStartup.SelectedRow)
                             End If
                         End If
                     Else
                         If Tokens.DataAccess15.TryLoadStatusRows(Trim(Me.MyTextBox1.Text)) Then
                             e.Handled = True
-                            AppStartup.SelectedRecord = New StartupSequence
+                            AppStartup.SelectedRow = New Effects.StateMachine
                             otherLookup = New GridForm(Trim(Me.MyTextBox1.Text), 3, Me.CheckBox2.Checked)
                             otherLookup.ShowDialog()
-                            If DirectCast(AppStartup.SelectedRecord, StartupSequence).ItemCode <> "" Then
-                                Me.AddRecordRow(DirectCast(AppStartup.SelectedRecord, StartupSequence))
+                            If DirectCast(AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                                Me.AddRecordRow(AppStartup.SelectedRow)
                             End If
                         End If
                     End If
@@ -141,11 +150,11 @@ Namespace DataEntry
             End If
         End Sub
 
-        Private Sub OnGridCellEvent(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        Private Sub OnGridCellEvent(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellValidated
             RecalculateTotals()
         End Sub
 
-        Private Sub OnGridCellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs)
+        Private Sub OnGridCellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
             ' While validating, the edited cell still holds its previous value, so totals computed
             ' here leave out the pending edit.
             RecalculateTotals()
@@ -189,7 +198,7 @@ Namespace DataEntry
             Me.MyComboBox1.Text = ""
         End Sub
 
-        Private Sub OnEditRecord(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnEditRecord(ByVal sender As Object, ByVal e As EventArgs) Handles 删除ToolStripMenuItem.Click
             Dim rowText As String
             Dim hasText As Boolean
             Dim confirmDialog As StartupDialog
@@ -215,7 +224,7 @@ Namespace DataEntry
             End Try
         End Sub
 
-        Private Sub OnConfirmAction(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnConfirmAction(ByVal sender As Object, ByVal e As EventArgs) Handles 清空ToolStripMenuItem.Click
             Dim confirmDialog As StartupDialog
             Dim confirmed As Boolean
             confirmDialog = New StartupDialog(ResourceStrings.GetString(73578), ResourceStrings.GetString(12258))
@@ -225,7 +234,7 @@ Namespace DataEntry
             End If
         End Sub
 
-        Private Sub OnRefreshState(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnRefreshState(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox2.CheckedChanged
             Dim isChecked As Boolean
             isChecked = Me.CheckBox2.Checked
             If isChecked Then

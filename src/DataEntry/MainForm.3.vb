@@ -14,38 +14,38 @@ Partial Class MainForm
     ''' This is the save handler. It asks for confirmation, validates the supplier and line count,
     ''' saves each line, and writes the header only if every line succeeded.
     ''' </summary>
-    Private Sub ProcessRecords(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub ProcessRecords(ByVal e As Object, ByVal o As System.EventArgs) Handles Button2.Click
         Dim t As New App.Dialogs.StartupDialog(GetString(73610), GetString(12258))
-        If ShowDialogResult(t) = Windows.Forms.DialogResult.OK Then
+        If t.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Every exit after this point must call EnableEditors, or the form stays locked. Each
             ' early return below re-enables the editors just before Exit Sub.
             DisableEditors()
             ' The supplier text is trimmed only for this check, so whitespace alone counts as
             ' empty. header.Note below stores the untrimmed text.
-            If CompareTextValues(TrimText(GetComboText(GetMyComboBox1(Me))), "", False) = 0 Then
+            If Trim(MyComboBox1.Text) = "" Then
                 Dim emptyNotice As New App.Ui.WelcomeDialog(GetString(73636), GetString(3964))
-                ShowDialogResult(emptyNotice)
+                emptyNotice.ShowDialog()
                 EnableEditors()
                 Exit Sub
             End If
-            If GetRowCount(ReadRecordGrid(Me)) = 0 Then
+            If DataGridView1.RowCount = 0 Then
                 Dim noRowsNotice As New App.Ui.WelcomeDialog(GetString(73656), GetString(3964))
-                ShowDialogResult(noRowsNotice)
+                noRowsNotice.ShowDialog()
                 EnableEditors()
                 Exit Sub
             End If
             Dim header As New Timing2.TimeStamps
             ' The current time is formatted and then parsed back. Only the parts kept by format
             ' string 3860 survive into EntryDate.
-            header.EntryDate = ToDate(FormatValue(GetNow(), GetString(3860)))
-            header.Title = GetTextBoxText(GetMyTextBox2(Me))
-            header.Note = GetComboText(GetMyComboBox1(Me))
-            header.Code = GetTextBoxText(GetMyTextBox3(Me))
+            header.EntryDate = CDate(Format(Now, GetString(3860)))
+            header.Title = MyTextBox2.Text
+            header.Note = MyComboBox1.Text
+            header.Detail = MyTextBox3.Text
             header.Weight = 0
             header.Scale = 0
             header.Amount = 0
             header.Rate = 0
-            header.Remark = GetTextBoxText(GetMyTextBox5(Me))
+            header.Remark = MyTextBox5.Text
             ' The totals are form fields, not locals, so they must be zeroed on every save.
             ' Otherwise a second save would add onto the first one's figures.
             TotalWeight = 0
@@ -54,9 +54,9 @@ Partial Class MainForm
             TotalMargin = 0
             ' A True result here rejects the save. BuildDateText runs before the editors are
             ' re-enabled, and no lines have been processed yet.
-            If PassesRuleCheck(header.Title) Then
+            If Checks.OleDbRecordLoader.HasMatchingRows(header.Title) Then
                 Dim titleNotice As New App.Ui.WelcomeDialog(GetString(34724), GetString(3964))
-                ShowDialogResult(titleNotice)
+                titleNotice.ShowDialog()
                 BuildDateText()
                 EnableEditors()
                 Exit Sub
@@ -64,32 +64,32 @@ Partial Class MainForm
             Dim iCount As Long = 0
             ' The row count was checked above to be non-zero, so n is at least 0 and the loop runs
             ' at least once.
-            Dim n As Integer = GetRowCount(ReadRecordGrid(Me)) - 1
+            Dim n As Integer = DataGridView1.RowCount - 1
             For I As Integer = 0 To n
                 ' Pending UI events are processed on each line, so the form keeps repainting
                 ' during a long save.
-                ProcessPendingEvents()
+                Application.DoEvents()
                 Dim row As New App.Runtime.StartupSequence
                 row = BuildRow(I)
-                row.Title = header.Title
+                row.Code = header.Title
                 Dim defaults As New App.Settings.SessionDefaults
-                defaults = CType(RunTokenMatch(row.Key, row.Prefix, row.Suffix, row.Notes, row.Extra, row.Mode), App.Settings.SessionDefaults)
+                defaults = Tokens.DataAccess15.ReadRecordWithArgs(row.Title, row.Prefix, row.Suffix, row.Notes, row.Category, row.Unit)
                 ' The running weight is turned back into a Long after every line, so fractions are
                 ' not carried from one line to the next. Two lines of 1.4 can total 2 here, where
                 ' a single rounding of 2.8 would give 3.
-                TotalWeight = CLng(RoundValue(TotalWeight + row.Scale))
-                TotalAmount += row.Amount
+                TotalWeight = CLng(TotalWeight + row.Scale)
+                TotalAmount += row.Price
                 TotalCost += defaults.Opacity * row.Scale
                 ' Line cost is the unit value from defaults.Opacity times the line's Scale, and
                 ' margin is Amount minus that cost. For example, Opacity 2.5, Scale 4 and Amount
                 ' 12 give a cost of 10 and a margin of 2.
-                TotalMargin += row.Amount - defaults.Opacity * row.Scale
-                row.Cost = defaults.Opacity * row.Scale
-                row.Margin = row.Amount - defaults.Opacity * row.Scale
+                TotalMargin += row.Price - defaults.Opacity * row.Scale
+                row.Total = defaults.Opacity * row.Scale
+                row.Balance = row.Price - defaults.Opacity * row.Scale
                 ' A line whose IsRegistered call returns False is only counted. The loop keeps
                 ' going through the remaining lines, so every line is attempted before any failure
                 ' is reported.
-                If Not IsRegistered(row) Then
+                If Not ReportData.OleDbQueries.SaveRecord(row) Then
                     iCount += 1
                 End If
             Next
@@ -97,7 +97,7 @@ Partial Class MainForm
             ' The form is not reset, so the entered lines stay on screen.
             If iCount > 0 Then
                 Dim failedNotice As New App.Ui.WelcomeDialog(GetString(67262), GetString(3964))
-                ShowDialogResult(failedNotice)
+                failedNotice.ShowDialog()
                 EnableEditors()
                 Exit Sub
             End If
@@ -109,14 +109,14 @@ Partial Class MainForm
             header.Rate = TotalMargin
             ' On success ResetForm runs before EnableEditors, so the user never gets an editable
             ' form that still holds the saved lines. On failure the entered data is kept.
-            If IsRuleSatisfied(header) Then
+            If Checks.OleDbRecordLoader.SaveRecord(header) Then
                 Dim doneNotice As New App.Ui.WelcomeDialog(GetString(61386), GetString(3964))
-                ShowDialogResult(doneNotice)
+                doneNotice.ShowDialog()
                 ResetForm()
                 EnableEditors()
             Else
                 Dim errorNotice As New App.Ui.WelcomeDialog(GetString(67280), GetString(3964))
-                ShowDialogResult(errorNotice)
+                errorNotice.ShowDialog()
                 EnableEditors()
                 Exit Sub
             End If
@@ -126,9 +126,9 @@ Partial Class MainForm
     ''' <summary>
     ''' Confirming this dialog only clears the form, and cancelling leaves it untouched.
     ''' </summary>
-    Private Sub RunImportDialog(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub RunImportDialog(ByVal e As System.Object, ByVal o As System.EventArgs) Handles Button4.Click
         Dim dialog As New App.Dialogs.StartupDialog(GetString(73678), GetString(12258))
-        If ShowDialogResult(dialog) = Windows.Forms.DialogResult.OK Then
+        If dialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ResetForm()
         End If
     End Sub
@@ -138,11 +138,11 @@ Partial Class MainForm
     ''' already running is left alone, because BackgroundWorker throws if it is started again while
     ''' busy.
     ''' </summary>
-    Private Sub HandleMouseClick(ByVal e As System.Object, ByVal o As System.Windows.Forms.MouseEventArgs)
-        SetWorkerReportsProgress(GetDesignerInstance(Me), True)
-        SetWorkerSupportsCancellation(GetDesignerInstance(Me), True)
-        If Not IsWorkerBusy(GetDesignerInstance(Me)) Then
-            RunWorker(GetDesignerInstance(Me))
+    Private Sub HandleMouseClick(ByVal e As System.Object, ByVal o As System.Windows.Forms.MouseEventArgs) Handles PngButton1.MouseClick
+        BackgroundWorker1.WorkerReportsProgress = True
+        BackgroundWorker1.WorkerSupportsCancellation = True
+        If Not BackgroundWorker1.IsBusy Then
+            BackgroundWorker1.RunWorkerAsync()
         End If
     End Sub
 
@@ -263,13 +263,11 @@ Partial Class MainForm
     End Sub
 
     Friend Shared Sub InvokeWorkerSetup(ByVal target As Object, ByVal value As Object)
-        ' The worker goes through SetBackgroundWorker1 rather than being assigned directly like
-        ' the controls above.
-        CType(target, MainForm).SetBackgroundWorker1(CType(value, System.ComponentModel.BackgroundWorker))
+        CType(target, MainForm).BackgroundWorker1 = CType(value, System.ComponentModel.BackgroundWorker)
     End Sub
 
     Friend Shared Sub InvokeToolTipSetup(ByVal target As Object, ByVal value As Object)
-        CType(target, MainForm).SetToolTip1(CType(value, System.Windows.Forms.ToolTip))
+        CType(target, MainForm).toolTip1 = CType(value, System.Windows.Forms.ToolTip)
     End Sub
 
     Friend Shared Sub AssignImageButton1(ByVal target As Object, ByVal value As Object)

@@ -7,11 +7,11 @@ Partial Friend Class MainForm
 
     Private dv As Object, sort As Boolean
 
-    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        My.Forms.MainForm.HasReportHistory = False
+    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        My.Forms.BSForm.HasReportHistory = False
     End Sub
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Lets the form's key handlers see keys before the focused control does.
         Me.KeyPreview = True
         ConfigureColumns()
@@ -30,16 +30,16 @@ Partial Friend Class MainForm
 
         日期 = Now.Year.ToString() & Format(Now.Month, "00") & Format(Now.Day, "00")
         For i As Integer = 1 To 9999
-            ' Tries suffixes 1 to 9999 and keeps the first one that PassesRuleCheck rejects. If
-            ' every suffix passes, MyTextBox2 keeps its old text.
-            If Not PassesRuleCheck(日期 & Format(i, Resources2.ResourceStrings.ahak(37210))) Then
+            ' Tries suffixes 1 to 9999 and keeps the first one that no saved bill holds yet. If
+            ' every suffix is taken, MyTextBox2 keeps its old text.
+            If Not Checks.OleDbRecordLoader.HasMatchingRows(日期 & Format(i, Resources2.ResourceStrings.ahak(37210))) Then
                 MyTextBox2.Text = 日期 & Format(i, Resources2.ResourceStrings.ahak(37210))
                 Exit For
             End If
         Next
     End Sub
 
-    Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Delete Then
             Try
                 Dim rowIndex As Integer = -1
@@ -82,7 +82,7 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub HandleKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
         If CStr(e.KeyChar) = Resources2.ResourceStrings.ahak(73598) Then
             MyTextBox1.Focus()
@@ -136,7 +136,14 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub HandleWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    ''' <summary>
+    ''' Loads the customer list for MyComboBox1, from index 1; sort tells whether any was found.
+    ''' </summary>
+    Private Sub HandleWorkerDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        sort = CustomerData.CustomerRepository.LoadRecordKeys(dv)
+    End Sub
+
+    Private Sub HandleWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
 
         ' The list is cleared even when sort is False, which leaves it empty.
         MyComboBox1.Items.Clear()

@@ -1,7 +1,7 @@
 Imports App.Dialogs
 Imports App.Ui
 Imports Records
-Imports GridViews
+Imports GridScreens
 Imports DataAccess4
 Imports DataAccess6
 
@@ -32,7 +32,7 @@ Partial Class DataEntryForm
 
 
     Private Sub OrderReceisp_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
-        My.Forms.MainForm.HasShopInfo = False
+        My.Forms.BSForm.HasShopInfo = False
     End Sub
     Private Sub OrderReceisp_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         dataGridsp()
@@ -113,12 +113,12 @@ Partial Class DataEntryForm
                 If Char.IsDigit(CChar(Mid(MyTextBox1.Text.Trim, 1, 1))) Then
                     If Tokens.DataAccess15.TryReadStatusFlag(MyTextBox1.Text.Trim) Then
                         e.Handled = True
-                        ' Reset before the dialog, so an empty GoodsName afterwards means nothing
-                        ' was picked.
+                        ' Reset before the dialog, so an empty Title afterwards means nothing was
+                        ' picked.
                         App.AppStartup.SelectedRow = New bg.GridRow
                         Dim frm As New GridForm(MyTextBox1.Text.Trim, 1)
                         frm.ShowDialog()
-                        If App.AppStartup.SelectedRow.GoodsName <> "" Then
+                        If App.AppStartup.SelectedRow.Title <> "" Then
                             AddGridRow(App.AppStartup.SelectedRow)
                         End If
                     End If
@@ -128,7 +128,7 @@ Partial Class DataEntryForm
                         App.AppStartup.SelectedRow = New bg.GridRow
                         Dim frm As New GridForm(MyTextBox1.Text.Trim, 2)
                         frm.ShowDialog()
-                        If App.AppStartup.SelectedRow.GoodsName <> "" Then
+                        If App.AppStartup.SelectedRow.Title <> "" Then
                             AddGridRow(App.AppStartup.SelectedRow)
                         End If
                     End If
@@ -138,7 +138,7 @@ Partial Class DataEntryForm
                         App.AppStartup.SelectedRow = New bg.GridRow
                         Dim frm As New GridForm(MyTextBox1.Text.Trim, 3)
                         frm.ShowDialog()
-                        If App.AppStartup.SelectedRow.GoodsName <> "" Then
+                        If App.AppStartup.SelectedRow.Title <> "" Then
                             AddGridRow(App.AppStartup.SelectedRow)
                         End If
                     End If
@@ -157,21 +157,30 @@ Partial Class DataEntryForm
 #End Region
 
 
+    ''' <summary>
+    ''' Adds the item picked in the lookup as a new line: its six keys, quantity and unit price;
+    ''' CalculateTotals fills the subtotal.
+    ''' </summary>
+    Private Sub AddGridRow(ByVal item As bg.GridRow)
+        DataGridView1.Rows.Add(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Ratio.ToString, item.Caption, item.Weight.ToString, "", "")
+        CalculateTotals()
+    End Sub
+
     Private Function GetDataGridSp(ByVal n As Integer) As bg.GridRow
 
         Dim row As New bg.GridRow
         With row
 
-            .GoodsName = DataGridView1.Rows(n).Cells(0).Value
-            .Manufacturer = DataGridView1.Rows(n).Cells(1).Value
-            .Specification = DataGridView1.Rows(n).Cells(2).Value
-            .ItemNumber = DataGridView1.Rows(n).Cells(3).Value
-            .Barcode = DataGridView1.Rows(n).Cells(4).Value
-            .Quantity = Val(DataGridView1.Rows(n).Cells(5).Value)
-            .Unit = DataGridView1.Rows(n).Cells(6).Value
-            .Price = Val(DataGridView1.Rows(n).Cells(7).Value)
-            .Subtotal = Val(DataGridView1.Rows(n).Cells(8).Value)
-            .Remark = DataGridView1.Rows(n).Cells(9).Value
+            .Title = DataGridView1.Rows(n).Cells(0).Value
+            .Prefix = DataGridView1.Rows(n).Cells(1).Value
+            .Suffix = DataGridView1.Rows(n).Cells(2).Value
+            .Notes = DataGridView1.Rows(n).Cells(3).Value
+            .Summary = DataGridView1.Rows(n).Cells(4).Value
+            .Ratio = Val(DataGridView1.Rows(n).Cells(5).Value)
+            .Caption = DataGridView1.Rows(n).Cells(6).Value
+            .Weight = Val(DataGridView1.Rows(n).Cells(7).Value)
+            .Scale = Val(DataGridView1.Rows(n).Cells(8).Value)
+            .Footer = DataGridView1.Rows(n).Cells(9).Value
 
         End With
         Return row
@@ -269,9 +278,9 @@ Partial Class DataEntryForm
                 Dim drnew As New bg.GridRow
                 drnew = GetDataGridSp(i)
                 Dim stock As New bm.WorkerResult
-                stock = AccessDataGateway.LoadRecordFromFields(drnew.GoodsName, drnew.Manufacturer, drnew.Specification, drnew.ItemNumber, drnew.Barcode, drnew.Unit)
-                If drnew.Quantity > stock.Stock Then
-                    Dim stockMsg As New WelcomeDialog("商品【" & drnew.GoodsName & "】库存：" & stock.Stock.ToString & " " & drnew.Unit & "，订货：" & drnew.Quantity.ToString & " " & drnew.Unit, "提示")
+                stock = AccessDataGateway.LoadRecordFromFields(drnew.Title, drnew.Prefix, drnew.Suffix, drnew.Notes, drnew.Summary, drnew.Caption)
+                If drnew.Ratio > stock.Amount1 Then
+                    Dim stockMsg As New WelcomeDialog("商品【" & drnew.Title & "】库存：" & stock.Amount1.ToString & " " & drnew.Caption & "，订货：" & drnew.Ratio.ToString & " " & drnew.Caption, "提示")
                     stockMsg.ShowDialog()
                     EnableInput()
                     Exit Sub
@@ -286,15 +295,15 @@ Partial Class DataEntryForm
                     Application.DoEvents()
                     Dim item As New bg.GridRow
                     item = GetDataGridSp(j)
-                    item.OrderNo = orderInfo.Label
+                    item.Label = orderInfo.Label
                     If Not App.Data.DataAccess15.InsertKyRecord(item) Then
                         errCount += 1
                     End If
                     Dim itemStock As New bm.WorkerResult
                     ' Stock is read again rather than reused from the check loop, then lowered by
                     ' this row's quantity.
-                    itemStock = AccessDataGateway.LoadRecordFromFields(item.GoodsName, item.Manufacturer, item.Specification, item.ItemNumber, item.Barcode, item.Unit)
-                    itemStock.Stock = itemStock.Stock - item.Quantity
+                    itemStock = AccessDataGateway.LoadRecordFromFields(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Caption)
+                    itemStock.Amount1 = itemStock.Amount1 - item.Ratio
                     If Not AccessDataGateway.SaveRecordAmount(itemStock) Then
                         errCount += 1
                     End If
@@ -332,6 +341,21 @@ Partial Class DataEntryForm
         Label8.Text = "0"
         Label10.Text = "0"
         Label7.Text = "0"
+    End Sub
+
+    ''' <summary>
+    ''' The page has no list to fill in the background.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    End Sub
+
+    ''' <summary>
+    ''' A right click makes the clicked row current, so that the context menu's 删除 removes it.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+            DataGridView1.CurrentCell = DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
+        End If
     End Sub
 
     Private Sub DisableInput()

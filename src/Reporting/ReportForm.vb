@@ -16,7 +16,7 @@ Friend Class ReportForm
         AddHandler Me.DataGridView1.CellMouseDown, AddressOf Me.DataGridView1_CellMouseDown
     End Sub
     Private Sub ReportForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        My.Forms.MainForm.HasMaintenance = False
+        My.Forms.BSForm.HasMaintenance = False
     End Sub
     Private Sub ReportForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         InitGridColumns()
@@ -83,33 +83,33 @@ Friend Class ReportForm
                 If Char.IsDigit(CChar(Mid(Me.MyTextBox1.Text.Trim(), 1, 1))) Then
                     If Tokens.DataAccess15.TryReadStatusFlag(Me.MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        App.AppStartup.SelectedItem = New Core.Bootstrap2
-                        Dim codeForm As New cb.GridForm(Me.MyTextBox1.Text.Trim(), 1)
+                        App.AppStartup.SelectedRow = New Effects.StateMachine
+                        Dim codeForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim(), 1)
                         codeForm.ShowDialog()
-                        ' SelectedItem was reset just before the dialog. An empty Title therefore
+                        ' SelectedRow was reset just before the dialog. An empty Title therefore
                         ' means nothing was picked.
-                        If CType(App.AppStartup.SelectedItem, Core.Bootstrap2).Title <> "" Then
-                            AddSelectedItem(CType(App.AppStartup.SelectedItem, Core.Bootstrap2))
+                        If CType(App.AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                            AddSelectedItem(CType(App.AppStartup.SelectedRow, Effects.StateMachine))
                         End If
                     End If
                 ElseIf Char.IsLower(CChar(Mid(Me.MyTextBox1.Text.Trim(), 1, 1))) Or Char.IsUpper(CChar(Mid(Me.MyTextBox1.Text.Trim(), 1, 1))) Then
                     If Tokens.DataAccess15.TryReadEntries(Me.MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        App.AppStartup.SelectedItem = New Core.Bootstrap2
-                        Dim letterForm As New cb.GridForm(Me.MyTextBox1.Text.Trim(), 2)
+                        App.AppStartup.SelectedRow = New Effects.StateMachine
+                        Dim letterForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim(), 2)
                         letterForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedItem, Core.Bootstrap2).Title <> "" Then
-                            AddSelectedItem(CType(App.AppStartup.SelectedItem, Core.Bootstrap2))
+                        If CType(App.AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                            AddSelectedItem(CType(App.AppStartup.SelectedRow, Effects.StateMachine))
                         End If
                     End If
                 Else
                     If Tokens.DataAccess15.TryLoadStatusRows(Me.MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        App.AppStartup.SelectedItem = New Core.Bootstrap2
-                        Dim nameForm As New cb.GridForm(Me.MyTextBox1.Text.Trim(), 3)
+                        App.AppStartup.SelectedRow = New Effects.StateMachine
+                        Dim nameForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim(), 3)
                         nameForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedItem, Core.Bootstrap2).Title <> "" Then
-                            AddSelectedItem(CType(App.AppStartup.SelectedItem, Core.Bootstrap2))
+                        If CType(App.AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                            AddSelectedItem(CType(App.AppStartup.SelectedRow, Effects.StateMachine))
                         End If
                     End If
                 End If
@@ -248,11 +248,11 @@ Friend Class ReportForm
                         errorCount += 1
                     End If
                     result = New bm.WorkerResult
-                    ' A stock record is matched on these six fields. Its Ratio is increased by the
-                    ' line's Ratio, e.g. 10 in stock plus 3 received gives 13.
+                    ' A stock record is matched on these six fields. Its stock (Amount1) is increased
+                    ' by the line's Ratio, e.g. 10 in stock plus 3 received gives 13.
                     result = DataAccess6.AccessDataGateway.LoadRecordFromFields(item.Title, item.Prefix, item.Suffix, item.Tag, item.Caption, item.Note)
-                    If result.Title <> "" Then
-                        result.Ratio = result.Ratio + item.Ratio
+                    If result.Key1 <> "" Then
+                        result.Amount1 = result.Amount1 + item.Ratio
                         If Not DataAccess6.AccessDataGateway.SaveRecordAmount(result) Then
                             errorCount += 1
                         End If
@@ -262,20 +262,20 @@ Friend Class ReportForm
                         ' With no stock record and no defaults found (empty Locale), the line
                         ' cannot be created and counts as an error.
                         If defaults.Locale <> "" Then
-                            result.Title = item.Title
-                            result.Prefix = item.Prefix
-                            result.Suffix = item.Suffix
-                            result.Tag = item.Tag
-                            result.Caption = item.Caption
-                            result.Ratio = item.Ratio
-                            result.Note = item.Note
-                            result.Weight = item.Weight
-                            result.Scale = defaults.Scale
-                            result.Volume = defaults.Volume
-                            result.Theme = defaults.Theme
-                            result.Region = defaults.Region
-                            result.Brightness = defaults.Brightness
-                            result.Extra = defaults.Extra
+                            result.Key1 = item.Title
+                            result.Key2 = item.Prefix
+                            result.Key3 = item.Suffix
+                            result.Key4 = item.Tag
+                            result.Key5 = item.Caption
+                            result.Amount1 = item.Ratio
+                            result.Key6 = item.Note
+                            result.Amount2 = item.Weight
+                            result.Amount3 = defaults.Scale
+                            result.Amount4 = defaults.Volume
+                            result.Text1 = defaults.Theme
+                            result.Text2 = defaults.Region
+                            result.Amount5 = defaults.Brightness
+                            result.Text4 = defaults.Remark
                             If Not DataAccess6.AccessDataGateway.InsertRecord(result) Then
                                 errorCount += 1
                             End If
@@ -315,6 +315,30 @@ Friend Class ReportForm
         Me.Label8.Text = hh.ResourceStrings.GetString(7520)
         Me.Label10.Text = hh.ResourceStrings.GetString(7520)
         Me.Label7.Text = hh.ResourceStrings.GetString(7520)
+    End Sub
+
+    ''' <summary>
+    ''' Adds the item picked in the lookup as a new line: its six keys, quantity and unit price;
+    ''' InitDgSerial fills the amount.
+    ''' </summary>
+    Private Sub AddSelectedItem(ByVal item As Effects.StateMachine)
+        Me.DataGridView1.Rows.Add(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Ratio.ToString(), item.Caption, item.Weight.ToString(), "", "")
+        Call InitDgSerial()
+    End Sub
+
+    ''' <summary>
+    ''' The page has no list to fill in the background.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+    End Sub
+
+    ''' <summary>
+    ''' A right click makes the clicked row current, so that the context menu's 删除 removes it.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs)
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+            Me.DataGridView1.CurrentCell = Me.DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
+        End If
     End Sub
 
     Private Sub DisableInput()

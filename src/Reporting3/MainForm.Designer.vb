@@ -228,12 +228,12 @@ Partial Class MainForm
         '
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = Global.App.Imaging.ImageResources.BitmapResource34
-        Me.PngButton1.MaxImage = Global.App.Imaging.ImageResources.BitmapResource78
-        Me.PngButton1.ButtonText = ""
-        Me.PngButton1.MinImage = Global.App.Imaging.ImageResources.BitmapResource56
-        Me.PngButton1.Alpha = 255
-        Me.PngButton1.GradientStartColor = System.Drawing.Color.White
-        Me.PngButton1.OriImage = Global.App.Imaging.ImageResources.BitmapResource34
+        Me.PngButton1.FocusedImage = Global.App.Imaging.ImageResources.BitmapResource78
+        Me.PngButton1.Caption = ""
+        Me.PngButton1.HoverImage = Global.App.Imaging.ImageResources.BitmapResource56
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.LabelColor = System.Drawing.Color.White
+        Me.PngButton1.NormalImage = Global.App.Imaging.ImageResources.BitmapResource34
         Me.PngButton1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton1.Location = New System.Drawing.Point(244, 45)
         Me.PngButton1.Name = "PngButton1"

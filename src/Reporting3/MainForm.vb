@@ -82,6 +82,13 @@ Class MainForm
         Next
     End Sub
 
+    ''' <summary>
+    ''' Loads the member list for MyComboBox1, from index 1; dataLoaded tells whether any was found.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        dataLoaded = CustomerData.CustomerRepository.LoadRecordKeys(comboItems)
+    End Sub
+
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Me.MyComboBox1.Items.Clear()
         If dataLoaded Then
@@ -102,33 +109,33 @@ Class MainForm
                 If Char.IsDigit(CChar(Mid(Me.MyTextBox1.Text.Trim, 1, 1))) Then
                     If Tokens.DataAccess15.TryReadStatusFlag(Me.MyTextBox1.Text.Trim) Then
                         e.Handled = True
-                        ' This is reset before each lookup, so a Title left empty or Nothing means
-                        ' nothing was chosen. VB treats Nothing as equal to "".
-                        App.AppStartup.SelectedItem = New Startup.StateInitializer
-                        Dim resultForm As New GridViewer.ResultsForm(Me.MyTextBox1.Text.Trim, 1)
+                        ' This is reset before each lookup, so a Title left empty means nothing
+                        ' was chosen.
+                        App.AppStartup.SelectedRow = New Effects.StateMachine
+                        Dim resultForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 1)
                         resultForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedItem, Startup.StateInitializer).Title <> "" Then
-                            ApplySelection(CType(App.AppStartup.SelectedItem, Startup.StateInitializer))
+                        If CType(App.AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                            ApplySelection(CType(App.AppStartup.SelectedRow, Effects.StateMachine))
                         End If
                     End If
                 ElseIf Char.IsLower(CChar(Mid(Me.MyTextBox1.Text.Trim, 1, 1))) Or Char.IsUpper(CChar(Mid(Me.MyTextBox1.Text.Trim, 1, 1))) Then
                     If Tokens.DataAccess15.TryReadEntries(Me.MyTextBox1.Text.Trim) Then
                         e.Handled = True
-                        App.AppStartup.SelectedItem = New Startup.StateInitializer
-                        Dim resultForm As New GridViewer.ResultsForm(Me.MyTextBox1.Text.Trim, 2)
+                        App.AppStartup.SelectedRow = New Effects.StateMachine
+                        Dim resultForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 2)
                         resultForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedItem, Startup.StateInitializer).Title <> "" Then
-                            ApplySelection(CType(App.AppStartup.SelectedItem, Startup.StateInitializer))
+                        If CType(App.AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                            ApplySelection(CType(App.AppStartup.SelectedRow, Effects.StateMachine))
                         End If
                     End If
                 Else
                     If Tokens.DataAccess15.TryLoadStatusRows(Me.MyTextBox1.Text.Trim) Then
                         e.Handled = True
-                        App.AppStartup.SelectedItem = New Startup.StateInitializer
-                        Dim resultForm As New GridViewer.ResultsForm(Me.MyTextBox1.Text.Trim, 3)
+                        App.AppStartup.SelectedRow = New Effects.StateMachine
+                        Dim resultForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 3)
                         resultForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedItem, Startup.StateInitializer).Title <> "" Then
-                            ApplySelection(CType(App.AppStartup.SelectedItem, Startup.StateInitializer))
+                        If CType(App.AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                            ApplySelection(CType(App.AppStartup.SelectedRow, Effects.StateMachine))
                         End If
                     End If
                 End If
@@ -138,6 +145,15 @@ Class MainForm
                 Me.MyTextBox1.SelectionLength = Len(Me.MyTextBox1.Text)
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Adds the item picked in the lookup as a new line: its six keys, quantity and unit price;
+    ''' RecalculateTotals fills the amount.
+    ''' </summary>
+    Private Sub ApplySelection(ByVal item As Effects.StateMachine)
+        Me.DataGridView1.Rows.Add(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Ratio.ToString, item.Caption, item.Weight.ToString, "", "")
+        RecalculateTotals()
     End Sub
 
     ''' <summary>
@@ -232,18 +248,18 @@ Class MainForm
             Dim record As New fz.DataRecord
             ' Now is passed through a format string and parsed back, so only what that format
             ' shows is kept.
-            record.RecordDate = CDate(Format(Now, ResourceStrings.GetString(3860)))
-            record.OrderNumber = Me.MyTextBox2.Text
-            record.MemberName = Me.MyComboBox1.Text
-            record.DetailText1 = Me.MyTextBox4.Text
-            record.DetailText2 = Me.MyTextBox3.Text
-            record.TotalQuantity = Me.totalQuantity
-            record.TotalAmount = Me.totalAmount
+            record.EntryDate = CDate(Format(Now, ResourceStrings.GetString(3860)))
+            record.Code = Me.MyTextBox2.Text
+            record.Name = Me.MyComboBox1.Text
+            record.Category = Me.MyTextBox4.Text
+            record.Description = Me.MyTextBox3.Text
+            record.Quantity = Me.totalQuantity
+            record.Amount = Me.totalAmount
             record.Remark = Me.MyTextBox5.Text
             ' The number was generated when the form loaded or was last reset, so it is checked
             ' again here. If it has been taken since, a fresh number is generated and the save
             ' stops so the user can confirm again.
-            If App.Data5.DataAccess15.RecordExists(record.OrderNumber) Then
+            If App.Data5.DataAccess15.RecordExists(record.Code) Then
                 Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(34724), ResourceStrings.GetString(3964))
                 msg.ShowDialog()
                 GenerateOrderNumber()
@@ -260,7 +276,7 @@ Class MainForm
                     Dim item As New Startup.StateInitializer
                     item = GetRowRecord(i)
                     ' This links each line to its order header.
-                    item.Label = record.OrderNumber
+                    item.Label = record.Code
                     If Not DataAccess12.OleDbHelper.InsertRecord(item) Then
                         failedCount += 1
                     End If

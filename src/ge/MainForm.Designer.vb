@@ -165,12 +165,12 @@ Partial Friend Class MainForm
         '
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = App.Imaging.ImageResources.BitmapResource34()
-        Me.PngButton1.qos(App.Imaging.ImageResources.BitmapResource78())
-        Me.PngButton1.qou("")
-        Me.PngButton1.qoq(App.Imaging.ImageResources.BitmapResource56())
-        Me.PngButton1.qoy(255)
-        Me.PngButton1.qow(System.Drawing.Color.White)
-        Me.PngButton1.qoo(App.Imaging.ImageResources.BitmapResource34())
+        Me.PngButton1.FocusedImage = App.Imaging.ImageResources.BitmapResource78()
+        Me.PngButton1.Caption = ""
+        Me.PngButton1.HoverImage = App.Imaging.ImageResources.BitmapResource56()
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.LabelColor = System.Drawing.Color.White
+        Me.PngButton1.NormalImage = App.Imaging.ImageResources.BitmapResource34()
         Me.PngButton1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton1.Location = New System.Drawing.Point(244, 45)
         Me.PngButton1.Name = ResourceStrings.ahak(12076)

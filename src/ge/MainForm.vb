@@ -7,7 +7,7 @@ Imports UsageTracking
 Imports DataAccess10
 Imports DataAccess11
 Imports Tokens
-Imports DataLoading
+Imports GridScreens
 
 Namespace ge
 Partial Class MainForm
@@ -28,7 +28,7 @@ Partial Class MainForm
     End Sub
 
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        d.AppContext.AppContext.BSForm.GridDirty = False
+        My.Forms.BSForm.GridDirty = False
     End Sub
 
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
@@ -97,6 +97,23 @@ Partial Class MainForm
         Next
     End Sub
 
+    ''' <summary>
+    ''' Loads the supplier list for MyComboBox1, from index 1; loadSucceeded tells whether any was
+    ''' found.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        loadSucceeded = SupplierLedger.SupplierDatabase.FillRecordArray(comboItems)
+    End Sub
+
+    ''' <summary>
+    ''' A right click makes the clicked row current, so that the context menu's 删除 removes it.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+            DataGridView1.CurrentCell = DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
+        End If
+    End Sub
+
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         MyComboBox1.Items.Clear()
         If loadSucceeded Then
@@ -111,9 +128,9 @@ Partial Class MainForm
     End Sub
 
     Private Sub MyTextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyTextBox1.KeyPress
-        Dim numberLookup As DataLoadForm
-        Dim letterLookup As DataLoadForm
-        Dim otherLookup As DataLoadForm
+        Dim numberLookup As GridForm
+        Dim letterLookup As GridForm
+        Dim otherLookup As GridForm
         If e.KeyChar = ChrW(13) Then
             If MyTextBox1.Text.Trim() <> "" Then
                 ' The first character picks the lookup mode: digit 1, letter 2, anything else 3.
@@ -121,33 +138,33 @@ Partial Class MainForm
                 If Char.IsDigit(CChar(Mid(MyTextBox1.Text.Trim(), 1, 1))) Then
                     If DataAccess15.TryReadStatusFlag(MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        ' duj is reset before the dialog, so an empty Title afterwards means
-                        ' nothing was picked.
-                        AppStartup.duj = New StateMachine
-                        numberLookup = New DataLoadForm(MyTextBox1.Text.Trim(), 1)
+                        ' SelectedRow is reset before the dialog, so an empty Title afterwards
+                        ' means nothing was picked.
+                        AppStartup.SelectedRow = New StateMachine
+                        numberLookup = New GridForm(MyTextBox1.Text.Trim(), 1)
                         numberLookup.ShowDialog()
-                        If CType(AppStartup.duj, StateMachine).Title <> "" Then
-                            ShowRecord(AppStartup.duj)
+                        If CType(AppStartup.SelectedRow, StateMachine).Title <> "" Then
+                            ShowRecord(AppStartup.SelectedRow)
                         End If
                     End If
                 ElseIf Char.IsLower(CChar(Mid(MyTextBox1.Text.Trim(), 1, 1))) Or Char.IsUpper(CChar(Mid(MyTextBox1.Text.Trim(), 1, 1))) Then
                     If DataAccess15.TryReadEntries(MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        AppStartup.duj = New StateMachine
-                        letterLookup = New DataLoadForm(MyTextBox1.Text.Trim(), 2)
+                        AppStartup.SelectedRow = New StateMachine
+                        letterLookup = New GridForm(MyTextBox1.Text.Trim(), 2)
                         letterLookup.ShowDialog()
-                        If CType(AppStartup.duj, StateMachine).Title <> "" Then
-                            ShowRecord(AppStartup.duj)
+                        If CType(AppStartup.SelectedRow, StateMachine).Title <> "" Then
+                            ShowRecord(AppStartup.SelectedRow)
                         End If
                     End If
                 Else
                     If DataAccess15.TryLoadStatusRows(MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        AppStartup.duj = New StateMachine
-                        otherLookup = New DataLoadForm(MyTextBox1.Text.Trim(), 3)
+                        AppStartup.SelectedRow = New StateMachine
+                        otherLookup = New GridForm(MyTextBox1.Text.Trim(), 3)
                         otherLookup.ShowDialog()
-                        If CType(AppStartup.duj, StateMachine).Title <> "" Then
-                            ShowRecord(AppStartup.duj)
+                        If CType(AppStartup.SelectedRow, StateMachine).Title <> "" Then
+                            ShowRecord(AppStartup.SelectedRow)
                         End If
                     End If
                 End If
@@ -157,6 +174,15 @@ Partial Class MainForm
                 MyTextBox1.SelectionLength = Len(MyTextBox1.Text)
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Adds the item picked in the lookup as a new line: its six keys, quantity and unit price;
+    ''' RecalculateTotals fills the amount.
+    ''' </summary>
+    Private Sub ShowRecord(ByVal item As StateMachine)
+        DataGridView1.Rows.Add(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Ratio.ToString, item.Caption, item.Weight.ToString, "", "")
+        RecalculateTotals()
     End Sub
 
     ''' <summary>
