@@ -52,74 +52,82 @@ Partial Class MainForm
             TotalAmount = 0
             TotalCost = 0
             TotalMargin = 0
-            ' A True result here rejects the save. BuildDateText runs before the editors are
-            ' re-enabled, and no lines have been processed yet.
-            If Checks.OleDbRecordLoader.HasMatchingRows(header.Title) Then
-                Dim titleNotice As New App.Ui.WelcomeDialog(GetString(34724), GetString(3964))
-                titleNotice.ShowDialog()
-                BuildDateText()
-                EnableEditors()
-                Exit Sub
-            End If
-            Dim iCount As Long = 0
-            ' The row count was checked above to be non-zero, so n is at least 0 and the loop runs
-            ' at least once.
-            Dim n As Integer = DataGridView1.RowCount - 1
-            For I As Integer = 0 To n
-                ' Pending UI events are processed on each line, so the form keeps repainting
-                ' during a long save.
-                Application.DoEvents()
-                Dim row As New App.Runtime.StartupSequence
-                row = BuildRow(I)
-                row.Code = header.Title
-                Dim defaults As New App.Settings.SessionDefaults
-                defaults = Tokens.DataAccess15.ReadRecordWithArgs(row.Title, row.Prefix, row.Suffix, row.Notes, row.Category, row.Unit)
-                ' The running weight is turned back into a Long after every line, so fractions are
-                ' not carried from one line to the next. Two lines of 1.4 can total 2 here, where
-                ' a single rounding of 2.8 would give 3.
-                TotalWeight = CLng(TotalWeight + row.Scale)
-                TotalAmount += row.Price
-                TotalCost += defaults.Opacity * row.Scale
-                ' Line cost is the unit value from defaults.Opacity times the line's Scale, and
-                ' margin is Amount minus that cost. For example, Opacity 2.5, Scale 4 and Amount
-                ' 12 give a cost of 10 and a margin of 2.
-                TotalMargin += row.Price - defaults.Opacity * row.Scale
-                row.Total = defaults.Opacity * row.Scale
-                row.Balance = row.Price - defaults.Opacity * row.Scale
-                ' A line whose IsRegistered call returns False is only counted. The loop keeps
-                ' going through the remaining lines, so every line is attempted before any failure
-                ' is reported.
-                If Not ReportData.OleDbQueries.SaveRecord(row) Then
-                    iCount += 1
+            Try
+                ' A True result here rejects the save. BuildDateText runs before the editors are
+                ' re-enabled, and no lines have been processed yet.
+                If Checks.OleDbRecordLoader.HasMatchingRows(header.Title) Then
+                    Dim titleNotice As New App.Ui.WelcomeDialog(GetString(34724), GetString(3964))
+                    titleNotice.ShowDialog()
+                    BuildDateText()
+                    EnableEditors()
+                    Exit Sub
                 End If
-            Next
-            ' If any line was counted as failed, the header is never passed to IsRuleSatisfied.
-            ' The form is not reset, so the entered lines stay on screen.
-            If iCount > 0 Then
-                Dim failedNotice As New App.Ui.WelcomeDialog(GetString(67262), GetString(3964))
-                failedNotice.ShowDialog()
-                EnableEditors()
-                Exit Sub
-            End If
-            ' Header totals stay zero until every line has gone through. Scale receives the total
-            ' cost and Rate receives the total margin, not a weight or a percentage.
-            header.Weight = TotalWeight
-            header.Scale = TotalCost
-            header.Amount = TotalAmount
-            header.Rate = TotalMargin
-            ' On success ResetForm runs before EnableEditors, so the user never gets an editable
-            ' form that still holds the saved lines. On failure the entered data is kept.
-            If Checks.OleDbRecordLoader.SaveRecord(header) Then
-                Dim doneNotice As New App.Ui.WelcomeDialog(GetString(61386), GetString(3964))
-                doneNotice.ShowDialog()
-                ResetForm()
-                EnableEditors()
-            Else
+                Dim iCount As Long = 0
+                ' The row count was checked above to be non-zero, so n is at least 0 and the loop
+                ' runs at least once.
+                Dim n As Integer = DataGridView1.RowCount - 1
+                For I As Integer = 0 To n
+                    ' Pending UI events are processed on each line, so the form keeps repainting
+                    ' during a long save.
+                    Application.DoEvents()
+                    Dim row As New App.Runtime.StartupSequence
+                    row = BuildRow(I)
+                    row.Code = header.Title
+                    Dim defaults As New App.Settings.SessionDefaults
+                    defaults = Tokens.DataAccess15.ReadRecordWithArgs(row.Title, row.Prefix, row.Suffix, row.Notes, row.Category, row.Unit)
+                    ' The running weight is turned back into a Long after every line, so fractions
+                    ' are not carried from one line to the next. Two lines of 1.4 can total 2 here,
+                    ' where a single rounding of 2.8 would give 3.
+                    TotalWeight = CLng(TotalWeight + row.Scale)
+                    TotalAmount += row.Price
+                    TotalCost += defaults.Opacity * row.Scale
+                    ' Line cost is the unit value from defaults.Opacity times the line's Scale, and
+                    ' margin is Amount minus that cost. For example, Opacity 2.5, Scale 4 and Amount
+                    ' 12 give a cost of 10 and a margin of 2.
+                    TotalMargin += row.Price - defaults.Opacity * row.Scale
+                    row.Total = defaults.Opacity * row.Scale
+                    row.Balance = row.Price - defaults.Opacity * row.Scale
+                    ' A line whose IsRegistered call returns False is only counted. The loop keeps
+                    ' going through the remaining lines, so every line is attempted before any
+                    ' failure is reported.
+                    If Not ReportData.OleDbQueries.SaveRecord(row) Then
+                        iCount += 1
+                    End If
+                Next
+                ' If any line was counted as failed, the header is never passed to IsRuleSatisfied.
+                ' The form is not reset, so the entered lines stay on screen.
+                If iCount > 0 Then
+                    Dim failedNotice As New App.Ui.WelcomeDialog(GetString(67262), GetString(3964))
+                    failedNotice.ShowDialog()
+                    EnableEditors()
+                    Exit Sub
+                End If
+                ' Header totals stay zero until every line has gone through. Scale receives the
+                ' total cost and Rate receives the total margin, not a weight or a percentage.
+                header.Weight = TotalWeight
+                header.Scale = TotalCost
+                header.Amount = TotalAmount
+                header.Rate = TotalMargin
+                ' On success ResetForm runs before EnableEditors, so the user never gets an editable
+                ' form that still holds the saved lines. On failure the entered data is kept.
+                If Checks.OleDbRecordLoader.SaveRecord(header) Then
+                    Dim doneNotice As New App.Ui.WelcomeDialog(GetString(61386), GetString(3964))
+                    doneNotice.ShowDialog()
+                    ResetForm()
+                    EnableEditors()
+                Else
+                    Dim errorNotice As New App.Ui.WelcomeDialog(GetString(67280), GetString(3964))
+                    errorNotice.ShowDialog()
+                    EnableEditors()
+                    Exit Sub
+                End If
+            Catch ex As Exception
+                ' A query that cannot run (its SQL is missing) ends like a header that was not
+                ' saved.
                 Dim errorNotice As New App.Ui.WelcomeDialog(GetString(67280), GetString(3964))
                 errorNotice.ShowDialog()
                 EnableEditors()
-                Exit Sub
-            End If
+            End Try
         End If
     End Sub
 

@@ -261,70 +261,78 @@ Partial Class DataEntryForm
             orderInfo.Amount = addTotalmoney
             orderInfo.Total = addMaxDiscount
             orderInfo.Remark = MyTextBox5.Text
-            ' Checked again because the number may have been taken since it was generated. A fresh
-            ' number is set and the user must save again.
-            If OleDbHelper.CheckRecordExists(orderInfo.Label) Then
-                Dim existsMsg As New WelcomeDialog("该单号已存在！", "提示")
-                existsMsg.ShowDialog()
-                SetNewOrderNo()
-                EnableInput()
-                Exit Sub
-            End If
-
-            ' All rows are checked before anything is written, so a shortage saves nothing. Each
-            ' row is compared alone, so two rows of the same goods are not summed.
-            For i As Integer = 0 To DataGridView1.RowCount - 1
-                Application.DoEvents()
-                Dim drnew As New bg.GridRow
-                drnew = GetDataGridSp(i)
-                Dim stock As New bm.WorkerResult
-                stock = AccessDataGateway.LoadRecordFromFields(drnew.Title, drnew.Prefix, drnew.Suffix, drnew.Notes, drnew.Summary, drnew.Caption)
-                If drnew.Ratio > stock.Amount1 Then
-                    Dim stockMsg As New WelcomeDialog("商品【" & drnew.Title & "】库存：" & stock.Amount1.ToString & " " & drnew.Caption & "，订货：" & drnew.Ratio.ToString & " " & drnew.Caption, "提示")
-                    stockMsg.ShowDialog()
+            Try
+                ' Checked again because the number may have been taken since it was generated. A
+                ' fresh number is set and the user must save again.
+                If OleDbHelper.CheckRecordExists(orderInfo.Label) Then
+                    Dim existsMsg As New WelcomeDialog("该单号已存在！", "提示")
+                    existsMsg.ShowDialog()
+                    SetNewOrderNo()
                     EnableInput()
                     Exit Sub
                 End If
-            Next
 
-            ' The header is written first. Later detail or stock failures are only counted, not
-            ' undone, and the form is not cleared. One row can add up to 2 to errCount.
-            If OleDbHelper.InsertRecord(orderInfo) Then
-                Dim errCount As Long = 0
-                For j As Integer = 0 To DataGridView1.RowCount - 1
+                ' All rows are checked before anything is written, so a shortage saves nothing. Each
+                ' row is compared alone, so two rows of the same goods are not summed.
+                For i As Integer = 0 To DataGridView1.RowCount - 1
                     Application.DoEvents()
-                    Dim item As New bg.GridRow
-                    item = GetDataGridSp(j)
-                    item.Label = orderInfo.Label
-                    If Not App.Data.DataAccess15.InsertKyRecord(item) Then
-                        errCount += 1
-                    End If
-                    Dim itemStock As New bm.WorkerResult
-                    ' Stock is read again rather than reused from the check loop, then lowered by
-                    ' this row's quantity.
-                    itemStock = AccessDataGateway.LoadRecordFromFields(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Caption)
-                    itemStock.Amount1 = itemStock.Amount1 - item.Ratio
-                    If Not AccessDataGateway.SaveRecordAmount(itemStock) Then
-                        errCount += 1
+                    Dim drnew As New bg.GridRow
+                    drnew = GetDataGridSp(i)
+                    Dim stock As New bm.WorkerResult
+                    stock = AccessDataGateway.LoadRecordFromFields(drnew.Title, drnew.Prefix, drnew.Suffix, drnew.Notes, drnew.Summary, drnew.Caption)
+                    If drnew.Ratio > stock.Amount1 Then
+                        Dim stockMsg As New WelcomeDialog("商品【" & drnew.Title & "】库存：" & stock.Amount1.ToString & " " & drnew.Caption & "，订货：" & drnew.Ratio.ToString & " " & drnew.Caption, "提示")
+                        stockMsg.ShowDialog()
+                        EnableInput()
+                        Exit Sub
                     End If
                 Next
-                If errCount > 0 Then
-                    Dim failMsg As New WelcomeDialog("部分明细保存失败！", "提示")
-                    failMsg.ShowDialog()
+
+                ' The header is written first. Later detail or stock failures are only counted, not
+                ' undone, and the form is not cleared. One row can add up to 2 to errCount.
+                If OleDbHelper.InsertRecord(orderInfo) Then
+                    Dim errCount As Long = 0
+                    For j As Integer = 0 To DataGridView1.RowCount - 1
+                        Application.DoEvents()
+                        Dim item As New bg.GridRow
+                        item = GetDataGridSp(j)
+                        item.Label = orderInfo.Label
+                        If Not App.Data.DataAccess15.InsertKyRecord(item) Then
+                            errCount += 1
+                        End If
+                        Dim itemStock As New bm.WorkerResult
+                        ' Stock is read again rather than reused from the check loop, then lowered
+                        ' by this row's quantity.
+                        itemStock = AccessDataGateway.LoadRecordFromFields(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Caption)
+                        itemStock.Amount1 = itemStock.Amount1 - item.Ratio
+                        If Not AccessDataGateway.SaveRecordAmount(itemStock) Then
+                            errCount += 1
+                        End If
+                    Next
+                    If errCount > 0 Then
+                        Dim failMsg As New WelcomeDialog("部分明细保存失败！", "提示")
+                        failMsg.ShowDialog()
+                        EnableInput()
+                        Exit Sub
+                    Else
+                        Dim okMsg As New WelcomeDialog("保存成功！", "提示")
+                        okMsg.ShowDialog()
+                        ClearForm()
+                        EnableInput()
+                    End If
+                Else
+                    Dim saveMsg As New WelcomeDialog("单据保存失败！", "提示")
+                    saveMsg.ShowDialog()
                     EnableInput()
                     Exit Sub
-                Else
-                    Dim okMsg As New WelcomeDialog("保存成功！", "提示")
-                    okMsg.ShowDialog()
-                    ClearForm()
-                    EnableInput()
                 End If
-            Else
+            Catch ex As Exception
+                ' A query that cannot run (its SQL is missing) ends like an order that was not
+                ' saved.
                 Dim saveMsg As New WelcomeDialog("单据保存失败！", "提示")
                 saveMsg.ShowDialog()
                 EnableInput()
-                Exit Sub
-            End If
+            End Try
         End If
     End Sub
 

@@ -220,85 +220,92 @@ Friend Class ReportForm
             info.Rate = Me.m_pCurrentRowNum
             info.Offset = Me.m_pExactCurrentRowNum
             info.Owner = Me.MyTextBox5.Text
-            ' The number was generated earlier, so it is checked again here. If it was taken in
-            ' the meantime, a new number is generated and the save stops.
-            If App.Reporting.ReportDataReader.HasMatchingRecord(info.Label) Then
-                Dim existsForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34724), hh.ResourceStrings.GetString(3964))
-                existsForm.ShowDialog()
-                GenerateBillNumber()
-                EnableInput()
-                Exit Sub
-            End If
-            ' The header is written before any line. A line that fails is counted and the loop
-            ' goes on; the header and the lines already written stay.
-            If App.Reporting.ReportDataReader.InsertInvoiceRecord(info) Then
-                Dim errorCount As Long = 0
-                Dim rowIndex As Integer
-                Dim item As Core.Bootstrap2
-                Dim result As bm.WorkerResult
-                Dim defaults As App.Settings.SessionDefaults
-                For rowIndex = 0 To Me.DataGridView1.RowCount - 1
-                    ' DoEvents keeps the form painting during the loop. DisableInput ensures the
-                    ' grid cannot be edited while rows are being read.
-                    Application.DoEvents()
-                    item = New Core.Bootstrap2
-                    item = GetSysDetail(rowIndex)
-                    item.Label = info.Label
-                    If Not DataAccess5.OleDbRecordGateway.InsertEntry(item) Then
-                        errorCount += 1
-                    End If
-                    result = New bm.WorkerResult
-                    ' A stock record is matched on these six fields. Its stock (Amount1) is increased
-                    ' by the line's Ratio, e.g. 10 in stock plus 3 received gives 13.
-                    result = DataAccess6.AccessDataGateway.LoadRecordFromFields(item.Title, item.Prefix, item.Suffix, item.Tag, item.Caption, item.Note)
-                    If result.Key1 <> "" Then
-                        result.Amount1 = result.Amount1 + item.Ratio
-                        If Not DataAccess6.AccessDataGateway.SaveRecordAmount(result) Then
-                            errorCount += 1
-                        End If
-                    Else
-                        defaults = New App.Settings.SessionDefaults
-                        defaults = Tokens.DataAccess15.ReadRecordWithArgs(item.Title, item.Prefix, item.Suffix, item.Tag, item.Caption, item.Note)
-                        ' With no stock record and no defaults found (empty Locale), the line
-                        ' cannot be created and counts as an error.
-                        If defaults.Locale <> "" Then
-                            result.Key1 = item.Title
-                            result.Key2 = item.Prefix
-                            result.Key3 = item.Suffix
-                            result.Key4 = item.Tag
-                            result.Key5 = item.Caption
-                            result.Amount1 = item.Ratio
-                            result.Key6 = item.Note
-                            result.Amount2 = item.Weight
-                            result.Amount3 = defaults.Scale
-                            result.Amount4 = defaults.Volume
-                            result.Text1 = defaults.Theme
-                            result.Text2 = defaults.Region
-                            result.Amount5 = defaults.Brightness
-                            result.Text4 = defaults.Remark
-                            If Not DataAccess6.AccessDataGateway.InsertRecord(result) Then
-                                errorCount += 1
-                            End If
-                        Else
-                            errorCount += 1
-                        End If
-                    End If
-                Next
-                If errorCount > 0 Then
-                    Dim failForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34922), hh.ResourceStrings.GetString(3964))
-                    failForm.ShowDialog()
+            Try
+                ' The number was generated earlier, so it is checked again here. If it was taken in
+                ' the meantime, a new number is generated and the save stops.
+                If App.Reporting.ReportDataReader.HasMatchingRecord(info.Label) Then
+                    Dim existsForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34724), hh.ResourceStrings.GetString(3964))
+                    existsForm.ShowDialog()
+                    GenerateBillNumber()
                     EnableInput()
                     Exit Sub
                 End If
-                Dim doneForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34954), hh.ResourceStrings.GetString(3964))
-                doneForm.ShowDialog()
-                ResetForm()
-                EnableInput()
-            Else
+                ' The header is written before any line. A line that fails is counted and the loop
+                ' goes on; the header and the lines already written stay.
+                If App.Reporting.ReportDataReader.InsertInvoiceRecord(info) Then
+                    Dim errorCount As Long = 0
+                    Dim rowIndex As Integer
+                    Dim item As Core.Bootstrap2
+                    Dim result As bm.WorkerResult
+                    Dim defaults As App.Settings.SessionDefaults
+                    For rowIndex = 0 To Me.DataGridView1.RowCount - 1
+                        ' DoEvents keeps the form painting during the loop. DisableInput ensures the
+                        ' grid cannot be edited while rows are being read.
+                        Application.DoEvents()
+                        item = New Core.Bootstrap2
+                        item = GetSysDetail(rowIndex)
+                        item.Label = info.Label
+                        If Not DataAccess5.OleDbRecordGateway.InsertEntry(item) Then
+                            errorCount += 1
+                        End If
+                        result = New bm.WorkerResult
+                        ' A stock record is matched on these six fields. Its stock (Amount1) is
+                        ' increased by the line's Ratio, e.g. 10 in stock plus 3 received gives 13.
+                        result = DataAccess6.AccessDataGateway.LoadRecordFromFields(item.Title, item.Prefix, item.Suffix, item.Tag, item.Caption, item.Note)
+                        If result.Key1 <> "" Then
+                            result.Amount1 = result.Amount1 + item.Ratio
+                            If Not DataAccess6.AccessDataGateway.SaveRecordAmount(result) Then
+                                errorCount += 1
+                            End If
+                        Else
+                            defaults = New App.Settings.SessionDefaults
+                            defaults = Tokens.DataAccess15.ReadRecordWithArgs(item.Title, item.Prefix, item.Suffix, item.Tag, item.Caption, item.Note)
+                            ' With no stock record and no defaults found (empty Locale), the line
+                            ' cannot be created and counts as an error.
+                            If defaults.Locale <> "" Then
+                                result.Key1 = item.Title
+                                result.Key2 = item.Prefix
+                                result.Key3 = item.Suffix
+                                result.Key4 = item.Tag
+                                result.Key5 = item.Caption
+                                result.Amount1 = item.Ratio
+                                result.Key6 = item.Note
+                                result.Amount2 = item.Weight
+                                result.Amount3 = defaults.Scale
+                                result.Amount4 = defaults.Volume
+                                result.Text1 = defaults.Theme
+                                result.Text2 = defaults.Region
+                                result.Amount5 = defaults.Brightness
+                                result.Text4 = defaults.Remark
+                                If Not DataAccess6.AccessDataGateway.InsertRecord(result) Then
+                                    errorCount += 1
+                                End If
+                            Else
+                                errorCount += 1
+                            End If
+                        End If
+                    Next
+                    If errorCount > 0 Then
+                        Dim failForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34922), hh.ResourceStrings.GetString(3964))
+                        failForm.ShowDialog()
+                        EnableInput()
+                        Exit Sub
+                    End If
+                    Dim doneForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34954), hh.ResourceStrings.GetString(3964))
+                    doneForm.ShowDialog()
+                    ResetForm()
+                    EnableInput()
+                Else
+                    Dim saveFailForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34940), hh.ResourceStrings.GetString(3964))
+                    saveFailForm.ShowDialog()
+                    EnableInput()
+                End If
+            Catch ex As Exception
+                ' A query that cannot run (its SQL is missing) ends like a bill that was not saved.
                 Dim saveFailForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34940), hh.ResourceStrings.GetString(3964))
                 saveFailForm.ShowDialog()
                 EnableInput()
-            End If
+            End Try
         End If
     End Sub
 

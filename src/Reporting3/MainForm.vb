@@ -256,46 +256,54 @@ Class MainForm
             record.Quantity = Me.totalQuantity
             record.Amount = Me.totalAmount
             record.Remark = Me.MyTextBox5.Text
-            ' The number was generated when the form loaded or was last reset, so it is checked
-            ' again here. If it has been taken since, a fresh number is generated and the save
-            ' stops so the user can confirm again.
-            If App.Data5.DataAccess15.RecordExists(record.Code) Then
-                Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(34724), ResourceStrings.GetString(3964))
-                msg.ShowDialog()
-                GenerateOrderNumber()
-                EnableInputs()
-                Exit Sub
-            End If
-            ' The order header is inserted before its lines. If some lines fail, the header stays
-            ' stored and the form keeps its contents; only a fully successful save resets the
-            ' form.
-            If App.Data5.DataAccess15.InsertRecord(record) Then
-                Dim failedCount As Long = 0
-                For i As Integer = 0 To Me.DataGridView1.RowCount - 1
-                    Application.DoEvents()
-                    Dim item As New Startup.StateInitializer
-                    item = GetRowRecord(i)
-                    ' This links each line to its order header.
-                    item.Label = record.Code
-                    If Not DataAccess12.OleDbHelper.InsertRecord(item) Then
-                        failedCount += 1
-                    End If
-                Next
-                If failedCount > 0 Then
-                    Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(67262), ResourceStrings.GetString(3964))
+            Try
+                ' The number was generated when the form loaded or was last reset, so it is checked
+                ' again here. If it has been taken since, a fresh number is generated and the save
+                ' stops so the user can confirm again.
+                If App.Data5.DataAccess15.RecordExists(record.Code) Then
+                    Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(34724), ResourceStrings.GetString(3964))
                     msg.ShowDialog()
+                    GenerateOrderNumber()
                     EnableInputs()
+                    Exit Sub
+                End If
+                ' The order header is inserted before its lines. If some lines fail, the header
+                ' stays stored and the form keeps its contents; only a fully successful save resets
+                ' the form.
+                If App.Data5.DataAccess15.InsertRecord(record) Then
+                    Dim failedCount As Long = 0
+                    For i As Integer = 0 To Me.DataGridView1.RowCount - 1
+                        Application.DoEvents()
+                        Dim item As New Startup.StateInitializer
+                        item = GetRowRecord(i)
+                        ' This links each line to its order header.
+                        item.Label = record.Code
+                        If Not DataAccess12.OleDbHelper.InsertRecord(item) Then
+                            failedCount += 1
+                        End If
+                    Next
+                    If failedCount > 0 Then
+                        Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(67262), ResourceStrings.GetString(3964))
+                        msg.ShowDialog()
+                        EnableInputs()
+                    Else
+                        Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(61386), ResourceStrings.GetString(3964))
+                        msg.ShowDialog()
+                        ResetForm()
+                        EnableInputs()
+                    End If
                 Else
-                    Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(61386), ResourceStrings.GetString(3964))
+                    Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(67280), ResourceStrings.GetString(3964))
                     msg.ShowDialog()
-                    ResetForm()
                     EnableInputs()
                 End If
-            Else
+            Catch ex As Exception
+                ' A query that cannot run (its SQL is missing) ends like an order that was not
+                ' saved.
                 Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(67280), ResourceStrings.GetString(3964))
                 msg.ShowDialog()
                 EnableInputs()
-            End If
+            End Try
         End If
     End Sub
 

@@ -297,47 +297,54 @@ Partial Class MainForm
         record.Ratio = totalQuantity
         record.Threshold = totalAmount
         record.Label = MyTextBox5.Text
-        ' If another save took this number meanwhile, a new one is generated and the user must
-        ' save again.
-        If OleDbHelper.CheckRecordExists(record.Prefix) Then
-            Dim duplicate As New WelcomeDialog(ResourceStrings.ahak(34724), ResourceStrings.ahak(3964))
-            duplicate.ShowDialog()
-            GenerateOrderNumber()
+        Try
+            ' If another save took this number meanwhile, a new one is generated and the user must
+            ' save again.
+            If OleDbHelper.CheckRecordExists(record.Prefix) Then
+                Dim duplicate As New WelcomeDialog(ResourceStrings.ahak(34724), ResourceStrings.ahak(3964))
+                duplicate.ShowDialog()
+                GenerateOrderNumber()
+                EnableInputs()
+                Exit Sub
+            End If
+            ' The order header is written before its lines. If a line then fails, the header and any
+            ' lines already written stay, and the form is not reset.
+            If Not OleDbHelper.InsertRecord(record) Then
+                Dim saveFailed As New WelcomeDialog(ResourceStrings.ahak(67280), ResourceStrings.ahak(3964))
+                saveFailed.ShowDialog()
+                EnableInputs()
+                Exit Sub
+            End If
+            Dim failedRows As Long = 0
+            Dim lastRow As Integer = DataGridView1.RowCount - 1
+            Dim i As Integer
+            For i = 0 To lastRow
+                ' The grid is disabled, so rows cannot change while DoEvents runs inside this loop.
+                Application.DoEvents()
+                Dim rowItem As New StateMachine
+                rowItem = ReadRow(i)
+                ' Each line carries the order number as its link to the header.
+                rowItem.Label = record.Prefix
+                If Not OleDbQueries.InsertRecord(rowItem) Then
+                    failedRows += 1
+                End If
+            Next
+            If failedRows > 0 Then
+                Dim rowsFailed As New WelcomeDialog(ResourceStrings.ahak(67262), ResourceStrings.ahak(3964))
+                rowsFailed.ShowDialog()
+                EnableInputs()
+                Exit Sub
+            End If
+            Dim saved As New WelcomeDialog(ResourceStrings.ahak(61386), ResourceStrings.ahak(3964))
+            saved.ShowDialog()
+            ResetForm()
             EnableInputs()
-            Exit Sub
-        End If
-        ' The order header is written before its lines. If a line then fails, the header and any
-        ' lines already written stay, and the form is not reset.
-        If Not OleDbHelper.InsertRecord(record) Then
+        Catch ex As Exception
+            ' A query that cannot run (its SQL is missing) ends like an order that was not saved.
             Dim saveFailed As New WelcomeDialog(ResourceStrings.ahak(67280), ResourceStrings.ahak(3964))
             saveFailed.ShowDialog()
             EnableInputs()
-            Exit Sub
-        End If
-        Dim failedRows As Long = 0
-        Dim lastRow As Integer = DataGridView1.RowCount - 1
-        Dim i As Integer
-        For i = 0 To lastRow
-            ' The grid is disabled, so rows cannot change while DoEvents runs inside this loop.
-            Application.DoEvents()
-            Dim rowItem As New StateMachine
-            rowItem = ReadRow(i)
-            ' Each line carries the order number as its link to the header.
-            rowItem.Label = record.Prefix
-            If Not OleDbQueries.InsertRecord(rowItem) Then
-                failedRows += 1
-            End If
-        Next
-        If failedRows > 0 Then
-            Dim rowsFailed As New WelcomeDialog(ResourceStrings.ahak(67262), ResourceStrings.ahak(3964))
-            rowsFailed.ShowDialog()
-            EnableInputs()
-            Exit Sub
-        End If
-        Dim saved As New WelcomeDialog(ResourceStrings.ahak(61386), ResourceStrings.ahak(3964))
-        saved.ShowDialog()
-        ResetForm()
-        EnableInputs()
+        End Try
     End Sub
 
     Private Sub ResetForm()
