@@ -29,14 +29,19 @@ Partial Friend Class MainForm
         Dim 日期 As String
 
         日期 = Now.Year.ToString() & Format(Now.Month, "00") & Format(Now.Day, "00")
-        For i As Integer = 1 To 9999
-            ' Tries suffixes 1 to 9999 and keeps the first one that no saved bill holds yet. If
-            ' every suffix is taken, MyTextBox2 keeps its old text.
-            If Not Checks.OleDbRecordLoader.HasMatchingRows(日期 & Format(i, Resources2.ResourceStrings.ahak(37210))) Then
-                MyTextBox2.Text = 日期 & Format(i, Resources2.ResourceStrings.ahak(37210))
-                Exit For
-            End If
-        Next
+        Try
+            For i As Integer = 1 To 9999
+                ' Tries suffixes 1 to 9999 and keeps the first one that no saved bill holds yet. If
+                ' every suffix is taken, MyTextBox2 keeps its old text.
+                If Not Checks.OleDbRecordLoader.HasMatchingRows(日期 & Format(i, Resources2.ResourceStrings.ahak(37210))) Then
+                    MyTextBox2.Text = 日期 & Format(i, Resources2.ResourceStrings.ahak(37210))
+                    Exit For
+                End If
+            Next
+        Catch ex As Exception
+            ' A check that cannot run (its SQL is missing) leaves the number as it was: Mono ends
+            ' the program when a page's Load throws.
+        End Try
     End Sub
 
     Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

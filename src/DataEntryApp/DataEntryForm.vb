@@ -95,12 +95,17 @@ Partial Class DataEntryForm
         ' The order number is the date as yyyyMMdd plus the first unused three-digit sequence,
         ' counting up from 001. If all 999 are taken, MyTextBox2 keeps its earlier text.
         Dim datePart As String = Now.Year.ToString & Format(Now.Month, "00") & Format(Now.Day, "00")
-        For i As Integer = 1 To 999
-            If Not OleDbHelper.CheckRecordExists(datePart & Format(i, "000")) Then
-                Me.MyTextBox2.Text = datePart & Format(i, "000")
-                Exit Sub
-            End If
-        Next
+        Try
+            For i As Integer = 1 To 999
+                If Not OleDbHelper.CheckRecordExists(datePart & Format(i, "000")) Then
+                    Me.MyTextBox2.Text = datePart & Format(i, "000")
+                    Exit Sub
+                End If
+            Next
+        Catch ex As Exception
+            ' A check that cannot run (its SQL is missing) leaves the number as it was: Mono ends
+            ' the program when a page's Load throws.
+        End Try
     End Sub
 
     Private Sub MyTextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyTextBox1.KeyPress

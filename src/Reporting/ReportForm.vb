@@ -70,12 +70,17 @@ Friend Class ReportForm
         Dim prefix As String
         Dim serial As Integer
         prefix = Now.Year.ToString() & Format(Now.Month, hh.ResourceStrings.GetString(34598)) & Format(Now.Day, hh.ResourceStrings.GetString(34598))
-        For serial = 1 To 999
-            If Not App.Reporting.ReportDataReader.HasMatchingRecord(prefix & Format(serial, hh.ResourceStrings.GetString(34606))) Then
-                Me.MyTextBox2.Text = prefix & Format(serial, hh.ResourceStrings.GetString(34606))
-                Exit Sub
-            End If
-        Next
+        Try
+            For serial = 1 To 999
+                If Not App.Reporting.ReportDataReader.HasMatchingRecord(prefix & Format(serial, hh.ResourceStrings.GetString(34606))) Then
+                    Me.MyTextBox2.Text = prefix & Format(serial, hh.ResourceStrings.GetString(34606))
+                    Exit Sub
+                End If
+            Next
+        Catch ex As Exception
+            ' A check that cannot run (its SQL is missing) leaves the number as it was: Mono ends
+            ' the program when a page's Load throws.
+        End Try
     End Sub
     Private Sub MyTextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MyTextBox1.KeyPress
         If e.KeyChar = ChrW(13) Then

@@ -72,14 +72,19 @@ Class MainForm
     Private Sub GenerateOrderNumber()
         Dim prefix As String
         prefix = Now.Year.ToString & Format(Now.Month, ResourceStrings.GetString(34598)) & Format(Now.Day, ResourceStrings.GetString(34598))
-        ' The first serial from 1 to 999 that RecordExists reports as unused is taken. If all 999
-        ' exist, MyTextBox2 keeps its previous text.
-        For serial As Integer = 1 To 999
-            If Not App.Data5.DataAccess15.RecordExists(prefix & Format(serial, ResourceStrings.GetString(34606))) Then
-                Me.MyTextBox2.Text = prefix & Format(serial, ResourceStrings.GetString(34606))
-                Exit Sub
-            End If
-        Next
+        Try
+            ' The first serial from 1 to 999 that RecordExists reports as unused is taken. If all
+            ' 999 exist, MyTextBox2 keeps its previous text.
+            For serial As Integer = 1 To 999
+                If Not App.Data5.DataAccess15.RecordExists(prefix & Format(serial, ResourceStrings.GetString(34606))) Then
+                    Me.MyTextBox2.Text = prefix & Format(serial, ResourceStrings.GetString(34606))
+                    Exit Sub
+                End If
+            Next
+        Catch ex As Exception
+            ' A check that cannot run (its SQL is missing) leaves the number as it was: Mono ends
+            ' the program when a page's Load throws.
+        End Try
     End Sub
 
     ''' <summary>

@@ -86,15 +86,20 @@ Partial Class MainForm
         current = Now
         yearValue = current.Year
         datePart = yearValue.ToString & Format(Now.Month, ResourceStrings.ahak(34598)) & Format(Now.Day, ResourceStrings.ahak(34598))
-        ' Takes the first suffix from 1 to 999 that is not yet in the database. If all 999 are
-        ' taken, MyTextBox2 keeps whatever it held before.
-        For index = 1 To 999
-            isFree = Not OleDbHelper.CheckRecordExists(datePart & Format(index, ResourceStrings.ahak(34606)))
-            If isFree Then
-                MyTextBox2.Text = datePart & Format(index, ResourceStrings.ahak(34606))
-                Exit Sub
-            End If
-        Next
+        Try
+            ' Takes the first suffix from 1 to 999 that is not yet in the database. If all 999 are
+            ' taken, MyTextBox2 keeps whatever it held before.
+            For index = 1 To 999
+                isFree = Not OleDbHelper.CheckRecordExists(datePart & Format(index, ResourceStrings.ahak(34606)))
+                If isFree Then
+                    MyTextBox2.Text = datePart & Format(index, ResourceStrings.ahak(34606))
+                    Exit Sub
+                End If
+            Next
+        Catch ex As Exception
+            ' A check that cannot run (its SQL is missing) leaves the number as it was: Mono ends
+            ' the program when a page's Load throws.
+        End Try
     End Sub
 
     ''' <summary>
