@@ -95,7 +95,7 @@ Namespace DataEntry
         ''' Adds the item picked in the lookup as a new line: its six keys in columns 1-5 and 7, the
         ''' quantity in 6 and the unit price in 8; RecalculateTotals numbers it and fills column 9.
         ''' </summary>
-        Private Sub AddRecordRow(ByVal item As Effects.StateMachine)
+        Private Sub AddRecordRow(ByVal item As bg.GridRow)
             Me.DataGridView1.Rows.Add("", item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Ratio.ToString, item.Caption, item.Weight.ToString, "")
             RecalculateTotals()
         End Sub
@@ -113,30 +113,30 @@ Namespace DataEntry
                             e.Handled = True
                             ' The shared record is reset before the dialog so that an empty
                             ' Title afterwards means nothing was picked.
-                            AppStartup.SelectedRow = New Effects.StateMachine
+                            AppStartup.SelectedRow = New bg.GridRow
                             codeLookup = New GridForm(Trim(Me.MyTextBox1.Text), 1, Me.CheckBox2.Checked)
                             codeLookup.ShowDialog()
-                            If DirectCast(AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                            If DirectCast(AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
                                 Me.AddRecordRow(AppStartup.SelectedRow)
                             End If
                         End If
                     ElseIf Char.IsLower(CChar(Mid(Trim(Me.MyTextBox1.Text), 1, 1))) Or Char.IsUpper(CChar(Mid(Trim(Me.MyTextBox1.Text), 1, 1))) Then
                         If Tokens.DataAccess15.TryReadEntries(Trim(Me.MyTextBox1.Text)) Then
                             e.Handled = True
-                            AppStartup.SelectedRow = New Effects.StateMachine
+                            AppStartup.SelectedRow = New bg.GridRow
                             nameLookup = New GridForm(Trim(Me.MyTextBox1.Text), 2, Me.CheckBox2.Checked)
                             nameLookup.ShowDialog()
-                            If DirectCast(AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                            If DirectCast(AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
                                 Me.AddRecordRow(AppStartup.SelectedRow)
                             End If
                         End If
                     Else
                         If Tokens.DataAccess15.TryLoadStatusRows(Trim(Me.MyTextBox1.Text)) Then
                             e.Handled = True
-                            AppStartup.SelectedRow = New Effects.StateMachine
+                            AppStartup.SelectedRow = New bg.GridRow
                             otherLookup = New GridForm(Trim(Me.MyTextBox1.Text), 3, Me.CheckBox2.Checked)
                             otherLookup.ShowDialog()
-                            If DirectCast(AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                            If DirectCast(AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
                                 Me.AddRecordRow(AppStartup.SelectedRow)
                             End If
                         End If

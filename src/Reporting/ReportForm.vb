@@ -88,33 +88,33 @@ Friend Class ReportForm
                 If Char.IsDigit(CChar(Mid(Me.MyTextBox1.Text.Trim(), 1, 1))) Then
                     If Tokens.DataAccess15.TryReadStatusFlag(Me.MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        App.AppStartup.SelectedRow = New Effects.StateMachine
+                        App.AppStartup.SelectedRow = New bg.GridRow
                         Dim codeForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim(), 1)
                         codeForm.ShowDialog()
                         ' SelectedRow was reset just before the dialog. An empty Title therefore
                         ' means nothing was picked.
-                        If CType(App.AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
-                            AddSelectedItem(CType(App.AppStartup.SelectedRow, Effects.StateMachine))
+                        If CType(App.AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                            AddSelectedItem(CType(App.AppStartup.SelectedRow, bg.GridRow))
                         End If
                     End If
                 ElseIf Char.IsLower(CChar(Mid(Me.MyTextBox1.Text.Trim(), 1, 1))) Or Char.IsUpper(CChar(Mid(Me.MyTextBox1.Text.Trim(), 1, 1))) Then
                     If Tokens.DataAccess15.TryReadEntries(Me.MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        App.AppStartup.SelectedRow = New Effects.StateMachine
+                        App.AppStartup.SelectedRow = New bg.GridRow
                         Dim letterForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim(), 2)
                         letterForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
-                            AddSelectedItem(CType(App.AppStartup.SelectedRow, Effects.StateMachine))
+                        If CType(App.AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                            AddSelectedItem(CType(App.AppStartup.SelectedRow, bg.GridRow))
                         End If
                     End If
                 Else
                     If Tokens.DataAccess15.TryLoadStatusRows(Me.MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        App.AppStartup.SelectedRow = New Effects.StateMachine
+                        App.AppStartup.SelectedRow = New bg.GridRow
                         Dim nameForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim(), 3)
                         nameForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
-                            AddSelectedItem(CType(App.AppStartup.SelectedRow, Effects.StateMachine))
+                        If CType(App.AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                            AddSelectedItem(CType(App.AppStartup.SelectedRow, bg.GridRow))
                         End If
                     End If
                 End If
@@ -333,7 +333,7 @@ Friend Class ReportForm
     ''' Adds the item picked in the lookup as a new line: its six keys, quantity and unit price;
     ''' InitDgSerial fills the amount.
     ''' </summary>
-    Private Sub AddSelectedItem(ByVal item As Effects.StateMachine)
+    Private Sub AddSelectedItem(ByVal item As bg.GridRow)
         Me.DataGridView1.Rows.Add(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Ratio.ToString(), item.Caption, item.Weight.ToString(), "", "")
         Call InitDgSerial()
     End Sub

@@ -116,31 +116,31 @@ Class MainForm
                         e.Handled = True
                         ' This is reset before each lookup, so a Title left empty means nothing
                         ' was chosen.
-                        App.AppStartup.SelectedRow = New Effects.StateMachine
+                        App.AppStartup.SelectedRow = New bg.GridRow
                         Dim resultForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 1)
                         resultForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
-                            ApplySelection(CType(App.AppStartup.SelectedRow, Effects.StateMachine))
+                        If CType(App.AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                            ApplySelection(CType(App.AppStartup.SelectedRow, bg.GridRow))
                         End If
                     End If
                 ElseIf Char.IsLower(CChar(Mid(Me.MyTextBox1.Text.Trim, 1, 1))) Or Char.IsUpper(CChar(Mid(Me.MyTextBox1.Text.Trim, 1, 1))) Then
                     If Tokens.DataAccess15.TryReadEntries(Me.MyTextBox1.Text.Trim) Then
                         e.Handled = True
-                        App.AppStartup.SelectedRow = New Effects.StateMachine
+                        App.AppStartup.SelectedRow = New bg.GridRow
                         Dim resultForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 2)
                         resultForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
-                            ApplySelection(CType(App.AppStartup.SelectedRow, Effects.StateMachine))
+                        If CType(App.AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                            ApplySelection(CType(App.AppStartup.SelectedRow, bg.GridRow))
                         End If
                     End If
                 Else
                     If Tokens.DataAccess15.TryLoadStatusRows(Me.MyTextBox1.Text.Trim) Then
                         e.Handled = True
-                        App.AppStartup.SelectedRow = New Effects.StateMachine
+                        App.AppStartup.SelectedRow = New bg.GridRow
                         Dim resultForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 3)
                         resultForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
-                            ApplySelection(CType(App.AppStartup.SelectedRow, Effects.StateMachine))
+                        If CType(App.AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                            ApplySelection(CType(App.AppStartup.SelectedRow, bg.GridRow))
                         End If
                     End If
                 End If
@@ -156,7 +156,7 @@ Class MainForm
     ''' Adds the item picked in the lookup as a new line: its six keys, quantity and unit price;
     ''' RecalculateTotals fills the amount.
     ''' </summary>
-    Private Sub ApplySelection(ByVal item As Effects.StateMachine)
+    Private Sub ApplySelection(ByVal item As bg.GridRow)
         Me.DataGridView1.Rows.Add(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Ratio.ToString, item.Caption, item.Weight.ToString, "", "")
         RecalculateTotals()
     End Sub

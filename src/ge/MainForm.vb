@@ -145,7 +145,7 @@ Partial Class MainForm
                         e.Handled = True
                         ' SelectedRow is reset before the dialog, so an empty Title afterwards
                         ' means nothing was picked.
-                        AppStartup.SelectedRow = New StateMachine
+                        AppStartup.SelectedRow = New bg.GridRow
                         numberLookup = New GridForm(MyTextBox1.Text.Trim(), 1)
                         numberLookup.ShowDialog()
                         If CType(AppStartup.SelectedRow, StateMachine).Title <> "" Then
@@ -155,7 +155,7 @@ Partial Class MainForm
                 ElseIf Char.IsLower(CChar(Mid(MyTextBox1.Text.Trim(), 1, 1))) Or Char.IsUpper(CChar(Mid(MyTextBox1.Text.Trim(), 1, 1))) Then
                     If DataAccess15.TryReadEntries(MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        AppStartup.SelectedRow = New StateMachine
+                        AppStartup.SelectedRow = New bg.GridRow
                         letterLookup = New GridForm(MyTextBox1.Text.Trim(), 2)
                         letterLookup.ShowDialog()
                         If CType(AppStartup.SelectedRow, StateMachine).Title <> "" Then
@@ -165,7 +165,7 @@ Partial Class MainForm
                 Else
                     If DataAccess15.TryLoadStatusRows(MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        AppStartup.SelectedRow = New StateMachine
+                        AppStartup.SelectedRow = New bg.GridRow
                         otherLookup = New GridForm(MyTextBox1.Text.Trim(), 3)
                         otherLookup.ShowDialog()
                         If CType(AppStartup.SelectedRow, StateMachine).Title <> "" Then
