@@ -70,12 +70,17 @@ Friend Class ReportForm
         Dim prefix As String
         Dim serial As Integer
         prefix = Now.Year.ToString() & Format(Now.Month, hh.ResourceStrings.GetString(34598)) & Format(Now.Day, hh.ResourceStrings.GetString(34598))
-        For serial = 1 To 999
-            If Not App.Reporting.ReportDataReader.HasMatchingRecord(prefix & Format(serial, hh.ResourceStrings.GetString(34606))) Then
-                Me.MyTextBox2.Text = prefix & Format(serial, hh.ResourceStrings.GetString(34606))
-                Exit Sub
-            End If
-        Next
+        Try
+            For serial = 1 To 999
+                If Not App.Reporting.ReportDataReader.HasMatchingRecord(prefix & Format(serial, hh.ResourceStrings.GetString(34606))) Then
+                    Me.MyTextBox2.Text = prefix & Format(serial, hh.ResourceStrings.GetString(34606))
+                    Exit Sub
+                End If
+            Next
+        Catch ex As Exception
+            ' A check that cannot run (its SQL is missing) leaves the number as it was: Mono ends
+            ' the program when a page's Load throws.
+        End Try
     End Sub
     Private Sub MyTextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MyTextBox1.KeyPress
         If e.KeyChar = ChrW(13) Then
@@ -83,33 +88,33 @@ Friend Class ReportForm
                 If Char.IsDigit(CChar(Mid(Me.MyTextBox1.Text.Trim(), 1, 1))) Then
                     If Tokens.DataAccess15.TryReadStatusFlag(Me.MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        App.AppStartup.SelectedItem = New Core.Bootstrap2
-                        Dim codeForm As New cb.GridForm(Me.MyTextBox1.Text.Trim(), 1)
+                        App.AppStartup.SelectedRow = New bg.GridRow
+                        Dim codeForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim(), 1)
                         codeForm.ShowDialog()
-                        ' SelectedItem was reset just before the dialog. An empty Title therefore
+                        ' SelectedRow was reset just before the dialog. An empty Title therefore
                         ' means nothing was picked.
-                        If CType(App.AppStartup.SelectedItem, Core.Bootstrap2).Title <> "" Then
-                            AddSelectedItem(CType(App.AppStartup.SelectedItem, Core.Bootstrap2))
+                        If CType(App.AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                            AddSelectedItem(CType(App.AppStartup.SelectedRow, bg.GridRow))
                         End If
                     End If
                 ElseIf Char.IsLower(CChar(Mid(Me.MyTextBox1.Text.Trim(), 1, 1))) Or Char.IsUpper(CChar(Mid(Me.MyTextBox1.Text.Trim(), 1, 1))) Then
                     If Tokens.DataAccess15.TryReadEntries(Me.MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        App.AppStartup.SelectedItem = New Core.Bootstrap2
-                        Dim letterForm As New cb.GridForm(Me.MyTextBox1.Text.Trim(), 2)
+                        App.AppStartup.SelectedRow = New bg.GridRow
+                        Dim letterForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim(), 2)
                         letterForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedItem, Core.Bootstrap2).Title <> "" Then
-                            AddSelectedItem(CType(App.AppStartup.SelectedItem, Core.Bootstrap2))
+                        If CType(App.AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                            AddSelectedItem(CType(App.AppStartup.SelectedRow, bg.GridRow))
                         End If
                     End If
                 Else
                     If Tokens.DataAccess15.TryLoadStatusRows(Me.MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        App.AppStartup.SelectedItem = New Core.Bootstrap2
-                        Dim nameForm As New cb.GridForm(Me.MyTextBox1.Text.Trim(), 3)
+                        App.AppStartup.SelectedRow = New bg.GridRow
+                        Dim nameForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim(), 3)
                         nameForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedItem, Core.Bootstrap2).Title <> "" Then
-                            AddSelectedItem(CType(App.AppStartup.SelectedItem, Core.Bootstrap2))
+                        If CType(App.AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                            AddSelectedItem(CType(App.AppStartup.SelectedRow, bg.GridRow))
                         End If
                     End If
                 End If
@@ -220,85 +225,92 @@ Friend Class ReportForm
             info.Rate = Me.m_pCurrentRowNum
             info.Offset = Me.m_pExactCurrentRowNum
             info.Owner = Me.MyTextBox5.Text
-            ' The number was generated earlier, so it is checked again here. If it was taken in
-            ' the meantime, a new number is generated and the save stops.
-            If App.Reporting.ReportDataReader.HasMatchingRecord(info.Label) Then
-                Dim existsForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34724), hh.ResourceStrings.GetString(3964))
-                existsForm.ShowDialog()
-                GenerateBillNumber()
-                EnableInput()
-                Exit Sub
-            End If
-            ' The header is written before any line. A line that fails is counted and the loop
-            ' goes on; the header and the lines already written stay.
-            If App.Reporting.ReportDataReader.InsertInvoiceRecord(info) Then
-                Dim errorCount As Long = 0
-                Dim rowIndex As Integer
-                Dim item As Core.Bootstrap2
-                Dim result As bm.WorkerResult
-                Dim defaults As App.Settings.SessionDefaults
-                For rowIndex = 0 To Me.DataGridView1.RowCount - 1
-                    ' DoEvents keeps the form painting during the loop. DisableInput ensures the
-                    ' grid cannot be edited while rows are being read.
-                    Application.DoEvents()
-                    item = New Core.Bootstrap2
-                    item = GetSysDetail(rowIndex)
-                    item.Label = info.Label
-                    If Not DataAccess5.OleDbRecordGateway.InsertEntry(item) Then
-                        errorCount += 1
-                    End If
-                    result = New bm.WorkerResult
-                    ' A stock record is matched on these six fields. Its Ratio is increased by the
-                    ' line's Ratio, e.g. 10 in stock plus 3 received gives 13.
-                    result = DataAccess6.AccessDataGateway.LoadRecordFromFields(item.Title, item.Prefix, item.Suffix, item.Tag, item.Caption, item.Note)
-                    If result.Title <> "" Then
-                        result.Ratio = result.Ratio + item.Ratio
-                        If Not DataAccess6.AccessDataGateway.SaveRecordAmount(result) Then
-                            errorCount += 1
-                        End If
-                    Else
-                        defaults = New App.Settings.SessionDefaults
-                        defaults = Tokens.DataAccess15.ReadRecordWithArgs(item.Title, item.Prefix, item.Suffix, item.Tag, item.Caption, item.Note)
-                        ' With no stock record and no defaults found (empty Locale), the line
-                        ' cannot be created and counts as an error.
-                        If defaults.Locale <> "" Then
-                            result.Title = item.Title
-                            result.Prefix = item.Prefix
-                            result.Suffix = item.Suffix
-                            result.Tag = item.Tag
-                            result.Caption = item.Caption
-                            result.Ratio = item.Ratio
-                            result.Note = item.Note
-                            result.Weight = item.Weight
-                            result.Scale = defaults.Scale
-                            result.Volume = defaults.Volume
-                            result.Theme = defaults.Theme
-                            result.Region = defaults.Region
-                            result.Brightness = defaults.Brightness
-                            result.Extra = defaults.Extra
-                            If Not DataAccess6.AccessDataGateway.InsertRecord(result) Then
-                                errorCount += 1
-                            End If
-                        Else
-                            errorCount += 1
-                        End If
-                    End If
-                Next
-                If errorCount > 0 Then
-                    Dim failForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34922), hh.ResourceStrings.GetString(3964))
-                    failForm.ShowDialog()
+            Try
+                ' The number was generated earlier, so it is checked again here. If it was taken in
+                ' the meantime, a new number is generated and the save stops.
+                If App.Reporting.ReportDataReader.HasMatchingRecord(info.Label) Then
+                    Dim existsForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34724), hh.ResourceStrings.GetString(3964))
+                    existsForm.ShowDialog()
+                    GenerateBillNumber()
                     EnableInput()
                     Exit Sub
                 End If
-                Dim doneForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34954), hh.ResourceStrings.GetString(3964))
-                doneForm.ShowDialog()
-                ResetForm()
-                EnableInput()
-            Else
+                ' The header is written before any line. A line that fails is counted and the loop
+                ' goes on; the header and the lines already written stay.
+                If App.Reporting.ReportDataReader.InsertInvoiceRecord(info) Then
+                    Dim errorCount As Long = 0
+                    Dim rowIndex As Integer
+                    Dim item As Core.Bootstrap2
+                    Dim result As bm.WorkerResult
+                    Dim defaults As App.Settings.SessionDefaults
+                    For rowIndex = 0 To Me.DataGridView1.RowCount - 1
+                        ' DoEvents keeps the form painting during the loop. DisableInput ensures the
+                        ' grid cannot be edited while rows are being read.
+                        Application.DoEvents()
+                        item = New Core.Bootstrap2
+                        item = GetSysDetail(rowIndex)
+                        item.Label = info.Label
+                        If Not DataAccess5.OleDbRecordGateway.InsertEntry(item) Then
+                            errorCount += 1
+                        End If
+                        result = New bm.WorkerResult
+                        ' A stock record is matched on these six fields. Its stock (Amount1) is
+                        ' increased by the line's Ratio, e.g. 10 in stock plus 3 received gives 13.
+                        result = DataAccess6.AccessDataGateway.LoadRecordFromFields(item.Title, item.Prefix, item.Suffix, item.Tag, item.Caption, item.Note)
+                        If result.Key1 <> "" Then
+                            result.Amount1 = result.Amount1 + item.Ratio
+                            If Not DataAccess6.AccessDataGateway.SaveRecordAmount(result) Then
+                                errorCount += 1
+                            End If
+                        Else
+                            defaults = New App.Settings.SessionDefaults
+                            defaults = Tokens.DataAccess15.ReadRecordWithArgs(item.Title, item.Prefix, item.Suffix, item.Tag, item.Caption, item.Note)
+                            ' With no stock record and no defaults found (empty Locale), the line
+                            ' cannot be created and counts as an error.
+                            If defaults.Locale <> "" Then
+                                result.Key1 = item.Title
+                                result.Key2 = item.Prefix
+                                result.Key3 = item.Suffix
+                                result.Key4 = item.Tag
+                                result.Key5 = item.Caption
+                                result.Amount1 = item.Ratio
+                                result.Key6 = item.Note
+                                result.Amount2 = item.Weight
+                                result.Amount3 = defaults.Scale
+                                result.Amount4 = defaults.Volume
+                                result.Text1 = defaults.Theme
+                                result.Text2 = defaults.Region
+                                result.Amount5 = defaults.Brightness
+                                result.Text4 = defaults.Remark
+                                If Not DataAccess6.AccessDataGateway.InsertRecord(result) Then
+                                    errorCount += 1
+                                End If
+                            Else
+                                errorCount += 1
+                            End If
+                        End If
+                    Next
+                    If errorCount > 0 Then
+                        Dim failForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34922), hh.ResourceStrings.GetString(3964))
+                        failForm.ShowDialog()
+                        EnableInput()
+                        Exit Sub
+                    End If
+                    Dim doneForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34954), hh.ResourceStrings.GetString(3964))
+                    doneForm.ShowDialog()
+                    ResetForm()
+                    EnableInput()
+                Else
+                    Dim saveFailForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34940), hh.ResourceStrings.GetString(3964))
+                    saveFailForm.ShowDialog()
+                    EnableInput()
+                End If
+            Catch ex As Exception
+                ' A query that cannot run (its SQL is missing) ends like a bill that was not saved.
                 Dim saveFailForm As New App.Ui.WelcomeDialog(hh.ResourceStrings.GetString(34940), hh.ResourceStrings.GetString(3964))
                 saveFailForm.ShowDialog()
                 EnableInput()
-            End If
+            End Try
         End If
     End Sub
 
@@ -315,6 +327,30 @@ Friend Class ReportForm
         Me.Label8.Text = hh.ResourceStrings.GetString(7520)
         Me.Label10.Text = hh.ResourceStrings.GetString(7520)
         Me.Label7.Text = hh.ResourceStrings.GetString(7520)
+    End Sub
+
+    ''' <summary>
+    ''' Adds the item picked in the lookup as a new line: its six keys, quantity and unit price;
+    ''' InitDgSerial fills the amount.
+    ''' </summary>
+    Private Sub AddSelectedItem(ByVal item As bg.GridRow)
+        Me.DataGridView1.Rows.Add(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Ratio.ToString(), item.Caption, item.Weight.ToString(), "", "")
+        Call InitDgSerial()
+    End Sub
+
+    ''' <summary>
+    ''' The page has no list to fill in the background.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+    End Sub
+
+    ''' <summary>
+    ''' A right click makes the clicked row current, so that the context menu's 删除 removes it.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs)
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+            Me.DataGridView1.CurrentCell = Me.DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
+        End If
     End Sub
 
     Private Sub DisableInput()
