@@ -243,7 +243,7 @@ Namespace App3
 
         Private Sub OnGridModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles newPurchaseOrderMenuItem.Click
             If Not Me.GridDirty Then
-                Me.GridModelInstance = NewPage("ge.MainForm")
+                Me.GridModelInstance = New ge.MainForm
                 Me.GridModelRef = tabControl1.TabPages.Add(Me.GridModelInstance)
                 Me.GridDirty = True
             Else
@@ -264,7 +264,7 @@ Namespace App3
 
         Private Sub OnFontModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles newReturnOrderMenuItem.Click
             If Not Me.AuditSent Then
-                Me.AuditRequest = NewPage("Reporting3.MainForm")
+                Me.AuditRequest = New Reporting3.MainForm
                 Me.AuditResponse = tabControl1.TabPages.Add(Me.AuditRequest)
                 Me.AuditSent = True
             Else
@@ -329,9 +329,9 @@ Namespace App3
         End Sub
 
         Private Sub OnSpacingModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles newWholesaleOrderMenuItem.Click
-            Dim entryForm As Form
+            Dim entryForm As DataEntry.MainForm
             If Not Me.HasReportHistory Then
-                entryForm = NewPage("DataEntry.MainForm")
+                entryForm = New DataEntry.MainForm
                 Me.InvoiceRequest = tabControl1.TabPages.Add(entryForm)
                 Me.HasReportHistory = True
             Else

@@ -62,7 +62,7 @@ Partial Friend Class BSForm
     Private Sub OnCloseClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles productLossMenuItem.Click
 
         If Not HasShopInfo Then
-            Dim form As Form = NewPage("DataEntryApp.DataEntryForm")
+            Dim form As New DataEntryApp.DataEntryForm
             ShopInfo = tabControl1.TabPages.Add(form)
             HasShopInfo = True
         Else
@@ -77,7 +77,7 @@ Partial Friend Class BSForm
     Private Sub OnPrintClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles productGainMenuItem.Click
 
         If Not HasMaintenance Then
-            Dim form As Form = NewPage("Reporting.ReportForm")
+            Dim form As New Reporting.ReportForm
             ImportRequest = tabControl1.TabPages.Add(form)
             HasMaintenance = True
         Else
@@ -161,7 +161,7 @@ Partial Friend Class BSForm
         If Not GridDirty Then
             ' The form object is kept in a field here, unlike the handlers that use a local. The
             ' same pair is used by OnRowChanged.
-            GridModelInstance = NewPage("ge.MainForm")
+            GridModelInstance = New ge.MainForm
             GridModelRef = tabControl1.TabPages.Add(GridModelInstance)
             GridDirty = True
         Else
@@ -176,7 +176,7 @@ Partial Friend Class BSForm
     Public Sub ReloadCustomers()
 
         If Not HasMaintenance Then
-            Dim form As Form = NewPage("Reporting.ReportForm")
+            Dim form As New Reporting.ReportForm
             ImportRequest = tabControl1.TabPages.Add(form)
             HasMaintenance = True
         Else
@@ -200,7 +200,7 @@ Partial Friend Class BSForm
         If Not AuditSent Then
             ' The form is kept in AuditRequest while the returned value goes to AuditResponse.
             ' Only AuditResponse is selected later.
-            AuditRequest = NewPage("Reporting3.MainForm")
+            AuditRequest = New Reporting3.MainForm
             AuditResponse = tabControl1.TabPages.Add(AuditRequest)
             AuditSent = True
         Else
@@ -213,7 +213,7 @@ Partial Friend Class BSForm
         ' Shares HasShopInfo and ShopInfo with OnCloseClicked, so both open or reuse one
         ' DataEntryForm.
         If Not HasShopInfo Then
-            Dim form As Form = NewPage("DataEntryApp.DataEntryForm")
+            Dim form As New DataEntryApp.DataEntryForm
             ShopInfo = tabControl1.TabPages.Add(form)
             HasShopInfo = True
         Else
@@ -235,7 +235,7 @@ Partial Friend Class BSForm
     Public Sub LoadInventory()
 
         If Not HasReportHistory Then
-            Dim form As Form = NewPage("DataEntry.MainForm")
+            Dim form As New DataEntry.MainForm
             InvoiceRequest = tabControl1.TabPages.Add(form)
             HasReportHistory = True
         Else
@@ -290,7 +290,7 @@ Partial Friend Class BSForm
         ' Shares GridDirty and GridModelRef with InitializeRequests. Despite its name, GridDirty
         ' only records that this form was opened.
         If Not GridDirty Then
-            GridModelInstance = NewPage("ge.MainForm")
+            GridModelInstance = New ge.MainForm
             GridModelRef = tabControl1.TabPages.Add(GridModelInstance)
             GridDirty = True
         Else

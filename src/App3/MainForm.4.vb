@@ -7,7 +7,7 @@ Namespace App3
         Private Sub ProcessRequest(ByVal sender As Object, ByVal e As System.EventArgs) Handles imageButton3.Click
             Dim isFirstOpen As Boolean = Not Me.HasReportHistory
             If isFirstOpen Then
-                Dim entryForm As Form = NewPage("DataEntry.MainForm")
+                Dim entryForm As New DataEntry.MainForm()
                 Me.InvoiceRequest = tabControl1.TabPages.Add(entryForm)
                 ' Set only after the call returns, so if opening the page throws, the flag stays
                 ' False and the next request tries again.

@@ -18,7 +18,7 @@ Namespace App3
         ''' Field initializers run before InitializeComponent in the constructor, so these objects
         ''' exist before any control does.
         ''' </summary>
-        Public GridModelInstance As Object = NewPage("ge.MainForm")
+        Public GridModelInstance As Object = New ge.MainForm()
         Public GridDirty As Boolean
         Public HasCustomerList As Boolean
         Public FooterDirty As Boolean
