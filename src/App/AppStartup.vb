@@ -172,11 +172,12 @@ Friend Module AppStartup
     End Function
 
     ''' <summary>
-    ''' Encrypts text with key into hex (DES through Crypto.PasswordCipher.EncryptHex). The result
-    ''' depends only on text and key, so it can be compared with a value stored earlier.
+    ''' Encrypts text with key (TripleDES through Crypto.PasswordCipher.Encrypt, which needs no
+    ''' hidden string). The result depends only on text and key, so it can be compared with a
+    ''' value stored earlier.
     ''' </summary>
     Public Function dva(text As Object, key As Object) As String
-        Return DirectCast(EncryptTextHex(New Crypto.PasswordCipher(DirectCast(key, String)), text, key), String)
+        Return DirectCast(EncryptText(New Crypto.PasswordCipher(DirectCast(key, String)), text), String)
     End Function
 
     ''' <summary>
@@ -185,7 +186,7 @@ Friend Module AppStartup
     ''' </summary>
     Public Function dvb(text As Object, key As Object) As String
         Try
-            Return DirectCast(DecryptTextHex(New Crypto.PasswordCipher(DirectCast(key, String)), text, key), String)
+            Return DirectCast(DecryptText(New Crypto.PasswordCipher(DirectCast(key, String)), text), String)
         Catch ex As Exception
             Return ""
         End Try

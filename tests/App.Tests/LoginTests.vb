@@ -54,7 +54,7 @@ Public Class LoginTests
         End Using
     End Sub
 
-    <Fact(Skip:="dva (AppStartup, over PasswordCipher.EncryptHex) throws: its hash format is the hidden res 7494")>
+    <Fact>
     Public Sub DvbReadsBackWhatDvaMade()
         Dim cipher As String = App.AppStartup.dva("shop01", "shop01")
         Assert.NotEqual("shop01", cipher)
