@@ -203,11 +203,13 @@ Public Class RecordBrowserTests
                                      End If
                                  End Sub
         watcher.Start()
+        AppStartup.SelectedRow = Nothing
         Dim search As App.Security.PasswordForm = Shown(New App.Security.PasswordForm())
         search.MyTextBox1.Text = "B100"
         Raise(search.MyTextBox1, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
         watcher.Stop()
         Assert.Equal({"B100", "B1001"}, listed)
+        Assert.IsType(Of bg.GridRow)(AppStartup.SelectedRow)
         Assert.True(search.IsDisposed)
     End Sub
 

@@ -29,8 +29,8 @@ Friend Class MainForm
                     ' Only a code that passes is marked handled, which keeps the Enter keystroke
                     ' out of the box.
                     e.Handled = True
-                    ' A new StartupSequence is assigned before each GridForm opens.
-                    Global.App.AppStartup.duo = New Global.App.Runtime.StartupSequence()
+                    ' A new chosen row is assigned before each GridForm opens; the price × quantity dialog fills it.
+                    Global.App.AppStartup.SelectedRow = New Global.bg.GridRow()
                     Dim tz1 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 1, False)
                     ' ShowDialog blocks, so this box closes only after the grid window is closed.
                     tz1.ShowDialog()
@@ -43,7 +43,7 @@ Friend Class MainForm
                 If zi_qian Then
                     If Global.Tokens.DataAccess15.TryReadEntries(MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        Global.App.AppStartup.duo = New Global.App.Runtime.StartupSequence()
+                        Global.App.AppStartup.SelectedRow = New Global.bg.GridRow()
                         Dim tz2 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 2, False)
                         tz2.ShowDialog()
                         Me.Close()
@@ -51,7 +51,7 @@ Friend Class MainForm
                 Else
                     If Global.Tokens.DataAccess15.TryLoadStatusRows(MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        Global.App.AppStartup.duo = New Global.App.Runtime.StartupSequence()
+                        Global.App.AppStartup.SelectedRow = New Global.bg.GridRow()
                         Dim tz3 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 3, False)
                         tz3.ShowDialog()
                         Me.Close()
@@ -73,7 +73,7 @@ Friend Class MainForm
             Dim sz_qian As Boolean = Char.IsDigit(CChar(Mid(MyTextBox1.Text.Trim(), 1, 1)))
             If sz_qian Then
                 If Global.Tokens.DataAccess15.TryReadStatusFlag(MyTextBox1.Text.Trim()) Then
-                    Global.App.AppStartup.duo = New Global.App.Runtime.StartupSequence()
+                    Global.App.AppStartup.SelectedRow = New Global.bg.GridRow()
                     Dim tz1 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 1, False)
                     tz1.ShowDialog()
                     Me.Close()
@@ -82,14 +82,14 @@ Friend Class MainForm
                 Dim zi_qian As Boolean = Char.IsLower(CChar(Mid(MyTextBox1.Text.Trim(), 1, 1))) Or Char.IsUpper(CChar(Mid(MyTextBox1.Text.Trim(), 1, 1)))
                 If zi_qian Then
                     If Global.Tokens.DataAccess15.TryReadEntries(MyTextBox1.Text.Trim()) Then
-                        Global.App.AppStartup.duo = New Global.App.Runtime.StartupSequence()
+                        Global.App.AppStartup.SelectedRow = New Global.bg.GridRow()
                         Dim tz2 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 2, False)
                         tz2.ShowDialog()
                         Me.Close()
                     End If
                 Else
                     If Global.Tokens.DataAccess15.TryLoadStatusRows(MyTextBox1.Text.Trim()) Then
-                        Global.App.AppStartup.duo = New Global.App.Runtime.StartupSequence()
+                        Global.App.AppStartup.SelectedRow = New Global.bg.GridRow()
                         Dim tz3 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 3, False)
                         tz3.ShowDialog()
                         Me.Close()

@@ -37,7 +37,7 @@ Partial Class PasswordForm
                                 ' Handled stops the Enter character from reaching the text box,
                                 ' but only on the path that opens results.
                                 e.Handled = True
-                                Global.App.AppStartup.CurrentState = New Global.Effects.StateMachine
+                                Global.App.AppStartup.SelectedRow = New Global.bg.GridRow
                                 Dim 数字查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 1)
                                 数字查询.ShowDialog()
                                 ' ShowDialog blocks, so this dialog closes only after the results
@@ -52,7 +52,7 @@ Partial Class PasswordForm
                                 Select Case Global.Tokens.DataAccess15.TryReadEntries(Me.MyTextBox1.Text.Trim)
                                     Case True
                                         e.Handled = True
-                                        Global.App.AppStartup.CurrentState = New Global.Effects.StateMachine
+                                        Global.App.AppStartup.SelectedRow = New Global.bg.GridRow
                                         Dim 字母查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 2)
                                         字母查询.ShowDialog()
                                         Me.Close()
@@ -61,7 +61,7 @@ Partial Class PasswordForm
                                 Select Case Global.Tokens.DataAccess15.TryLoadStatusRows(Me.MyTextBox1.Text.Trim)
                                     Case True
                                         e.Handled = True
-                                        Global.App.AppStartup.CurrentState = New Global.Effects.StateMachine
+                                        Global.App.AppStartup.SelectedRow = New Global.bg.GridRow
                                         Dim 其他查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 3)
                                         其他查询.ShowDialog()
                                         Me.Close()
@@ -90,7 +90,7 @@ Partial Class PasswordForm
                     Case True
                         Select Case Global.Tokens.DataAccess15.TryReadStatusFlag(Me.MyTextBox1.Text.Trim)
                             Case True
-                                Global.App.AppStartup.CurrentState = New Global.Effects.StateMachine
+                                Global.App.AppStartup.SelectedRow = New Global.bg.GridRow
                                 Dim 数字查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 1)
                                 数字查询.ShowDialog()
                                 Me.Close()
@@ -100,7 +100,7 @@ Partial Class PasswordForm
                             Case True
                                 Select Case Global.Tokens.DataAccess15.TryReadEntries(Me.MyTextBox1.Text.Trim)
                                     Case True
-                                        Global.App.AppStartup.CurrentState = New Global.Effects.StateMachine
+                                        Global.App.AppStartup.SelectedRow = New Global.bg.GridRow
                                         Dim 字母查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 2)
                                         字母查询.ShowDialog()
                                         Me.Close()
@@ -108,7 +108,7 @@ Partial Class PasswordForm
                             Case Else
                                 Select Case Global.Tokens.DataAccess15.TryLoadStatusRows(Me.MyTextBox1.Text.Trim)
                                     Case True
-                                        Global.App.AppStartup.CurrentState = New Global.Effects.StateMachine
+                                        Global.App.AppStartup.SelectedRow = New Global.bg.GridRow
                                         Dim 其他查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 3)
                                         其他查询.ShowDialog()
                                         Me.Close()
