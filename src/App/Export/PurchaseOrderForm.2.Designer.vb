@@ -2,6 +2,22 @@ Namespace App.Export
 Partial Class PurchaseOrderForm
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents ListView1 As System.Windows.Forms.ListView
     Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
@@ -35,5 +51,16 @@ Partial Class PurchaseOrderForm
     Friend WithEvents MyTextBox2 As App.Controls3.CustomTextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents MyTextBox1 As App.Controls3.CustomTextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents MtSplitter2 As LayoutHosts.Splitter3D
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents MyProgress1 As ProgressWidgets.ProgressView
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class
 End Namespace

@@ -7,86 +7,85 @@ Partial Class PurchaseOrderForm
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(PurchaseOrderForm))
         Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
-        Me.ListPanel = New System.Windows.Forms.Panel()
-        Me.OrderListView = New System.Windows.Forms.ListView()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.ListView1 = New System.Windows.Forms.ListView()
         Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader()
         Me.ColumnHeader2 = New System.Windows.Forms.ColumnHeader()
-        Me.ListContextMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.DeletePurchaseOrderMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.删除采购单ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.RefreshMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.GridContextMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.AddMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.刷新ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ContextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.添加ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.EditMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.修改ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
-        Me.DeleteMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.删除ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker()
         Me.BackgroundWorker2 = New System.ComponentModel.BackgroundWorker()
-        Me.Splitter1 = New LayoutHosts.Splitter3D()
-        Me.SearchPanel = New System.Windows.Forms.Panel()
-        Me.TextBox1 = New App.Controls3.CustomTextBox()
+        Me.MtSplitter1 = New LayoutHosts.Splitter3D()
+        Me.Panel2 = New System.Windows.Forms.Panel()
+        Me.MyTextBox1 = New App.Controls3.CustomTextBox()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.TextBox2 = New App.Controls3.CustomTextBox()
+        Me.MyTextBox2 = New App.Controls3.CustomTextBox()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.TextBox3 = New App.Controls3.CustomTextBox()
+        Me.MyTextBox3 = New App.Controls3.CustomTextBox()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.TextBox4 = New App.Controls3.CustomTextBox()
+        Me.MyTextBox4 = New App.Controls3.CustomTextBox()
         Me.Label4 = New System.Windows.Forms.Label()
-        Me.TextBox5 = New App.Controls3.CustomTextBox()
+        Me.MyTextBox5 = New App.Controls3.CustomTextBox()
         Me.Label5 = New System.Windows.Forms.Label()
-        Me.TextBox6 = New App.Controls3.CustomTextBox()
+        Me.MyTextBox6 = New App.Controls3.CustomTextBox()
         Me.Label6 = New System.Windows.Forms.Label()
-        Me.TextBox7 = New App.Controls3.CustomTextBox()
+        Me.MyTextBox7 = New App.Controls3.CustomTextBox()
         Me.Label7 = New System.Windows.Forms.Label()
-        Me.TextBox8 = New App.Controls3.CustomTextBox()
+        Me.MyTextBox8 = New App.Controls3.CustomTextBox()
         Me.Label8 = New System.Windows.Forms.Label()
-        Me.Splitter2 = New LayoutHosts.Splitter3D()
-        Me.ButtonPanel = New System.Windows.Forms.Panel()
+        Me.MtSplitter2 = New LayoutHosts.Splitter3D()
+        Me.Panel3 = New System.Windows.Forms.Panel()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.Label10 = New System.Windows.Forms.Label()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.Button2 = New System.Windows.Forms.Button()
         Me.Button3 = New System.Windows.Forms.Button()
-        Me.GridPanel = New System.Windows.Forms.Panel()
-        Me.ProgressBar = New ProgressWidgets.ProgressView()
+        Me.Panel4 = New System.Windows.Forms.Panel()
+        Me.MyProgress1 = New ProgressWidgets.ProgressView()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
-        Me.ListPanel.SuspendLayout()
-        Me.ListContextMenu.SuspendLayout()
-        Me.GridContextMenu.SuspendLayout()
-        Me.SearchPanel.SuspendLayout()
-        Me.ButtonPanel.SuspendLayout()
-        Me.GridPanel.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.ContextMenuStrip1.SuspendLayout()
+        Me.ContextMenuStrip2.SuspendLayout()
+        Me.Panel2.SuspendLayout()
+        Me.Panel3.SuspendLayout()
+        Me.Panel4.SuspendLayout()
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'ListPanel
+        'Panel1
         '
-        Me.ListPanel.Controls.Add(Me.OrderListView)
-        Me.ListPanel.Dock = System.Windows.Forms.DockStyle.Right
-        Me.ListPanel.Location = New System.Drawing.Point(629, 0)
-        Me.ListPanel.Name = ResourceStrings.ahak(3388)
-        Me.ListPanel.Size = New System.Drawing.Size(211, 608)
-        Me.ListPanel.TabIndex = 0
+        Me.Panel1.Controls.Add(Me.ListView1)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Right
+        Me.Panel1.Location = New System.Drawing.Point(629, 0)
+        Me.Panel1.Name = ResourceStrings.ahak(3388)
+        Me.Panel1.Size = New System.Drawing.Size(211, 608)
+        Me.Panel1.TabIndex = 0
         '
-        'OrderListView
+        'ListView1
         '
-        Me.OrderListView.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.OrderListView.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2})
-        Me.OrderListView.ContextMenuStrip = Me.ListContextMenu
-        Me.OrderListView.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.OrderListView.Font = New System.Drawing.Font(ResourceStrings.ahak(3246), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.OrderListView.FullRowSelect = True
-        Me.OrderListView.Location = New System.Drawing.Point(0, 0)
-        Me.OrderListView.Name = ResourceStrings.ahak(35226)
-        Me.OrderListView.ShowItemToolTips = True
-        Me.OrderListView.Size = New System.Drawing.Size(211, 608)
-        Me.OrderListView.Sorting = System.Windows.Forms.SortOrder.Ascending
-        Me.OrderListView.TabIndex = 12
-        Me.OrderListView.UseCompatibleStateImageBehavior = False
-        Me.OrderListView.View = System.Windows.Forms.View.Details
+        Me.ListView1.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2})
+        Me.ListView1.ContextMenuStrip = Me.ContextMenuStrip1
+        Me.ListView1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ListView1.Font = New System.Drawing.Font(ResourceStrings.ahak(3246), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.ListView1.FullRowSelect = True
+        Me.ListView1.Location = New System.Drawing.Point(0, 0)
+        Me.ListView1.Name = ResourceStrings.ahak(35226)
+        Me.ListView1.ShowItemToolTips = True
+        Me.ListView1.Size = New System.Drawing.Size(211, 608)
+        Me.ListView1.Sorting = System.Windows.Forms.SortOrder.Ascending
+        Me.ListView1.TabIndex = 12
+        Me.ListView1.UseCompatibleStateImageBehavior = False
+        Me.ListView1.View = System.Windows.Forms.View.Details
         '
         'ColumnHeader1
         '
@@ -98,112 +97,112 @@ Partial Class PurchaseOrderForm
         Me.ColumnHeader2.Text = ResourceStrings.ahak(67132)
         Me.ColumnHeader2.Width = 95
         '
-        'ListContextMenu
+        'ContextMenuStrip1
         '
-        Me.ListContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DeletePurchaseOrderMenuItem, Me.ToolStripSeparator1, Me.RefreshMenuItem})
-        Me.ListContextMenu.Name = ResourceStrings.ahak(34402)
-        Me.ListContextMenu.Size = New System.Drawing.Size(137, 54)
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.删除采购单ToolStripMenuItem, Me.ToolStripSeparator1, Me.刷新ToolStripMenuItem})
+        Me.ContextMenuStrip1.Name = ResourceStrings.ahak(34402)
+        Me.ContextMenuStrip1.Size = New System.Drawing.Size(137, 54)
         '
-        'DeletePurchaseOrderMenuItem
+        '删除采购单ToolStripMenuItem
         '
-        Me.DeletePurchaseOrderMenuItem.Name = ResourceStrings.ahak(67438)
-        Me.DeletePurchaseOrderMenuItem.Size = New System.Drawing.Size(136, 22)
-        Me.DeletePurchaseOrderMenuItem.Text = ResourceStrings.ahak(67742)
+        Me.删除采购单ToolStripMenuItem.Name = ResourceStrings.ahak(67438)
+        Me.删除采购单ToolStripMenuItem.Size = New System.Drawing.Size(136, 22)
+        Me.删除采购单ToolStripMenuItem.Text = ResourceStrings.ahak(67742)
         '
         'ToolStripSeparator1
         '
         Me.ToolStripSeparator1.Name = ResourceStrings.ahak(6234)
         Me.ToolStripSeparator1.Size = New System.Drawing.Size(133, 6)
         '
-        'RefreshMenuItem
+        '刷新ToolStripMenuItem
         '
-        Me.RefreshMenuItem.Name = ResourceStrings.ahak(35712)
-        Me.RefreshMenuItem.Size = New System.Drawing.Size(136, 22)
-        Me.RefreshMenuItem.Text = ResourceStrings.ahak(21754)
+        Me.刷新ToolStripMenuItem.Name = ResourceStrings.ahak(35712)
+        Me.刷新ToolStripMenuItem.Size = New System.Drawing.Size(136, 22)
+        Me.刷新ToolStripMenuItem.Text = ResourceStrings.ahak(21754)
         '
-        'GridContextMenu
+        'ContextMenuStrip2
         '
-        Me.GridContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddMenuItem, Me.ToolStripSeparator2, Me.EditMenuItem, Me.ToolStripSeparator3, Me.DeleteMenuItem})
-        Me.GridContextMenu.Name = ResourceStrings.ahak(67400)
-        Me.GridContextMenu.Size = New System.Drawing.Size(101, 82)
+        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.添加ToolStripMenuItem, Me.ToolStripSeparator2, Me.修改ToolStripMenuItem, Me.ToolStripSeparator3, Me.删除ToolStripMenuItem})
+        Me.ContextMenuStrip2.Name = ResourceStrings.ahak(67400)
+        Me.ContextMenuStrip2.Size = New System.Drawing.Size(101, 82)
         '
-        'AddMenuItem
+        '添加ToolStripMenuItem
         '
-        Me.AddMenuItem.Name = ResourceStrings.ahak(57854)
-        Me.AddMenuItem.Size = New System.Drawing.Size(100, 22)
-        Me.AddMenuItem.Text = ResourceStrings.ahak(57266)
+        Me.添加ToolStripMenuItem.Name = ResourceStrings.ahak(57854)
+        Me.添加ToolStripMenuItem.Size = New System.Drawing.Size(100, 22)
+        Me.添加ToolStripMenuItem.Text = ResourceStrings.ahak(57266)
         '
         'ToolStripSeparator2
         '
         Me.ToolStripSeparator2.Name = ResourceStrings.ahak(6312)
         Me.ToolStripSeparator2.Size = New System.Drawing.Size(97, 6)
         '
-        'EditMenuItem
+        '修改ToolStripMenuItem
         '
-        Me.EditMenuItem.Name = ResourceStrings.ahak(57896)
-        Me.EditMenuItem.Size = New System.Drawing.Size(100, 22)
-        Me.EditMenuItem.Text = ResourceStrings.ahak(57274)
+        Me.修改ToolStripMenuItem.Name = ResourceStrings.ahak(57896)
+        Me.修改ToolStripMenuItem.Size = New System.Drawing.Size(100, 22)
+        Me.修改ToolStripMenuItem.Text = ResourceStrings.ahak(57274)
         '
         'ToolStripSeparator3
         '
         Me.ToolStripSeparator3.Name = ResourceStrings.ahak(41786)
         Me.ToolStripSeparator3.Size = New System.Drawing.Size(97, 6)
         '
-        'DeleteMenuItem
+        '删除ToolStripMenuItem
         '
-        Me.DeleteMenuItem.Name = ResourceStrings.ahak(34360)
-        Me.DeleteMenuItem.Size = New System.Drawing.Size(100, 22)
-        Me.DeleteMenuItem.Text = ResourceStrings.ahak(32982)
+        Me.删除ToolStripMenuItem.Name = ResourceStrings.ahak(34360)
+        Me.删除ToolStripMenuItem.Size = New System.Drawing.Size(100, 22)
+        Me.删除ToolStripMenuItem.Text = ResourceStrings.ahak(32982)
         '
-        'Splitter1
+        'MtSplitter1
         '
-        Me.Splitter1.Cursor = System.Windows.Forms.Cursors.SizeWE
-        Me.Splitter1.Dock = System.Windows.Forms.DockStyle.Right
-        Me.Splitter1.Location = New System.Drawing.Point(625, 0)
-        Me.Splitter1.Name = ResourceStrings.ahak(6906)
-        Me.Splitter1.Size = New System.Drawing.Size(4, 608)
-        Me.Splitter1.SplitterBackColor = System.Drawing.Color.Transparent
-        Me.Splitter1.SplitterDarkColor = System.Drawing.Color.FromArgb(CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer))
-        Me.Splitter1.SplitterLightColor = System.Drawing.SystemColors.ButtonHighlight
-        Me.Splitter1.SplitterLinearAngle = 90.0!
-        Me.Splitter1.TabIndex = 7
-        Me.Splitter1.TabStop = False
+        Me.MtSplitter1.Cursor = System.Windows.Forms.Cursors.SizeWE
+        Me.MtSplitter1.Dock = System.Windows.Forms.DockStyle.Right
+        Me.MtSplitter1.Location = New System.Drawing.Point(625, 0)
+        Me.MtSplitter1.Name = ResourceStrings.ahak(6906)
+        Me.MtSplitter1.Size = New System.Drawing.Size(4, 608)
+        Me.MtSplitter1.BorderColor = System.Drawing.Color.Transparent
+        Me.MtSplitter1.DarkColor = System.Drawing.Color.FromArgb(CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer))
+        Me.MtSplitter1.LightColor = System.Drawing.SystemColors.ButtonHighlight
+        Me.MtSplitter1.GradientAngle = 90.0!
+        Me.MtSplitter1.TabIndex = 7
+        Me.MtSplitter1.TabStop = False
         '
-        'SearchPanel
+        'Panel2
         '
-        Me.SearchPanel.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer))
-        Me.SearchPanel.Controls.Add(Me.TextBox8)
-        Me.SearchPanel.Controls.Add(Me.Label8)
-        Me.SearchPanel.Controls.Add(Me.TextBox7)
-        Me.SearchPanel.Controls.Add(Me.Label7)
-        Me.SearchPanel.Controls.Add(Me.TextBox6)
-        Me.SearchPanel.Controls.Add(Me.Label6)
-        Me.SearchPanel.Controls.Add(Me.TextBox5)
-        Me.SearchPanel.Controls.Add(Me.Label5)
-        Me.SearchPanel.Controls.Add(Me.TextBox4)
-        Me.SearchPanel.Controls.Add(Me.Label4)
-        Me.SearchPanel.Controls.Add(Me.TextBox3)
-        Me.SearchPanel.Controls.Add(Me.Label3)
-        Me.SearchPanel.Controls.Add(Me.TextBox2)
-        Me.SearchPanel.Controls.Add(Me.Label2)
-        Me.SearchPanel.Controls.Add(Me.TextBox1)
-        Me.SearchPanel.Controls.Add(Me.Label1)
-        Me.SearchPanel.Dock = System.Windows.Forms.DockStyle.Top
-        Me.SearchPanel.Location = New System.Drawing.Point(0, 0)
-        Me.SearchPanel.Name = ResourceStrings.ahak(12226)
-        Me.SearchPanel.Size = New System.Drawing.Size(625, 125)
-        Me.SearchPanel.TabIndex = 8
+        Me.Panel2.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer))
+        Me.Panel2.Controls.Add(Me.MyTextBox8)
+        Me.Panel2.Controls.Add(Me.Label8)
+        Me.Panel2.Controls.Add(Me.MyTextBox7)
+        Me.Panel2.Controls.Add(Me.Label7)
+        Me.Panel2.Controls.Add(Me.MyTextBox6)
+        Me.Panel2.Controls.Add(Me.Label6)
+        Me.Panel2.Controls.Add(Me.MyTextBox5)
+        Me.Panel2.Controls.Add(Me.Label5)
+        Me.Panel2.Controls.Add(Me.MyTextBox4)
+        Me.Panel2.Controls.Add(Me.Label4)
+        Me.Panel2.Controls.Add(Me.MyTextBox3)
+        Me.Panel2.Controls.Add(Me.Label3)
+        Me.Panel2.Controls.Add(Me.MyTextBox2)
+        Me.Panel2.Controls.Add(Me.Label2)
+        Me.Panel2.Controls.Add(Me.MyTextBox1)
+        Me.Panel2.Controls.Add(Me.Label1)
+        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel2.Location = New System.Drawing.Point(0, 0)
+        Me.Panel2.Name = ResourceStrings.ahak(12226)
+        Me.Panel2.Size = New System.Drawing.Size(625, 125)
+        Me.Panel2.TabIndex = 8
         '
-        'TextBox8
+        'MyTextBox8
         '
-        Me.TextBox8.BackColor = System.Drawing.SystemColors.Control
-        Me.TextBox8.Location = New System.Drawing.Point(60, 82)
-        Me.TextBox8.Name = ResourceStrings.ahak(33358)
-        Me.TextBox8.ReadOnly = True
-        Me.TextBox8.RegexPattern = ""
-        Me.TextBox8.RoundedBorder = True
-        Me.TextBox8.Size = New System.Drawing.Size(143, 21)
-        Me.TextBox8.TabIndex = 6
+        Me.MyTextBox8.BackColor = System.Drawing.SystemColors.Control
+        Me.MyTextBox8.Location = New System.Drawing.Point(60, 82)
+        Me.MyTextBox8.Name = ResourceStrings.ahak(33358)
+        Me.MyTextBox8.ReadOnly = True
+        Me.MyTextBox8.PromptText = ""
+        Me.MyTextBox8.CustomMenuEnabled = True
+        Me.MyTextBox8.Size = New System.Drawing.Size(143, 21)
+        Me.MyTextBox8.TabIndex = 6
         '
         'Label8
         '
@@ -216,16 +215,16 @@ Partial Class PurchaseOrderForm
         Me.Label8.TabIndex = 16
         Me.Label8.Text = ResourceStrings.ahak(14950)
         '
-        'TextBox7
+        'MyTextBox7
         '
-        Me.TextBox7.BackColor = System.Drawing.SystemColors.Control
-        Me.TextBox7.Location = New System.Drawing.Point(470, 50)
-        Me.TextBox7.Name = ResourceStrings.ahak(33390)
-        Me.TextBox7.ReadOnly = True
-        Me.TextBox7.RegexPattern = ""
-        Me.TextBox7.RoundedBorder = True
-        Me.TextBox7.Size = New System.Drawing.Size(143, 21)
-        Me.TextBox7.TabIndex = 15
+        Me.MyTextBox7.BackColor = System.Drawing.SystemColors.Control
+        Me.MyTextBox7.Location = New System.Drawing.Point(470, 50)
+        Me.MyTextBox7.Name = ResourceStrings.ahak(33390)
+        Me.MyTextBox7.ReadOnly = True
+        Me.MyTextBox7.PromptText = ""
+        Me.MyTextBox7.CustomMenuEnabled = True
+        Me.MyTextBox7.Size = New System.Drawing.Size(143, 21)
+        Me.MyTextBox7.TabIndex = 15
         '
         'Label7
         '
@@ -238,16 +237,16 @@ Partial Class PurchaseOrderForm
         Me.Label7.TabIndex = 14
         Me.Label7.Text = ResourceStrings.ahak(34516)
         '
-        'TextBox6
+        'MyTextBox6
         '
-        Me.TextBox6.BackColor = System.Drawing.SystemColors.Control
-        Me.TextBox6.Location = New System.Drawing.Point(263, 51)
-        Me.TextBox6.Name = ResourceStrings.ahak(33422)
-        Me.TextBox6.ReadOnly = True
-        Me.TextBox6.RegexPattern = ""
-        Me.TextBox6.RoundedBorder = True
-        Me.TextBox6.Size = New System.Drawing.Size(143, 21)
-        Me.TextBox6.TabIndex = 4
+        Me.MyTextBox6.BackColor = System.Drawing.SystemColors.Control
+        Me.MyTextBox6.Location = New System.Drawing.Point(263, 51)
+        Me.MyTextBox6.Name = ResourceStrings.ahak(33422)
+        Me.MyTextBox6.ReadOnly = True
+        Me.MyTextBox6.PromptText = ""
+        Me.MyTextBox6.CustomMenuEnabled = True
+        Me.MyTextBox6.Size = New System.Drawing.Size(143, 21)
+        Me.MyTextBox6.TabIndex = 4
         '
         'Label6
         '
@@ -260,16 +259,16 @@ Partial Class PurchaseOrderForm
         Me.Label6.TabIndex = 12
         Me.Label6.Text = ResourceStrings.ahak(35896)
         '
-        'TextBox5
+        'MyTextBox5
         '
-        Me.TextBox5.BackColor = System.Drawing.SystemColors.Control
-        Me.TextBox5.Location = New System.Drawing.Point(263, 82)
-        Me.TextBox5.Name = ResourceStrings.ahak(19854)
-        Me.TextBox5.ReadOnly = True
-        Me.TextBox5.RegexPattern = ""
-        Me.TextBox5.RoundedBorder = True
-        Me.TextBox5.Size = New System.Drawing.Size(350, 21)
-        Me.TextBox5.TabIndex = 7
+        Me.MyTextBox5.BackColor = System.Drawing.SystemColors.Control
+        Me.MyTextBox5.Location = New System.Drawing.Point(263, 82)
+        Me.MyTextBox5.Name = ResourceStrings.ahak(19854)
+        Me.MyTextBox5.ReadOnly = True
+        Me.MyTextBox5.PromptText = ""
+        Me.MyTextBox5.CustomMenuEnabled = True
+        Me.MyTextBox5.Size = New System.Drawing.Size(350, 21)
+        Me.MyTextBox5.TabIndex = 7
         '
         'Label5
         '
@@ -282,16 +281,16 @@ Partial Class PurchaseOrderForm
         Me.Label5.TabIndex = 10
         Me.Label5.Text = ResourceStrings.ahak(33034)
         '
-        'TextBox4
+        'MyTextBox4
         '
-        Me.TextBox4.BackColor = System.Drawing.SystemColors.Control
-        Me.TextBox4.Location = New System.Drawing.Point(60, 50)
-        Me.TextBox4.Name = ResourceStrings.ahak(19768)
-        Me.TextBox4.ReadOnly = True
-        Me.TextBox4.RegexPattern = ""
-        Me.TextBox4.RoundedBorder = True
-        Me.TextBox4.Size = New System.Drawing.Size(143, 21)
-        Me.TextBox4.TabIndex = 3
+        Me.MyTextBox4.BackColor = System.Drawing.SystemColors.Control
+        Me.MyTextBox4.Location = New System.Drawing.Point(60, 50)
+        Me.MyTextBox4.Name = ResourceStrings.ahak(19768)
+        Me.MyTextBox4.ReadOnly = True
+        Me.MyTextBox4.PromptText = ""
+        Me.MyTextBox4.CustomMenuEnabled = True
+        Me.MyTextBox4.Size = New System.Drawing.Size(143, 21)
+        Me.MyTextBox4.TabIndex = 3
         '
         'Label4
         '
@@ -304,16 +303,16 @@ Partial Class PurchaseOrderForm
         Me.Label4.TabIndex = 8
         Me.Label4.Text = ResourceStrings.ahak(67122)
         '
-        'TextBox3
+        'MyTextBox3
         '
-        Me.TextBox3.BackColor = System.Drawing.SystemColors.Control
-        Me.TextBox3.Location = New System.Drawing.Point(470, 18)
-        Me.TextBox3.Name = ResourceStrings.ahak(19724)
-        Me.TextBox3.ReadOnly = True
-        Me.TextBox3.RegexPattern = ""
-        Me.TextBox3.RoundedBorder = True
-        Me.TextBox3.Size = New System.Drawing.Size(143, 21)
-        Me.TextBox3.TabIndex = 2
+        Me.MyTextBox3.BackColor = System.Drawing.SystemColors.Control
+        Me.MyTextBox3.Location = New System.Drawing.Point(470, 18)
+        Me.MyTextBox3.Name = ResourceStrings.ahak(19724)
+        Me.MyTextBox3.ReadOnly = True
+        Me.MyTextBox3.PromptText = ""
+        Me.MyTextBox3.CustomMenuEnabled = True
+        Me.MyTextBox3.Size = New System.Drawing.Size(143, 21)
+        Me.MyTextBox3.TabIndex = 2
         '
         'Label3
         '
@@ -326,16 +325,16 @@ Partial Class PurchaseOrderForm
         Me.Label3.TabIndex = 6
         Me.Label3.Text = ResourceStrings.ahak(34496)
         '
-        'TextBox2
+        'MyTextBox2
         '
-        Me.TextBox2.BackColor = System.Drawing.SystemColors.Control
-        Me.TextBox2.Location = New System.Drawing.Point(263, 18)
-        Me.TextBox2.Name = ResourceStrings.ahak(12856)
-        Me.TextBox2.ReadOnly = True
-        Me.TextBox2.RegexPattern = ""
-        Me.TextBox2.RoundedBorder = True
-        Me.TextBox2.Size = New System.Drawing.Size(143, 21)
-        Me.TextBox2.TabIndex = 1
+        Me.MyTextBox2.BackColor = System.Drawing.SystemColors.Control
+        Me.MyTextBox2.Location = New System.Drawing.Point(263, 18)
+        Me.MyTextBox2.Name = ResourceStrings.ahak(12856)
+        Me.MyTextBox2.ReadOnly = True
+        Me.MyTextBox2.PromptText = ""
+        Me.MyTextBox2.CustomMenuEnabled = True
+        Me.MyTextBox2.Size = New System.Drawing.Size(143, 21)
+        Me.MyTextBox2.TabIndex = 1
         '
         'Label2
         '
@@ -348,16 +347,16 @@ Partial Class PurchaseOrderForm
         Me.Label2.TabIndex = 4
         Me.Label2.Text = ResourceStrings.ahak(67132)
         '
-        'TextBox1
+        'MyTextBox1
         '
-        Me.TextBox1.BackColor = System.Drawing.SystemColors.Control
-        Me.TextBox1.Location = New System.Drawing.Point(60, 18)
-        Me.TextBox1.Name = ResourceStrings.ahak(12662)
-        Me.TextBox1.ReadOnly = True
-        Me.TextBox1.RegexPattern = ""
-        Me.TextBox1.RoundedBorder = True
-        Me.TextBox1.Size = New System.Drawing.Size(144, 21)
-        Me.TextBox1.TabIndex = 0
+        Me.MyTextBox1.BackColor = System.Drawing.SystemColors.Control
+        Me.MyTextBox1.Location = New System.Drawing.Point(60, 18)
+        Me.MyTextBox1.Name = ResourceStrings.ahak(12662)
+        Me.MyTextBox1.ReadOnly = True
+        Me.MyTextBox1.PromptText = ""
+        Me.MyTextBox1.CustomMenuEnabled = True
+        Me.MyTextBox1.Size = New System.Drawing.Size(144, 21)
+        Me.MyTextBox1.TabIndex = 0
         '
         'Label1
         '
@@ -370,34 +369,34 @@ Partial Class PurchaseOrderForm
         Me.Label1.TabIndex = 2
         Me.Label1.Text = ResourceStrings.ahak(34506)
         '
-        'Splitter2
+        'MtSplitter2
         '
-        Me.Splitter2.Cursor = System.Windows.Forms.Cursors.SizeNS
-        Me.Splitter2.Dock = System.Windows.Forms.DockStyle.Top
-        Me.Splitter2.Enabled = False
-        Me.Splitter2.Location = New System.Drawing.Point(0, 125)
-        Me.Splitter2.Name = ResourceStrings.ahak(22888)
-        Me.Splitter2.Size = New System.Drawing.Size(625, 4)
-        Me.Splitter2.SplitterBackColor = System.Drawing.Color.Transparent
-        Me.Splitter2.SplitterDarkColor = System.Drawing.Color.FromArgb(CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer))
-        Me.Splitter2.SplitterLightColor = System.Drawing.SystemColors.ButtonHighlight
-        Me.Splitter2.SplitterLinearAngle = 90.0!
-        Me.Splitter2.TabIndex = 9
-        Me.Splitter2.TabStop = False
+        Me.MtSplitter2.Cursor = System.Windows.Forms.Cursors.SizeNS
+        Me.MtSplitter2.Dock = System.Windows.Forms.DockStyle.Top
+        Me.MtSplitter2.Enabled = False
+        Me.MtSplitter2.Location = New System.Drawing.Point(0, 125)
+        Me.MtSplitter2.Name = ResourceStrings.ahak(22888)
+        Me.MtSplitter2.Size = New System.Drawing.Size(625, 4)
+        Me.MtSplitter2.BorderColor = System.Drawing.Color.Transparent
+        Me.MtSplitter2.DarkColor = System.Drawing.Color.FromArgb(CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer))
+        Me.MtSplitter2.LightColor = System.Drawing.SystemColors.ButtonHighlight
+        Me.MtSplitter2.GradientAngle = 90.0!
+        Me.MtSplitter2.TabIndex = 9
+        Me.MtSplitter2.TabStop = False
         '
-        'ButtonPanel
+        'Panel3
         '
-        Me.ButtonPanel.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.ButtonPanel.Controls.Add(Me.Label9)
-        Me.ButtonPanel.Controls.Add(Me.Label10)
-        Me.ButtonPanel.Controls.Add(Me.Button3)
-        Me.ButtonPanel.Controls.Add(Me.Button2)
-        Me.ButtonPanel.Controls.Add(Me.Button1)
-        Me.ButtonPanel.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.ButtonPanel.Location = New System.Drawing.Point(0, 554)
-        Me.ButtonPanel.Name = ResourceStrings.ahak(2634)
-        Me.ButtonPanel.Size = New System.Drawing.Size(625, 54)
-        Me.ButtonPanel.TabIndex = 10
+        Me.Panel3.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.Panel3.Controls.Add(Me.Label9)
+        Me.Panel3.Controls.Add(Me.Label10)
+        Me.Panel3.Controls.Add(Me.Button3)
+        Me.Panel3.Controls.Add(Me.Button2)
+        Me.Panel3.Controls.Add(Me.Button1)
+        Me.Panel3.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Panel3.Location = New System.Drawing.Point(0, 554)
+        Me.Panel3.Name = ResourceStrings.ahak(2634)
+        Me.Panel3.Size = New System.Drawing.Size(625, 54)
+        Me.Panel3.TabIndex = 10
         '
         'Label9
         '
@@ -455,30 +454,30 @@ Partial Class PurchaseOrderForm
         Me.Button1.Text = ResourceStrings.ahak(67756)
         Me.Button1.UseVisualStyleBackColor = True
         '
-        'GridPanel
+        'Panel4
         '
-        Me.GridPanel.Controls.Add(Me.ProgressBar)
-        Me.GridPanel.Controls.Add(Me.DataGridView1)
-        Me.GridPanel.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.GridPanel.Location = New System.Drawing.Point(0, 129)
-        Me.GridPanel.Name = ResourceStrings.ahak(3230)
-        Me.GridPanel.Size = New System.Drawing.Size(625, 425)
-        Me.GridPanel.TabIndex = 11
+        Me.Panel4.Controls.Add(Me.MyProgress1)
+        Me.Panel4.Controls.Add(Me.DataGridView1)
+        Me.Panel4.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel4.Location = New System.Drawing.Point(0, 129)
+        Me.Panel4.Name = ResourceStrings.ahak(3230)
+        Me.Panel4.Size = New System.Drawing.Size(625, 425)
+        Me.Panel4.TabIndex = 11
         '
-        'ProgressBar
+        'MyProgress1
         '
-        Me.ProgressBar.BackColor = System.Drawing.Color.FromArgb(CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer))
-        Me.ProgressBar.BackgroundImage = CType(resources.GetObject(ResourceStrings.ahak(35506)), System.Drawing.Image)
-        Me.ProgressBar.CurrentPercent = 0.0!
-        Me.ProgressBar.IsBusy = False
-        Me.ProgressBar.Location = New System.Drawing.Point(183, 143)
-        Me.ProgressBar.Name = ResourceStrings.ahak(35564)
-        Me.ProgressBar.Position = CType(0, Long)
-        Me.ProgressBar.ProgressText = ResourceStrings.ahak(35590)
-        Me.ProgressBar.ProgressToolTip = Nothing
-        Me.ProgressBar.Size = New System.Drawing.Size(259, 77)
-        Me.ProgressBar.TabIndex = 10
-        Me.ProgressBar.Visible = False
+        Me.MyProgress1.BackColor = System.Drawing.Color.FromArgb(CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer))
+        Me.MyProgress1.BackgroundImage = Global.My.Resources.Resources.ButtonImage
+        Me.MyProgress1.Percentage = 0.0!
+        Me.MyProgress1.ShowPercentage = False
+        Me.MyProgress1.Location = New System.Drawing.Point(183, 143)
+        Me.MyProgress1.Name = ResourceStrings.ahak(35564)
+        Me.MyProgress1.SpinTicks = CType(0, Long)
+        Me.MyProgress1.Caption = ResourceStrings.ahak(35590)
+        Me.MyProgress1.Subtitle = Nothing
+        Me.MyProgress1.Size = New System.Drawing.Size(259, 77)
+        Me.MyProgress1.TabIndex = 10
+        Me.MyProgress1.Visible = False
         '
         'DataGridView1
         '
@@ -493,7 +492,7 @@ Partial Class PurchaseOrderForm
         Me.DataGridView1.ClipboardCopyMode = System.Windows.Forms.DataGridViewClipboardCopyMode.Disable
         Me.DataGridView1.ColumnHeadersHeight = 25
         Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.DataGridView1.ContextMenuStrip = Me.GridContextMenu
+        Me.DataGridView1.ContextMenuStrip = Me.ContextMenuStrip2
         Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridView1.GridColor = System.Drawing.SystemColors.GradientActiveCaption
         Me.DataGridView1.Location = New System.Drawing.Point(0, 0)
@@ -511,21 +510,21 @@ Partial Class PurchaseOrderForm
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(840, 608)
-        Me.Controls.Add(Me.GridPanel)
-        Me.Controls.Add(Me.ButtonPanel)
-        Me.Controls.Add(Me.Splitter2)
-        Me.Controls.Add(Me.SearchPanel)
-        Me.Controls.Add(Me.Splitter1)
-        Me.Controls.Add(Me.ListPanel)
+        Me.Controls.Add(Me.Panel4)
+        Me.Controls.Add(Me.Panel3)
+        Me.Controls.Add(Me.MtSplitter2)
+        Me.Controls.Add(Me.Panel2)
+        Me.Controls.Add(Me.MtSplitter1)
+        Me.Controls.Add(Me.Panel1)
         Me.Name = ResourceStrings.ahak(4700)
         Me.Text = ResourceStrings.ahak(4700)
-        Me.ListPanel.ResumeLayout(False)
-        Me.ListContextMenu.ResumeLayout(False)
-        Me.GridContextMenu.ResumeLayout(False)
-        Me.SearchPanel.ResumeLayout(False)
-        Me.SearchPanel.PerformLayout()
-        Me.ButtonPanel.ResumeLayout(False)
-        Me.GridPanel.ResumeLayout(False)
+        Me.Panel1.ResumeLayout(False)
+        Me.ContextMenuStrip1.ResumeLayout(False)
+        Me.ContextMenuStrip2.ResumeLayout(False)
+        Me.Panel2.ResumeLayout(False)
+        Me.Panel2.PerformLayout()
+        Me.Panel3.ResumeLayout(False)
+        Me.Panel4.ResumeLayout(False)
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
