@@ -92,7 +92,7 @@ Partial Class ConfigForm
         Me.Panel3.Controls.Add(Me.Panel4)
         Me.Panel3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel3.Location = New System.Drawing.Point(0, 33)
-        Me.Panel3.Name = Global.hh.ResourceStrings.GetString(2634)
+        Me.Panel3.Name = hh.ResourceStrings.GetString(2634)
         Me.Panel3.Size = New System.Drawing.Size(664, 435)
         Me.Panel3.TabIndex = 13
         '
@@ -108,7 +108,7 @@ Partial Class ConfigForm
         Me.Panel6.Controls.Add(Me.Label23)
         Me.Panel6.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel6.Location = New System.Drawing.Point(240, 0)
-        Me.Panel6.Name = Global.hh.ResourceStrings.GetString(3330)
+        Me.Panel6.Name = hh.ResourceStrings.GetString(3330)
         Me.Panel6.Size = New System.Drawing.Size(184, 435)
         Me.Panel6.TabIndex = 24
         '
@@ -117,20 +117,20 @@ Partial Class ConfigForm
         Me.Label26.AutoSize = True
         Me.Label26.BackColor = System.Drawing.Color.Transparent
         Me.Label26.Location = New System.Drawing.Point(149, 264)
-        Me.Label26.Name = Global.hh.ResourceStrings.GetString(33604)
+        Me.Label26.Name = hh.ResourceStrings.GetString(33604)
         Me.Label26.Size = New System.Drawing.Size(29, 12)
         Me.Label26.TabIndex = 10
-        Me.Label26.Text = Global.hh.ResourceStrings.GetString(33446)
+        Me.Label26.Text = hh.ResourceStrings.GetString(33446)
         '
         'Label25
         '
         Me.Label25.AutoSize = True
         Me.Label25.BackColor = System.Drawing.Color.Transparent
         Me.Label25.Location = New System.Drawing.Point(149, 146)
-        Me.Label25.Name = Global.hh.ResourceStrings.GetString(33622)
+        Me.Label25.Name = hh.ResourceStrings.GetString(33622)
         Me.Label25.Size = New System.Drawing.Size(29, 12)
         Me.Label25.TabIndex = 9
-        Me.Label25.Text = Global.hh.ResourceStrings.GetString(33446)
+        Me.Label25.Text = hh.ResourceStrings.GetString(33446)
         '
         'Button2
         '
@@ -138,51 +138,51 @@ Partial Class ConfigForm
         Me.Button2.BackColor = System.Drawing.SystemColors.Control
         Me.Button2.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Button2.Location = New System.Drawing.Point(13, 187)
-        Me.Button2.Name = Global.hh.ResourceStrings.GetString(32964)
+        Me.Button2.Name = hh.ResourceStrings.GetString(32964)
         Me.Button2.Size = New System.Drawing.Size(130, 27)
         Me.Button2.TabIndex = 6
-        Me.Button2.Text = Global.hh.ResourceStrings.GetString(35068)
+        Me.Button2.Text = hh.ResourceStrings.GetString(35068)
         Me.Button2.UseVisualStyleBackColor = True
         '
         'MyTextBox18
         '
         Me.MyTextBox18.Location = New System.Drawing.Point(13, 261)
-        Me.MyTextBox18.Name = Global.hh.ResourceStrings.GetString(33648)
+        Me.MyTextBox18.Name = hh.ResourceStrings.GetString(33648)
         Me.MyTextBox18.ShortcutsEnabled = False
-        Me.MyTextBox18.SettingCaption = ""
+        Me.MyTextBox18.PromptText = ""
         Me.MyTextBox18.Size = New System.Drawing.Size(130, 21)
         Me.MyTextBox18.TabIndex = 1
-        Me.MyTextBox18.TextDataType = Global.App.Controls3.CustomTextBox.TextDataType.Number
+        Me.MyTextBox18.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Num
         '
         'Label24
         '
         Me.Label24.AutoSize = True
         Me.Label24.BackColor = System.Drawing.Color.Transparent
         Me.Label24.Location = New System.Drawing.Point(11, 240)
-        Me.Label24.Name = Global.hh.ResourceStrings.GetString(33674)
+        Me.Label24.Name = hh.ResourceStrings.GetString(33674)
         Me.Label24.Size = New System.Drawing.Size(53, 12)
         Me.Label24.TabIndex = 2
-        Me.Label24.Text = Global.hh.ResourceStrings.GetString(33692)
+        Me.Label24.Text = hh.ResourceStrings.GetString(33692)
         '
         'MyTextBox17
         '
         Me.MyTextBox17.Location = New System.Drawing.Point(13, 143)
-        Me.MyTextBox17.Name = Global.hh.ResourceStrings.GetString(33704)
+        Me.MyTextBox17.Name = hh.ResourceStrings.GetString(33704)
         Me.MyTextBox17.ShortcutsEnabled = False
-        Me.MyTextBox17.SettingCaption = ""
+        Me.MyTextBox17.PromptText = ""
         Me.MyTextBox17.Size = New System.Drawing.Size(130, 21)
         Me.MyTextBox17.TabIndex = 0
-        Me.MyTextBox17.TextDataType = Global.App.Controls3.CustomTextBox.TextDataType.Number
+        Me.MyTextBox17.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Num
         '
         'Label23
         '
         Me.Label23.AutoSize = True
         Me.Label23.BackColor = System.Drawing.Color.Transparent
         Me.Label23.Location = New System.Drawing.Point(11, 122)
-        Me.Label23.Name = Global.hh.ResourceStrings.GetString(33730)
+        Me.Label23.Name = hh.ResourceStrings.GetString(33730)
         Me.Label23.Size = New System.Drawing.Size(53, 12)
         Me.Label23.TabIndex = 0
-        Me.Label23.Text = Global.hh.ResourceStrings.GetString(36158)
+        Me.Label23.Text = hh.ResourceStrings.GetString(36158)
         '
         'Splitter4
         '
@@ -190,7 +190,7 @@ Partial Class ConfigForm
         Me.Splitter4.Dock = System.Windows.Forms.DockStyle.Right
         Me.Splitter4.Enabled = False
         Me.Splitter4.Location = New System.Drawing.Point(424, 0)
-        Me.Splitter4.Name = Global.hh.ResourceStrings.GetString(33760)
+        Me.Splitter4.Name = hh.ResourceStrings.GetString(33760)
         Me.Splitter4.Size = New System.Drawing.Size(3, 435)
         Me.Splitter4.TabIndex = 23
         Me.Splitter4.TabStop = False
@@ -222,7 +222,7 @@ Partial Class ConfigForm
         Me.Panel5.Controls.Add(Me.Label20)
         Me.Panel5.Dock = System.Windows.Forms.DockStyle.Right
         Me.Panel5.Location = New System.Drawing.Point(427, 0)
-        Me.Panel5.Name = Global.hh.ResourceStrings.GetString(3298)
+        Me.Panel5.Name = hh.ResourceStrings.GetString(3298)
         Me.Panel5.Size = New System.Drawing.Size(237, 435)
         Me.Panel5.TabIndex = 22
         '
@@ -232,10 +232,10 @@ Partial Class ConfigForm
         Me.MyComboBox4.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
         Me.MyComboBox4.FormattingEnabled = True
         Me.MyComboBox4.Location = New System.Drawing.Point(84, 237)
-        Me.MyComboBox4.Name = Global.hh.ResourceStrings.GetString(33782)
-        Me.MyComboBox4.SearchCaption = ""
-        Me.MyComboBox4.SearchEnabled = True
-        Me.MyComboBox4.ShowDropDownOnSearch = True
+        Me.MyComboBox4.Name = hh.ResourceStrings.GetString(33782)
+        Me.MyComboBox4.HintText = ""
+        Me.MyComboBox4.AutoCompleteEnabled = True
+        Me.MyComboBox4.ShowContextMenu = True
         Me.MyComboBox4.Size = New System.Drawing.Size(131, 20)
         Me.MyComboBox4.TabIndex = 5
         '
@@ -245,10 +245,10 @@ Partial Class ConfigForm
         Me.MyComboBox3.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
         Me.MyComboBox3.FormattingEnabled = True
         Me.MyComboBox3.Location = New System.Drawing.Point(84, 199)
-        Me.MyComboBox3.Name = Global.hh.ResourceStrings.GetString(33808)
-        Me.MyComboBox3.SearchCaption = ""
-        Me.MyComboBox3.SearchEnabled = True
-        Me.MyComboBox3.ShowDropDownOnSearch = True
+        Me.MyComboBox3.Name = hh.ResourceStrings.GetString(33808)
+        Me.MyComboBox3.HintText = ""
+        Me.MyComboBox3.AutoCompleteEnabled = True
+        Me.MyComboBox3.ShowContextMenu = True
         Me.MyComboBox3.Size = New System.Drawing.Size(131, 20)
         Me.MyComboBox3.TabIndex = 4
         '
@@ -258,10 +258,10 @@ Partial Class ConfigForm
         Me.MyComboBox2.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
         Me.MyComboBox2.FormattingEnabled = True
         Me.MyComboBox2.Location = New System.Drawing.Point(84, 160)
-        Me.MyComboBox2.Name = Global.hh.ResourceStrings.GetString(33834)
-        Me.MyComboBox2.SearchCaption = ""
-        Me.MyComboBox2.SearchEnabled = True
-        Me.MyComboBox2.ShowDropDownOnSearch = True
+        Me.MyComboBox2.Name = hh.ResourceStrings.GetString(33834)
+        Me.MyComboBox2.HintText = ""
+        Me.MyComboBox2.AutoCompleteEnabled = True
+        Me.MyComboBox2.ShowContextMenu = True
         Me.MyComboBox2.Size = New System.Drawing.Size(131, 20)
         Me.MyComboBox2.TabIndex = 3
         '
@@ -271,10 +271,10 @@ Partial Class ConfigForm
         Me.MyComboBox1.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
         Me.MyComboBox1.FormattingEnabled = True
         Me.MyComboBox1.Location = New System.Drawing.Point(84, 123)
-        Me.MyComboBox1.Name = Global.hh.ResourceStrings.GetString(33860)
-        Me.MyComboBox1.SearchCaption = ""
-        Me.MyComboBox1.SearchEnabled = True
-        Me.MyComboBox1.ShowDropDownOnSearch = True
+        Me.MyComboBox1.Name = hh.ResourceStrings.GetString(33860)
+        Me.MyComboBox1.HintText = ""
+        Me.MyComboBox1.AutoCompleteEnabled = True
+        Me.MyComboBox1.ShowContextMenu = True
         Me.MyComboBox1.Size = New System.Drawing.Size(131, 20)
         Me.MyComboBox1.TabIndex = 2
         '
@@ -284,7 +284,7 @@ Partial Class ConfigForm
         Me.Splitter6.Dock = System.Windows.Forms.DockStyle.Top
         Me.Splitter6.Enabled = False
         Me.Splitter6.Location = New System.Drawing.Point(0, 27)
-        Me.Splitter6.Name = Global.hh.ResourceStrings.GetString(33886)
+        Me.Splitter6.Name = hh.ResourceStrings.GetString(33886)
         Me.Splitter6.Size = New System.Drawing.Size(237, 3)
         Me.Splitter6.TabIndex = 41
         Me.Splitter6.TabStop = False
@@ -295,7 +295,7 @@ Partial Class ConfigForm
         Me.Panel8.Controls.Add(Me.Label22)
         Me.Panel8.Dock = System.Windows.Forms.DockStyle.Top
         Me.Panel8.Location = New System.Drawing.Point(0, 0)
-        Me.Panel8.Name = Global.hh.ResourceStrings.GetString(33908)
+        Me.Panel8.Name = hh.ResourceStrings.GetString(33908)
         Me.Panel8.Size = New System.Drawing.Size(237, 27)
         Me.Panel8.TabIndex = 40
         '
@@ -303,30 +303,30 @@ Partial Class ConfigForm
         '
         Me.Label22.AutoSize = True
         Me.Label22.BackColor = System.Drawing.Color.Transparent
-        Me.Label22.Font = New System.Drawing.Font(Global.hh.ResourceStrings.GetString(3246), 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.Label22.Font = New System.Drawing.Font(hh.ResourceStrings.GetString(3246), 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label22.Location = New System.Drawing.Point(68, 5)
-        Me.Label22.Name = Global.hh.ResourceStrings.GetString(33924)
+        Me.Label22.Name = hh.ResourceStrings.GetString(33924)
         Me.Label22.Size = New System.Drawing.Size(110, 16)
         Me.Label22.TabIndex = 1
-        Me.Label22.Text = Global.hh.ResourceStrings.GetString(36170)
+        Me.Label22.Text = hh.ResourceStrings.GetString(36170)
         '
         'MyTextBox11
         '
         Me.MyTextBox11.Location = New System.Drawing.Point(84, 48)
-        Me.MyTextBox11.Name = Global.hh.ResourceStrings.GetString(33200)
+        Me.MyTextBox11.Name = hh.ResourceStrings.GetString(33200)
         Me.MyTextBox11.ReadOnly = True
-        Me.MyTextBox11.SettingCaption = ""
-        Me.MyTextBox11.SettingFlag = True
+        Me.MyTextBox11.PromptText = ""
+        Me.MyTextBox11.CustomMenuEnabled = True
         Me.MyTextBox11.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox11.TabIndex = 18
         '
         'MyTextBox16
         '
         Me.MyTextBox16.Location = New System.Drawing.Point(84, 392)
-        Me.MyTextBox16.Name = Global.hh.ResourceStrings.GetString(33958)
+        Me.MyTextBox16.Name = hh.ResourceStrings.GetString(33958)
         Me.MyTextBox16.ReadOnly = True
-        Me.MyTextBox16.SettingCaption = ""
-        Me.MyTextBox16.SettingFlag = True
+        Me.MyTextBox16.PromptText = ""
+        Me.MyTextBox16.CustomMenuEnabled = True
         Me.MyTextBox16.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox16.TabIndex = 23
         '
@@ -335,48 +335,48 @@ Partial Class ConfigForm
         Me.Label1.AutoSize = True
         Me.Label1.BackColor = System.Drawing.Color.Transparent
         Me.Label1.Location = New System.Drawing.Point(25, 52)
-        Me.Label1.Name = Global.hh.ResourceStrings.GetString(3314)
+        Me.Label1.Name = hh.ResourceStrings.GetString(3314)
         Me.Label1.Size = New System.Drawing.Size(53, 12)
         Me.Label1.TabIndex = 20
-        Me.Label1.Text = Global.hh.ResourceStrings.GetString(33486)
+        Me.Label1.Text = hh.ResourceStrings.GetString(33486)
         '
         'Label12
         '
         Me.Label12.AutoSize = True
         Me.Label12.BackColor = System.Drawing.Color.Transparent
         Me.Label12.Location = New System.Drawing.Point(25, 396)
-        Me.Label12.Name = Global.hh.ResourceStrings.GetString(33226)
+        Me.Label12.Name = hh.ResourceStrings.GetString(33226)
         Me.Label12.Size = New System.Drawing.Size(41, 12)
         Me.Label12.TabIndex = 38
-        Me.Label12.Text = Global.hh.ResourceStrings.GetString(33298)
+        Me.Label12.Text = hh.ResourceStrings.GetString(33298)
         '
         'Label13
         '
         Me.Label13.AutoSize = True
         Me.Label13.BackColor = System.Drawing.Color.Transparent
         Me.Label13.Location = New System.Drawing.Point(25, 89)
-        Me.Label13.Name = Global.hh.ResourceStrings.GetString(33174)
+        Me.Label13.Name = hh.ResourceStrings.GetString(33174)
         Me.Label13.Size = New System.Drawing.Size(29, 12)
         Me.Label13.TabIndex = 22
-        Me.Label13.Text = Global.hh.ResourceStrings.GetString(33478)
+        Me.Label13.Text = hh.ResourceStrings.GetString(33478)
         '
         'MyTextBox15
         '
         Me.MyTextBox15.Location = New System.Drawing.Point(84, 353)
-        Me.MyTextBox15.Name = Global.hh.ResourceStrings.GetString(32990)
+        Me.MyTextBox15.Name = hh.ResourceStrings.GetString(32990)
         Me.MyTextBox15.ReadOnly = True
-        Me.MyTextBox15.SettingCaption = ""
-        Me.MyTextBox15.SettingFlag = True
+        Me.MyTextBox15.PromptText = ""
+        Me.MyTextBox15.CustomMenuEnabled = True
         Me.MyTextBox15.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox15.TabIndex = 22
         '
         'MyTextBox12
         '
         Me.MyTextBox12.Location = New System.Drawing.Point(84, 85)
-        Me.MyTextBox12.Name = Global.hh.ResourceStrings.GetString(33148)
+        Me.MyTextBox12.Name = hh.ResourceStrings.GetString(33148)
         Me.MyTextBox12.ReadOnly = True
-        Me.MyTextBox12.SettingCaption = ""
-        Me.MyTextBox12.SettingFlag = True
+        Me.MyTextBox12.PromptText = ""
+        Me.MyTextBox12.CustomMenuEnabled = True
         Me.MyTextBox12.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox12.TabIndex = 19
         '
@@ -385,28 +385,28 @@ Partial Class ConfigForm
         Me.Label14.AutoSize = True
         Me.Label14.BackColor = System.Drawing.Color.Transparent
         Me.Label14.Location = New System.Drawing.Point(25, 357)
-        Me.Label14.Name = Global.hh.ResourceStrings.GetString(33068)
+        Me.Label14.Name = hh.ResourceStrings.GetString(33068)
         Me.Label14.Size = New System.Drawing.Size(29, 12)
         Me.Label14.TabIndex = 36
-        Me.Label14.Text = Global.hh.ResourceStrings.GetString(33350)
+        Me.Label14.Text = hh.ResourceStrings.GetString(33350)
         '
         'Label15
         '
         Me.Label15.AutoSize = True
         Me.Label15.BackColor = System.Drawing.Color.Transparent
         Me.Label15.Location = New System.Drawing.Point(25, 126)
-        Me.Label15.Name = Global.hh.ResourceStrings.GetString(33122)
+        Me.Label15.Name = hh.ResourceStrings.GetString(33122)
         Me.Label15.Size = New System.Drawing.Size(29, 12)
         Me.Label15.TabIndex = 24
-        Me.Label15.Text = Global.hh.ResourceStrings.GetString(33470)
+        Me.Label15.Text = hh.ResourceStrings.GetString(33470)
         '
         'MyTextBox14
         '
         Me.MyTextBox14.Location = New System.Drawing.Point(84, 316)
-        Me.MyTextBox14.Name = Global.hh.ResourceStrings.GetString(33096)
+        Me.MyTextBox14.Name = hh.ResourceStrings.GetString(33096)
         Me.MyTextBox14.ReadOnly = True
-        Me.MyTextBox14.SettingCaption = ""
-        Me.MyTextBox14.SettingFlag = True
+        Me.MyTextBox14.PromptText = ""
+        Me.MyTextBox14.CustomMenuEnabled = True
         Me.MyTextBox14.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox14.TabIndex = 21
         '
@@ -415,28 +415,28 @@ Partial Class ConfigForm
         Me.Label16.AutoSize = True
         Me.Label16.BackColor = System.Drawing.Color.Transparent
         Me.Label16.Location = New System.Drawing.Point(25, 320)
-        Me.Label16.Name = Global.hh.ResourceStrings.GetString(33016)
+        Me.Label16.Name = hh.ResourceStrings.GetString(33016)
         Me.Label16.Size = New System.Drawing.Size(29, 12)
         Me.Label16.TabIndex = 34
-        Me.Label16.Text = Global.hh.ResourceStrings.GetString(33382)
+        Me.Label16.Text = hh.ResourceStrings.GetString(33382)
         '
         'Label17
         '
         Me.Label17.AutoSize = True
         Me.Label17.BackColor = System.Drawing.Color.Transparent
         Me.Label17.Location = New System.Drawing.Point(25, 164)
-        Me.Label17.Name = Global.hh.ResourceStrings.GetString(33984)
+        Me.Label17.Name = hh.ResourceStrings.GetString(33984)
         Me.Label17.Size = New System.Drawing.Size(29, 12)
         Me.Label17.TabIndex = 26
-        Me.Label17.Text = Global.hh.ResourceStrings.GetString(33462)
+        Me.Label17.Text = hh.ResourceStrings.GetString(33462)
         '
         'MyTextBox13
         '
         Me.MyTextBox13.Location = New System.Drawing.Point(84, 277)
-        Me.MyTextBox13.Name = Global.hh.ResourceStrings.GetString(33042)
+        Me.MyTextBox13.Name = hh.ResourceStrings.GetString(33042)
         Me.MyTextBox13.ReadOnly = True
-        Me.MyTextBox13.SettingCaption = ""
-        Me.MyTextBox13.SettingFlag = True
+        Me.MyTextBox13.PromptText = ""
+        Me.MyTextBox13.CustomMenuEnabled = True
         Me.MyTextBox13.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox13.TabIndex = 20
         '
@@ -445,37 +445,37 @@ Partial Class ConfigForm
         Me.Label18.AutoSize = True
         Me.Label18.BackColor = System.Drawing.Color.Transparent
         Me.Label18.Location = New System.Drawing.Point(25, 281)
-        Me.Label18.Name = Global.hh.ResourceStrings.GetString(34002)
+        Me.Label18.Name = hh.ResourceStrings.GetString(34002)
         Me.Label18.Size = New System.Drawing.Size(53, 12)
         Me.Label18.TabIndex = 32
-        Me.Label18.Text = Global.hh.ResourceStrings.GetString(33692)
+        Me.Label18.Text = hh.ResourceStrings.GetString(33692)
         '
         'Label19
         '
         Me.Label19.AutoSize = True
         Me.Label19.BackColor = System.Drawing.Color.Transparent
         Me.Label19.Location = New System.Drawing.Point(25, 202)
-        Me.Label19.Name = Global.hh.ResourceStrings.GetString(34020)
+        Me.Label19.Name = hh.ResourceStrings.GetString(34020)
         Me.Label19.Size = New System.Drawing.Size(29, 12)
         Me.Label19.TabIndex = 28
-        Me.Label19.Text = Global.hh.ResourceStrings.GetString(33454)
+        Me.Label19.Text = hh.ResourceStrings.GetString(33454)
         '
         'Label20
         '
         Me.Label20.AutoSize = True
         Me.Label20.BackColor = System.Drawing.Color.Transparent
         Me.Label20.Location = New System.Drawing.Point(25, 240)
-        Me.Label20.Name = Global.hh.ResourceStrings.GetString(34038)
+        Me.Label20.Name = hh.ResourceStrings.GetString(34038)
         Me.Label20.Size = New System.Drawing.Size(29, 12)
         Me.Label20.TabIndex = 30
-        Me.Label20.Text = Global.hh.ResourceStrings.GetString(33446)
+        Me.Label20.Text = hh.ResourceStrings.GetString(33446)
         '
         'Splitter3
         '
         Me.Splitter3.BackColor = System.Drawing.Color.White
         Me.Splitter3.Enabled = False
         Me.Splitter3.Location = New System.Drawing.Point(237, 0)
-        Me.Splitter3.Name = Global.hh.ResourceStrings.GetString(34056)
+        Me.Splitter3.Name = hh.ResourceStrings.GetString(34056)
         Me.Splitter3.Size = New System.Drawing.Size(3, 435)
         Me.Splitter3.TabIndex = 21
         Me.Splitter3.TabStop = False
@@ -507,7 +507,7 @@ Partial Class ConfigForm
         Me.Panel4.Controls.Add(Me.Label7)
         Me.Panel4.Dock = System.Windows.Forms.DockStyle.Left
         Me.Panel4.Location = New System.Drawing.Point(0, 0)
-        Me.Panel4.Name = Global.hh.ResourceStrings.GetString(3230)
+        Me.Panel4.Name = hh.ResourceStrings.GetString(3230)
         Me.Panel4.Size = New System.Drawing.Size(237, 435)
         Me.Panel4.TabIndex = 20
         '
@@ -517,7 +517,7 @@ Partial Class ConfigForm
         Me.Splitter5.Dock = System.Windows.Forms.DockStyle.Top
         Me.Splitter5.Enabled = False
         Me.Splitter5.Location = New System.Drawing.Point(0, 27)
-        Me.Splitter5.Name = Global.hh.ResourceStrings.GetString(34078)
+        Me.Splitter5.Name = hh.ResourceStrings.GetString(34078)
         Me.Splitter5.Size = New System.Drawing.Size(237, 3)
         Me.Splitter5.TabIndex = 21
         Me.Splitter5.TabStop = False
@@ -528,7 +528,7 @@ Partial Class ConfigForm
         Me.Panel7.Controls.Add(Me.Label21)
         Me.Panel7.Dock = System.Windows.Forms.DockStyle.Top
         Me.Panel7.Location = New System.Drawing.Point(0, 0)
-        Me.Panel7.Name = Global.hh.ResourceStrings.GetString(34100)
+        Me.Panel7.Name = hh.ResourceStrings.GetString(34100)
         Me.Panel7.Size = New System.Drawing.Size(237, 27)
         Me.Panel7.TabIndex = 20
         '
@@ -536,30 +536,30 @@ Partial Class ConfigForm
         '
         Me.Label21.AutoSize = True
         Me.Label21.BackColor = System.Drawing.Color.Transparent
-        Me.Label21.Font = New System.Drawing.Font(Global.hh.ResourceStrings.GetString(3246), 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.Label21.Font = New System.Drawing.Font(hh.ResourceStrings.GetString(3246), 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label21.Location = New System.Drawing.Point(71, 5)
-        Me.Label21.Name = Global.hh.ResourceStrings.GetString(34116)
+        Me.Label21.Name = hh.ResourceStrings.GetString(34116)
         Me.Label21.Size = New System.Drawing.Size(110, 16)
         Me.Label21.TabIndex = 0
-        Me.Label21.Text = Global.hh.ResourceStrings.GetString(36186)
+        Me.Label21.Text = hh.ResourceStrings.GetString(36186)
         '
         'MyTextBox1
         '
         Me.MyTextBox1.Location = New System.Drawing.Point(84, 45)
-        Me.MyTextBox1.Name = Global.hh.ResourceStrings.GetString(12662)
+        Me.MyTextBox1.Name = hh.ResourceStrings.GetString(12662)
         Me.MyTextBox1.ReadOnly = True
-        Me.MyTextBox1.SettingCaption = ""
-        Me.MyTextBox1.SettingFlag = True
+        Me.MyTextBox1.PromptText = ""
+        Me.MyTextBox1.CustomMenuEnabled = True
         Me.MyTextBox1.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox1.TabIndex = 8
         '
         'MyTextBox10
         '
         Me.MyTextBox10.Location = New System.Drawing.Point(84, 389)
-        Me.MyTextBox10.Name = Global.hh.ResourceStrings.GetString(33254)
+        Me.MyTextBox10.Name = hh.ResourceStrings.GetString(33254)
         Me.MyTextBox10.ReadOnly = True
-        Me.MyTextBox10.SettingCaption = ""
-        Me.MyTextBox10.SettingFlag = True
+        Me.MyTextBox10.PromptText = ""
+        Me.MyTextBox10.CustomMenuEnabled = True
         Me.MyTextBox10.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox10.TabIndex = 17
         '
@@ -568,48 +568,48 @@ Partial Class ConfigForm
         Me.Label2.AutoSize = True
         Me.Label2.BackColor = System.Drawing.Color.Transparent
         Me.Label2.Location = New System.Drawing.Point(25, 49)
-        Me.Label2.Name = Global.hh.ResourceStrings.GetString(3420)
+        Me.Label2.Name = hh.ResourceStrings.GetString(3420)
         Me.Label2.Size = New System.Drawing.Size(53, 12)
         Me.Label2.TabIndex = 0
-        Me.Label2.Text = Global.hh.ResourceStrings.GetString(33486)
+        Me.Label2.Text = hh.ResourceStrings.GetString(33486)
         '
         'Label11
         '
         Me.Label11.AutoSize = True
         Me.Label11.BackColor = System.Drawing.Color.Transparent
         Me.Label11.Location = New System.Drawing.Point(25, 393)
-        Me.Label11.Name = Global.hh.ResourceStrings.GetString(33280)
+        Me.Label11.Name = hh.ResourceStrings.GetString(33280)
         Me.Label11.Size = New System.Drawing.Size(41, 12)
         Me.Label11.TabIndex = 18
-        Me.Label11.Text = Global.hh.ResourceStrings.GetString(33298)
+        Me.Label11.Text = hh.ResourceStrings.GetString(33298)
         '
         'Label3
         '
         Me.Label3.AutoSize = True
         Me.Label3.BackColor = System.Drawing.Color.Transparent
         Me.Label3.Location = New System.Drawing.Point(25, 86)
-        Me.Label3.Name = Global.hh.ResourceStrings.GetString(3254)
+        Me.Label3.Name = hh.ResourceStrings.GetString(3254)
         Me.Label3.Size = New System.Drawing.Size(29, 12)
         Me.Label3.TabIndex = 2
-        Me.Label3.Text = Global.hh.ResourceStrings.GetString(33478)
+        Me.Label3.Text = hh.ResourceStrings.GetString(33478)
         '
         'MyTextBox9
         '
         Me.MyTextBox9.Location = New System.Drawing.Point(84, 350)
-        Me.MyTextBox9.Name = Global.hh.ResourceStrings.GetString(33308)
+        Me.MyTextBox9.Name = hh.ResourceStrings.GetString(33308)
         Me.MyTextBox9.ReadOnly = True
-        Me.MyTextBox9.SettingCaption = ""
-        Me.MyTextBox9.SettingFlag = True
+        Me.MyTextBox9.PromptText = ""
+        Me.MyTextBox9.CustomMenuEnabled = True
         Me.MyTextBox9.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox9.TabIndex = 16
         '
         'MyTextBox2
         '
         Me.MyTextBox2.Location = New System.Drawing.Point(84, 82)
-        Me.MyTextBox2.Name = Global.hh.ResourceStrings.GetString(12856)
+        Me.MyTextBox2.Name = hh.ResourceStrings.GetString(12856)
         Me.MyTextBox2.ReadOnly = True
-        Me.MyTextBox2.SettingCaption = ""
-        Me.MyTextBox2.SettingFlag = True
+        Me.MyTextBox2.PromptText = ""
+        Me.MyTextBox2.CustomMenuEnabled = True
         Me.MyTextBox2.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox2.TabIndex = 9
         '
@@ -618,38 +618,38 @@ Partial Class ConfigForm
         Me.Label10.AutoSize = True
         Me.Label10.BackColor = System.Drawing.Color.Transparent
         Me.Label10.Location = New System.Drawing.Point(25, 354)
-        Me.Label10.Name = Global.hh.ResourceStrings.GetString(33332)
+        Me.Label10.Name = hh.ResourceStrings.GetString(33332)
         Me.Label10.Size = New System.Drawing.Size(29, 12)
         Me.Label10.TabIndex = 16
-        Me.Label10.Text = Global.hh.ResourceStrings.GetString(33350)
+        Me.Label10.Text = hh.ResourceStrings.GetString(33350)
         '
         'Label4
         '
         Me.Label4.AutoSize = True
         Me.Label4.BackColor = System.Drawing.Color.Transparent
         Me.Label4.Location = New System.Drawing.Point(25, 123)
-        Me.Label4.Name = Global.hh.ResourceStrings.GetString(3346)
+        Me.Label4.Name = hh.ResourceStrings.GetString(3346)
         Me.Label4.Size = New System.Drawing.Size(29, 12)
         Me.Label4.TabIndex = 4
-        Me.Label4.Text = Global.hh.ResourceStrings.GetString(33470)
+        Me.Label4.Text = hh.ResourceStrings.GetString(33470)
         '
         'MyTextBox8
         '
         Me.MyTextBox8.Location = New System.Drawing.Point(84, 313)
-        Me.MyTextBox8.Name = Global.hh.ResourceStrings.GetString(33358)
+        Me.MyTextBox8.Name = hh.ResourceStrings.GetString(33358)
         Me.MyTextBox8.ReadOnly = True
-        Me.MyTextBox8.SettingCaption = ""
-        Me.MyTextBox8.SettingFlag = True
+        Me.MyTextBox8.PromptText = ""
+        Me.MyTextBox8.CustomMenuEnabled = True
         Me.MyTextBox8.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox8.TabIndex = 15
         '
         'MyTextBox3
         '
         Me.MyTextBox3.Location = New System.Drawing.Point(84, 119)
-        Me.MyTextBox3.Name = Global.hh.ResourceStrings.GetString(19724)
+        Me.MyTextBox3.Name = hh.ResourceStrings.GetString(19724)
         Me.MyTextBox3.ReadOnly = True
-        Me.MyTextBox3.SettingCaption = ""
-        Me.MyTextBox3.SettingFlag = True
+        Me.MyTextBox3.PromptText = ""
+        Me.MyTextBox3.CustomMenuEnabled = True
         Me.MyTextBox3.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox3.TabIndex = 10
         '
@@ -658,38 +658,38 @@ Partial Class ConfigForm
         Me.Label9.AutoSize = True
         Me.Label9.BackColor = System.Drawing.Color.Transparent
         Me.Label9.Location = New System.Drawing.Point(25, 317)
-        Me.Label9.Name = Global.hh.ResourceStrings.GetString(21286)
+        Me.Label9.Name = hh.ResourceStrings.GetString(21286)
         Me.Label9.Size = New System.Drawing.Size(29, 12)
         Me.Label9.TabIndex = 14
-        Me.Label9.Text = Global.hh.ResourceStrings.GetString(33382)
+        Me.Label9.Text = hh.ResourceStrings.GetString(33382)
         '
         'Label5
         '
         Me.Label5.AutoSize = True
         Me.Label5.BackColor = System.Drawing.Color.Transparent
         Me.Label5.Location = New System.Drawing.Point(25, 161)
-        Me.Label5.Name = Global.hh.ResourceStrings.GetString(3404)
+        Me.Label5.Name = hh.ResourceStrings.GetString(3404)
         Me.Label5.Size = New System.Drawing.Size(29, 12)
         Me.Label5.TabIndex = 6
-        Me.Label5.Text = Global.hh.ResourceStrings.GetString(33462)
+        Me.Label5.Text = hh.ResourceStrings.GetString(33462)
         '
         'MyTextBox7
         '
         Me.MyTextBox7.Location = New System.Drawing.Point(84, 274)
-        Me.MyTextBox7.Name = Global.hh.ResourceStrings.GetString(33390)
+        Me.MyTextBox7.Name = hh.ResourceStrings.GetString(33390)
         Me.MyTextBox7.ReadOnly = True
-        Me.MyTextBox7.SettingCaption = ""
-        Me.MyTextBox7.SettingFlag = True
+        Me.MyTextBox7.PromptText = ""
+        Me.MyTextBox7.CustomMenuEnabled = True
         Me.MyTextBox7.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox7.TabIndex = 14
         '
         'MyTextBox4
         '
         Me.MyTextBox4.Location = New System.Drawing.Point(84, 157)
-        Me.MyTextBox4.Name = Global.hh.ResourceStrings.GetString(19768)
+        Me.MyTextBox4.Name = hh.ResourceStrings.GetString(19768)
         Me.MyTextBox4.ReadOnly = True
-        Me.MyTextBox4.SettingCaption = ""
-        Me.MyTextBox4.SettingFlag = True
+        Me.MyTextBox4.PromptText = ""
+        Me.MyTextBox4.CustomMenuEnabled = True
         Me.MyTextBox4.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox4.TabIndex = 11
         '
@@ -698,38 +698,38 @@ Partial Class ConfigForm
         Me.Label8.AutoSize = True
         Me.Label8.BackColor = System.Drawing.Color.Transparent
         Me.Label8.Location = New System.Drawing.Point(25, 278)
-        Me.Label8.Name = Global.hh.ResourceStrings.GetString(19930)
+        Me.Label8.Name = hh.ResourceStrings.GetString(19930)
         Me.Label8.Size = New System.Drawing.Size(53, 12)
         Me.Label8.TabIndex = 12
-        Me.Label8.Text = Global.hh.ResourceStrings.GetString(34150)
+        Me.Label8.Text = hh.ResourceStrings.GetString(34150)
         '
         'Label6
         '
         Me.Label6.AutoSize = True
         Me.Label6.BackColor = System.Drawing.Color.Transparent
         Me.Label6.Location = New System.Drawing.Point(25, 199)
-        Me.Label6.Name = Global.hh.ResourceStrings.GetString(12830)
+        Me.Label6.Name = hh.ResourceStrings.GetString(12830)
         Me.Label6.Size = New System.Drawing.Size(29, 12)
         Me.Label6.TabIndex = 8
-        Me.Label6.Text = Global.hh.ResourceStrings.GetString(33454)
+        Me.Label6.Text = hh.ResourceStrings.GetString(33454)
         '
         'MyTextBox6
         '
         Me.MyTextBox6.Location = New System.Drawing.Point(84, 233)
-        Me.MyTextBox6.Name = Global.hh.ResourceStrings.GetString(33422)
+        Me.MyTextBox6.Name = hh.ResourceStrings.GetString(33422)
         Me.MyTextBox6.ReadOnly = True
-        Me.MyTextBox6.SettingCaption = ""
-        Me.MyTextBox6.SettingFlag = True
+        Me.MyTextBox6.PromptText = ""
+        Me.MyTextBox6.CustomMenuEnabled = True
         Me.MyTextBox6.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox6.TabIndex = 13
         '
         'MyTextBox5
         '
         Me.MyTextBox5.Location = New System.Drawing.Point(84, 195)
-        Me.MyTextBox5.Name = Global.hh.ResourceStrings.GetString(19854)
+        Me.MyTextBox5.Name = hh.ResourceStrings.GetString(19854)
         Me.MyTextBox5.ReadOnly = True
-        Me.MyTextBox5.SettingCaption = ""
-        Me.MyTextBox5.SettingFlag = True
+        Me.MyTextBox5.PromptText = ""
+        Me.MyTextBox5.CustomMenuEnabled = True
         Me.MyTextBox5.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox5.TabIndex = 12
         '
@@ -738,10 +738,10 @@ Partial Class ConfigForm
         Me.Label7.AutoSize = True
         Me.Label7.BackColor = System.Drawing.Color.Transparent
         Me.Label7.Location = New System.Drawing.Point(25, 237)
-        Me.Label7.Name = Global.hh.ResourceStrings.GetString(19878)
+        Me.Label7.Name = hh.ResourceStrings.GetString(19878)
         Me.Label7.Size = New System.Drawing.Size(29, 12)
         Me.Label7.TabIndex = 10
-        Me.Label7.Text = Global.hh.ResourceStrings.GetString(33446)
+        Me.Label7.Text = hh.ResourceStrings.GetString(33446)
         '
         'Splitter1
         '
@@ -749,7 +749,7 @@ Partial Class ConfigForm
         Me.Splitter1.Dock = System.Windows.Forms.DockStyle.Top
         Me.Splitter1.Enabled = False
         Me.Splitter1.Location = New System.Drawing.Point(0, 30)
-        Me.Splitter1.Name = Global.hh.ResourceStrings.GetString(33582)
+        Me.Splitter1.Name = hh.ResourceStrings.GetString(33582)
         Me.Splitter1.Size = New System.Drawing.Size(664, 3)
         Me.Splitter1.TabIndex = 12
         Me.Splitter1.TabStop = False
@@ -760,7 +760,7 @@ Partial Class ConfigForm
         Me.Splitter2.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.Splitter2.Enabled = False
         Me.Splitter2.Location = New System.Drawing.Point(0, 468)
-        Me.Splitter2.Name = Global.hh.ResourceStrings.GetString(33560)
+        Me.Splitter2.Name = hh.ResourceStrings.GetString(33560)
         Me.Splitter2.Size = New System.Drawing.Size(664, 3)
         Me.Splitter2.TabIndex = 11
         Me.Splitter2.TabStop = False
@@ -769,14 +769,14 @@ Partial Class ConfigForm
         '
         Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
-        Me.PngButton1.DisabledImage = Nothing
-        Me.PngButton1.DisplayText = ""
+        Me.PngButton1.FocusedImage = Nothing
+        Me.PngButton1.Caption = ""
         Me.PngButton1.HoverImage = Nothing
-        Me.PngButton1.ImageAlpha = 255
-        Me.PngButton1.ImageColor = System.Drawing.Color.White
-        Me.PngButton1.PressedImage = Nothing
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.LabelColor = System.Drawing.Color.White
+        Me.PngButton1.NormalImage = Nothing
         Me.PngButton1.Location = New System.Drawing.Point(619, 0)
-        Me.PngButton1.Name = Global.hh.ResourceStrings.GetString(12076)
+        Me.PngButton1.Name = hh.ResourceStrings.GetString(12076)
         Me.PngButton1.Size = New System.Drawing.Size(45, 30)
         Me.PngButton1.TabIndex = 21
         '
@@ -786,7 +786,7 @@ Partial Class ConfigForm
         Me.Panel2.Controls.Add(Me.Button1)
         Me.Panel2.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.Panel2.Location = New System.Drawing.Point(0, 471)
-        Me.Panel2.Name = Global.hh.ResourceStrings.GetString(12226)
+        Me.Panel2.Name = hh.ResourceStrings.GetString(12226)
         Me.Panel2.Size = New System.Drawing.Size(664, 41)
         Me.Panel2.TabIndex = 8
         '
@@ -797,10 +797,10 @@ Partial Class ConfigForm
         Me.Button1.Image = Global.My.Resources.Resources.ButtonIcon
         Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Button1.Location = New System.Drawing.Point(511, 6)
-        Me.Button1.Name = Global.hh.ResourceStrings.GetString(32946)
+        Me.Button1.Name = hh.ResourceStrings.GetString(32946)
         Me.Button1.Size = New System.Drawing.Size(131, 29)
         Me.Button1.TabIndex = 7
-        Me.Button1.Text = Global.hh.ResourceStrings.GetString(12250)
+        Me.Button1.Text = hh.ResourceStrings.GetString(12250)
         Me.Button1.UseVisualStyleBackColor = True
         '
         'ConfigForm
@@ -813,9 +813,9 @@ Partial Class ConfigForm
         Me.Controls.Add(Me.Splitter1)
         Me.Controls.Add(Me.Splitter2)
         Me.Controls.Add(Me.Panel2)
-        Me.Name = Global.hh.ResourceStrings.GetString(36202)
+        Me.Name = hh.ResourceStrings.GetString(36202)
         Me.Resizable = False
-        Me.Text = Global.hh.ResourceStrings.GetString(36202)
+        Me.Text = hh.ResourceStrings.GetString(36202)
         Me.Controls.SetChildIndex(Me.Panel2, 0)
         Me.Controls.SetChildIndex(Me.Splitter2, 0)
         Me.Controls.SetChildIndex(Me.Splitter1, 0)

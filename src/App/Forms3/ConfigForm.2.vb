@@ -14,10 +14,10 @@ Partial Friend Class ConfigForm
         Dim ow As App.Settings.SessionDefaults = New App.Settings.SessionDefaults()
         ' The lookup is keyed by TextBox11, TextBox12 and ComboBox1 to ComboBox4. ApplyEditorState
         ' uses the same six keys.
-        ow = CType(InvokeLateBound(GetTextBoxText(GetTextBox11(Me)), GetTextBoxText(GetTextBox12(Me)), GetComboText(GetComboBox1(Me)), GetComboText(GetComboBox2(Me)), GetComboText(GetComboBox3(Me)), GetComboText(GetComboBox4(Me))), App.Settings.SessionDefaults)
-        SetTextBoxText(GetTextBox14(Me), FormatDouble(ow.Opacity))
-        SetTextBoxText(GetTextBox15(Me), FormatDouble(ow.Scale))
-        SetTextBoxText(GetTextBox16(Me), FormatDouble(ow.Volume))
+        ow = CType(Tokens.DataAccess15.ReadRecordWithArgs(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text), App.Settings.SessionDefaults)
+        MyTextBox14.Text = CStr(ow.Opacity)
+        MyTextBox15.Text = CStr(ow.Scale)
+        MyTextBox16.Text = CStr(ow.Volume)
     End Sub
 
     ''' <summary>
@@ -40,90 +40,90 @@ Partial Friend Class ConfigForm
     ''' the source and adds the incoming one to the target. The target is created when the lookup
     ''' finds none. Each failed check shows a message and returns before anything is saved.
     ''' </summary>
-    Private Sub ApplyEditorState(o As Object, e As EventArgs)
+    Private Sub ApplyEditorState(o As Object, e As EventArgs) Handles Button2.Click
         Dim ow As App.Settings.SessionDefaults = New App.Settings.SessionDefaults()
-        ow = CType(InvokeLateBound(GetTextBoxText(GetTextBox11(Me)), GetTextBoxText(GetTextBox12(Me)), GetComboText(GetComboBox1(Me)), GetComboText(GetComboBox2(Me)), GetComboText(GetComboBox3(Me)), GetComboText(GetComboBox4(Me))), App.Settings.SessionDefaults)
+        ow = CType(Tokens.DataAccess15.ReadRecordWithArgs(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text), App.Settings.SessionDefaults)
 
         ' An empty Locale from the lookup means no record matched the six keys. The create branch
         ' below copies its fields from ow, so the method stops here.
         Dim hasLocale As Boolean = CompareStrings(ow.Locale, "", False) <> 0
         If Not hasLocale Then
             Dim noLocale As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36372), Resources2.ResourceStrings.GetString(3964))
-            ShowFormDialog(noLocale)
+            noLocale.ShowDialog()
             Exit Sub
         End If
 
         ' The outgoing quantity may not exceed stock on hand. Equal values pass and leave zero on
         ' the source.
-        Dim enoughStock As Boolean = ParseNumber(GetTextBoxText(GetTextBox7(Me))) >= ParseNumber(GetTextBoxText(GetTextBox17(Me)))
+        Dim enoughStock As Boolean = Val(MyTextBox7.Text) >= Val(MyTextBox17.Text)
         If Not enoughStock Then
             Dim lowStock As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36344), Resources2.ResourceStrings.GetString(3964))
-            ShowFormDialog(lowStock)
+            lowStock.ShowDialog()
             Exit Sub
         End If
 
         ' The TextBox18 quantity must be strictly greater than the outgoing quantity, so equal
         ' values are rejected here.
-        Dim exceeds As Boolean = ParseNumber(GetTextBoxText(GetTextBox18(Me))) > ParseNumber(GetTextBoxText(GetTextBox17(Me)))
+        Dim exceeds As Boolean = Val(MyTextBox18.Text) > Val(MyTextBox17.Text)
         If Not exceeds Then
             Dim notExceeding As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36314), Resources2.ResourceStrings.GetString(3964))
-            ShowFormDialog(notExceeding)
+            notExceeding.ShowDialog()
             Exit Sub
         End If
 
         ' TextBox6 and the ComboBox4 target must differ before anything is booked.
-        Dim differs As Boolean = CompareStrings(GetTextBoxText(GetTextBox6(Me)), GetComboText(GetComboBox4(Me)), False) <> 0
+        Dim differs As Boolean = CompareStrings(MyTextBox6.Text, MyComboBox4.Text, False) <> 0
         If Not differs Then
             Dim sameTarget As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36280), Resources2.ResourceStrings.GetString(3964))
-            ShowFormDialog(sameTarget)
+            sameTarget.ShowDialog()
             Exit Sub
         End If
 
         ' This runs after the two comparisons above, so for zero or negative input one of those
         ' may report first.
-        Dim positive As Boolean = ParseNumber(GetTextBoxText(GetTextBox17(Me))) > 0
+        Dim positive As Boolean = Val(MyTextBox17.Text) > 0
         If Not positive Then
             Dim notPositive As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36256), Resources2.ResourceStrings.GetString(3964))
-            ShowFormDialog(notPositive)
+            notPositive.ShowDialog()
             Exit Sub
         End If
 
         ' The confirmation text is built from TextBox1, TextBox17, TextBox6, TextBox18 and
         ' ComboBox4, joined with resource separators.
-        Dim nn As New App.Dialogs.StartupDialog(CStr(ConcatStrings(New String() {
-                            GetTextBoxText(GetTextBox1(Me)),
+        Dim nn As New App.Dialogs.StartupDialog(CStr(String.Concat(New String() {
+                            MyTextBox1.Text,
                             Resources2.ResourceStrings.GetString(7790),
-                            GetTextBoxText(GetTextBox17(Me)),
+                            MyTextBox17.Text,
                             Resources2.ResourceStrings.GetString(7790),
-                            GetTextBoxText(GetTextBox6(Me)),
+                            MyTextBox6.Text,
                             Resources2.ResourceStrings.GetString(36214),
-                            GetTextBoxText(GetTextBox18(Me)),
+                            MyTextBox18.Text,
                             Resources2.ResourceStrings.GetString(7790),
-                            GetComboText(GetComboBox4(Me))
+                            MyComboBox4.Text
                             })), Resources2.ResourceStrings.GetString(12258))
         ' Any result other than OK, including closing the dialog, returns without saving.
-        Dim confirmed As Boolean = ShowFormDialog(nn) = DialogResult.OK
+        Dim confirmed As Boolean = nn.ShowDialog() = DialogResult.OK
         If Not confirmed Then
             Exit Sub
         End If
 
         Dim be As New bm.WorkerResult()
-        be.Locale = GetTextBoxText(GetTextBox1(Me))
-        be.Currency = GetTextBoxText(GetTextBox2(Me))
-        be.TimeZone = GetTextBoxText(GetTextBox3(Me))
-        be.Language = GetTextBoxText(GetTextBox4(Me))
-        be.Encoding = GetTextBoxText(GetTextBox5(Me))
-        be.Culture = GetTextBoxText(GetTextBox6(Me))
+        be.Key1 = MyTextBox1.Text
+        be.Key2 = MyTextBox2.Text
+        be.Key3 = MyTextBox3.Text
+        be.Key4 = MyTextBox4.Text
+        be.Key5 = MyTextBox5.Text
+        be.Key6 = MyTextBox6.Text
         ' Remaining stock on the source record is on-hand minus outgoing. For example, 50 on hand
         ' with 20 going out saves 30. The check on TextBox7 against TextBox17 above keeps this
         ' from going negative.
-        be.Amount = ParseNumber(GetTextBoxText(GetTextBox7(Me))) - ParseNumber(GetTextBoxText(GetTextBox17(Me)))
+        be.Amount1 = Val(MyTextBox7.Text) - Val(MyTextBox17.Text)
         ' The source is saved before the target is looked up, so a failure here stops with nothing
         ' written to the target.
-        Dim ws As Boolean = IsTrue(be)
+        Dim ws As Boolean = DataAccess6.AccessDataGateway.SaveRecordAmount(be)
         If Not ws Then
             Dim saveFailed As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36242), Resources2.ResourceStrings.GetString(3964))
-            ShowFormDialog(saveFailed)
+            saveFailed.ShowDialog()
             Exit Sub
         End If
 
@@ -131,48 +131,48 @@ Partial Friend Class ConfigForm
         ' This uses the same six keys as the first lookup, but goes through InvokeLateBoundAlt and
         ' is cast to bm.WorkerResult. An empty Locale on the result means no target record
         ' matched.
-        yh = CType(InvokeLateBoundAlt(GetTextBoxText(GetTextBox11(Me)), GetTextBoxText(GetTextBox12(Me)), GetComboText(GetComboBox1(Me)), GetComboText(GetComboBox2(Me)), GetComboText(GetComboBox3(Me)), GetComboText(GetComboBox4(Me))), bm.WorkerResult)
-        Dim found As Boolean = CompareStrings(yh.Locale, "", False) <> 0
+        yh = CType(DataAccess6.AccessDataGateway.LoadRecordFromFields(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text), bm.WorkerResult)
+        Dim found As Boolean = CompareStrings(yh.Key1, "", False) <> 0
         If found Then
             ' This adds the TextBox18 quantity, not the outgoing TextBox17 one. A target holding
             ' 10 with 25 entered becomes 35.
-            yh.Amount = yh.Amount + ParseNumber(GetTextBoxText(GetTextBox18(Me)))
-            Dim updated As Boolean = IsTrue(yh)
+            yh.Amount1 = yh.Amount1 + Val(MyTextBox18.Text)
+            Dim updated As Boolean = DataAccess6.AccessDataGateway.SaveRecordAmount(yh)
             If updated Then
                 Dim done As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36228), Resources2.ResourceStrings.GetString(3964))
-                ShowFormDialog(done)
-                SetDialogResult(Me, DialogResult.OK)
+                done.ShowDialog()
+                Me.DialogResult = DialogResult.OK
             Else
                 Dim updateFailed As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36242), Resources2.ResourceStrings.GetString(3964))
-                ShowFormDialog(updateFailed)
+                updateFailed.ShowDialog()
             End If
         Else
             ' No target matched, so the new record takes every descriptive field from ow. Only the
             ' amount comes from TextBox18.
-            yh.Locale = ow.Locale
-            yh.Currency = ow.Currency
-            yh.TimeZone = ow.TimeZone
-            yh.Language = ow.Language
-            yh.Encoding = ow.Encoding
-            yh.Amount = ParseNumber(GetTextBoxText(GetTextBox18(Me)))
-            yh.Culture = ow.Culture
-            yh.Opacity = ow.Opacity
-            yh.Scale = ow.Scale
-            yh.Volume = ow.Volume
-            yh.Theme = ow.Theme
-            yh.Region = ow.Region
-            yh.Brightness = ow.Brightness
-            yh.Contrast = ow.Contrast
+            yh.Key1 = ow.Locale
+            yh.Key2 = ow.Currency
+            yh.Key3 = ow.TimeZone
+            yh.Key4 = ow.Language
+            yh.Key5 = ow.Encoding
+            yh.Amount1 = Val(MyTextBox18.Text)
+            yh.Key6 = ow.Culture
+            yh.Amount2 = ow.Opacity
+            yh.Amount3 = ow.Scale
+            yh.Amount4 = ow.Volume
+            yh.Text1 = ow.Theme
+            yh.Text2 = ow.Region
+            yh.Amount5 = ow.Brightness
+            yh.Text4 = ow.Remark
             ' New records are written through IsReady, while existing targets are written through
             ' IsTrue.
-            Dim created As Boolean = IsReady(yh)
+            Dim created As Boolean = DataAccess6.AccessDataGateway.InsertRecord(yh)
             If created Then
                 Dim done As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36228), Resources2.ResourceStrings.GetString(3964))
-                ShowFormDialog(done)
-                SetDialogResult(Me, DialogResult.OK)
+                done.ShowDialog()
+                Me.DialogResult = DialogResult.OK
             Else
                 Dim createFailed As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36242), Resources2.ResourceStrings.GetString(3964))
-                ShowFormDialog(createFailed)
+                createFailed.ShowDialog()
             End If
         End If
 
@@ -182,17 +182,17 @@ Partial Friend Class ConfigForm
     ''' DialogResult.No is set before closing, so the caller can tell a cancel from a completed
     ''' transfer, which sets OK.
     ''' </summary>
-    Private Sub OnCancelClicked(sender As System.Object, e As System.EventArgs)
-        SetDialogResult(Me, DialogResult.No)
-        CloseForm(Me)
+    Private Sub OnCancelClicked(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        Me.DialogResult = DialogResult.No
+        Me.Close()
     End Sub
 
     ''' <summary>
     ''' Same as OnCancelClicked, for the mouse-click event.
     ''' </summary>
-    Private Sub OnCancelMouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs)
-        SetDialogResult(Me, DialogResult.No)
-        CloseForm(Me)
+    Private Sub OnCancelMouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PngButton1.MouseClick
+        Me.DialogResult = DialogResult.No
+        Me.Close()
     End Sub
 
     ''' <summary>

@@ -4,11 +4,16 @@ Namespace App.Forms3
 Partial Friend Class ConfigForm
     Inherits ae.BaseForm
 
-    Private Sub OnFormClosing(sender As Object, e As FormClosingEventArgs)
+    Public Sub New(ByVal record As bm.WorkerResult)
+        InitializeComponent()
+        _loadingState = record
+    End Sub
+
+    Private Sub OnFormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         FormBorderStyle = FormBorderStyle.FixedSingle
 
         ApplySettings(_loadingState)
@@ -27,26 +32,26 @@ Partial Friend Class ConfigForm
     End Sub
 
     Private Sub ApplySettings(r As bm.WorkerResult)
-        MyTextBox1.Text = r.gya
-        MyTextBox2.Text = r.gyb
-        MyTextBox3.Text = r.gyc
-        MyTextBox4.Text = r.gyd
-        MyTextBox5.Text = r.gye
-        MyTextBox7.Text = r.gyf
-        MyTextBox6.Text = r.gyg
-        MyTextBox8.Text = r.gyh
-        MyTextBox9.Text = r.gyi
-        MyTextBox10.Text = r.gyj
-        MyTextBox11.Text = r.gya
-        MyTextBox12.Text = r.gyb
-        MyComboBox1.Text = r.gyc
-        MyComboBox2.Text = r.gyd
-        MyComboBox3.Text = r.gye
+        MyTextBox1.Text = r.Key1
+        MyTextBox2.Text = r.Key2
+        MyTextBox3.Text = r.Key3
+        MyTextBox4.Text = r.Key4
+        MyTextBox5.Text = r.Key5
+        MyTextBox7.Text = r.Amount1
+        MyTextBox6.Text = r.Key6
+        MyTextBox8.Text = r.Amount2
+        MyTextBox9.Text = r.Amount3
+        MyTextBox10.Text = r.Amount4
+        MyTextBox11.Text = r.Key1
+        MyTextBox12.Text = r.Key2
+        MyComboBox1.Text = r.Key3
+        MyComboBox2.Text = r.Key4
+        MyComboBox3.Text = r.Key5
         ' Setting this text raises OnComboBox4Changed, which sets Label26 and calls
         ' RunStateMachine during load.
-        MyComboBox4.Text = r.gyg
-        Label25.Text = r.gyg
-        Label26.Text = r.gyg
+        MyComboBox4.Text = r.Key6
+        Label25.Text = r.Key6
+        Label26.Text = r.Key6
     End Sub
 
     Private Sub OnTextBox18Changed(sender As Object, e As EventArgs) Handles MyTextBox18.TextChanged
@@ -58,6 +63,16 @@ Partial Friend Class ConfigForm
     Private Sub OnComboBox4Changed(sender As Object, e As EventArgs) Handles MyComboBox4.TextChanged
         Label26.Text = MyComboBox4.Text
         RunStateMachine()
+    End Sub
+
+    ''' <summary>
+    ''' Reads the four lists the combos offer, keyed by the record's first two keys.
+    ''' </summary>
+    Private Sub OnBackgroundWorkerDoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        _hasSelection = Tokens.DataAccess15.TryReadRecordPair(_itemsBuffer, MyTextBox11.Text, MyTextBox12.Text)
+        _isBusy = Tokens.DataAccess15.TryReadNamedRecord(_cachedValue, MyTextBox11.Text, MyTextBox12.Text)
+        _isEnabled = Tokens.DataAccess15.TryReadSequence(_pendingValue, MyTextBox11.Text, MyTextBox12.Text)
+        _isDirty = Tokens.DataAccess15.TryReadBatch(_keyNames, MyTextBox11.Text, MyTextBox12.Text)
     End Sub
 
     Private Sub OnBackgroundWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
