@@ -83,12 +83,12 @@ Partial Friend Class ConfigForm
         '
         Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
-        Me.PngButton1.BackImage = Nothing
+        Me.PngButton1.FocusedImage = Nothing
         Me.PngButton1.Caption = ""
-        Me.PngButton1.DownImage = Nothing
-        Me.PngButton1.HoverAlpha = 255
-        Me.PngButton1.HoverColor = System.Drawing.Color.White
         Me.PngButton1.HoverImage = Nothing
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.LabelColor = System.Drawing.Color.White
+        Me.PngButton1.NormalImage = Nothing
         Me.PngButton1.Location = New System.Drawing.Point(619, 0)
         Me.PngButton1.Name = Global.Resources2.ResourceStrings.ahak(12076)
         Me.PngButton1.Size = New System.Drawing.Size(45, 30)
@@ -205,10 +205,10 @@ Partial Friend Class ConfigForm
         Me.MyTextBox18.Location = New System.Drawing.Point(13, 261)
         Me.MyTextBox18.Name = Global.Resources2.ResourceStrings.ahak(33648)
         Me.MyTextBox18.ShortcutsEnabled = False
-        Me.MyTextBox18.HintText = ""
+        Me.MyTextBox18.PromptText = ""
         Me.MyTextBox18.Size = New System.Drawing.Size(130, 21)
         Me.MyTextBox18.TabIndex = 1
-        Me.MyTextBox18.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Number
+        Me.MyTextBox18.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Num
         '
         'Label24
         '
@@ -225,10 +225,10 @@ Partial Friend Class ConfigForm
         Me.MyTextBox17.Location = New System.Drawing.Point(13, 143)
         Me.MyTextBox17.Name = Global.Resources2.ResourceStrings.ahak(33704)
         Me.MyTextBox17.ShortcutsEnabled = False
-        Me.MyTextBox17.HintText = ""
+        Me.MyTextBox17.PromptText = ""
         Me.MyTextBox17.Size = New System.Drawing.Size(130, 21)
         Me.MyTextBox17.TabIndex = 0
-        Me.MyTextBox17.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Number
+        Me.MyTextBox17.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Num
         '
         'Label23
         '
@@ -288,9 +288,9 @@ Partial Friend Class ConfigForm
         Me.MyComboBox4.FormattingEnabled = True
         Me.MyComboBox4.Location = New System.Drawing.Point(84, 237)
         Me.MyComboBox4.Name = Global.Resources2.ResourceStrings.ahak(33782)
-        Me.MyComboBox4.SearchField = ""
-        Me.MyComboBox4.SearchPinyin = True
-        Me.MyComboBox4.ShowAllItems = True
+        Me.MyComboBox4.HintText = ""
+        Me.MyComboBox4.AutoCompleteEnabled = True
+        Me.MyComboBox4.ShowContextMenu = True
         Me.MyComboBox4.Size = New System.Drawing.Size(131, 20)
         Me.MyComboBox4.TabIndex = 5
         '
@@ -301,9 +301,9 @@ Partial Friend Class ConfigForm
         Me.MyComboBox3.FormattingEnabled = True
         Me.MyComboBox3.Location = New System.Drawing.Point(84, 199)
         Me.MyComboBox3.Name = Global.Resources2.ResourceStrings.ahak(33808)
-        Me.MyComboBox3.SearchField = ""
-        Me.MyComboBox3.SearchPinyin = True
-        Me.MyComboBox3.ShowAllItems = True
+        Me.MyComboBox3.HintText = ""
+        Me.MyComboBox3.AutoCompleteEnabled = True
+        Me.MyComboBox3.ShowContextMenu = True
         Me.MyComboBox3.Size = New System.Drawing.Size(131, 20)
         Me.MyComboBox3.TabIndex = 4
         '
@@ -314,9 +314,9 @@ Partial Friend Class ConfigForm
         Me.MyComboBox2.FormattingEnabled = True
         Me.MyComboBox2.Location = New System.Drawing.Point(84, 160)
         Me.MyComboBox2.Name = Global.Resources2.ResourceStrings.ahak(33834)
-        Me.MyComboBox2.SearchField = ""
-        Me.MyComboBox2.SearchPinyin = True
-        Me.MyComboBox2.ShowAllItems = True
+        Me.MyComboBox2.HintText = ""
+        Me.MyComboBox2.AutoCompleteEnabled = True
+        Me.MyComboBox2.ShowContextMenu = True
         Me.MyComboBox2.Size = New System.Drawing.Size(131, 20)
         Me.MyComboBox2.TabIndex = 3
         '
@@ -327,9 +327,9 @@ Partial Friend Class ConfigForm
         Me.MyComboBox1.FormattingEnabled = True
         Me.MyComboBox1.Location = New System.Drawing.Point(84, 123)
         Me.MyComboBox1.Name = Global.Resources2.ResourceStrings.ahak(33860)
-        Me.MyComboBox1.SearchField = ""
-        Me.MyComboBox1.SearchPinyin = True
-        Me.MyComboBox1.ShowAllItems = True
+        Me.MyComboBox1.HintText = ""
+        Me.MyComboBox1.AutoCompleteEnabled = True
+        Me.MyComboBox1.ShowContextMenu = True
         Me.MyComboBox1.Size = New System.Drawing.Size(131, 20)
         Me.MyComboBox1.TabIndex = 2
         '
@@ -370,8 +370,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox11.Location = New System.Drawing.Point(84, 48)
         Me.MyTextBox11.Name = Global.Resources2.ResourceStrings.ahak(33200)
         Me.MyTextBox11.ReadOnly = True
-        Me.MyTextBox11.HintText = ""
-        Me.MyTextBox11.ReadOnlyStyle = True
+        Me.MyTextBox11.PromptText = ""
+        Me.MyTextBox11.CustomMenuEnabled = True
         Me.MyTextBox11.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox11.TabIndex = 18
         '
@@ -380,8 +380,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox16.Location = New System.Drawing.Point(84, 392)
         Me.MyTextBox16.Name = Global.Resources2.ResourceStrings.ahak(33958)
         Me.MyTextBox16.ReadOnly = True
-        Me.MyTextBox16.HintText = ""
-        Me.MyTextBox16.ReadOnlyStyle = True
+        Me.MyTextBox16.PromptText = ""
+        Me.MyTextBox16.CustomMenuEnabled = True
         Me.MyTextBox16.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox16.TabIndex = 23
         '
@@ -420,8 +420,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox15.Location = New System.Drawing.Point(84, 353)
         Me.MyTextBox15.Name = Global.Resources2.ResourceStrings.ahak(32990)
         Me.MyTextBox15.ReadOnly = True
-        Me.MyTextBox15.HintText = ""
-        Me.MyTextBox15.ReadOnlyStyle = True
+        Me.MyTextBox15.PromptText = ""
+        Me.MyTextBox15.CustomMenuEnabled = True
         Me.MyTextBox15.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox15.TabIndex = 22
         '
@@ -430,8 +430,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox12.Location = New System.Drawing.Point(84, 85)
         Me.MyTextBox12.Name = Global.Resources2.ResourceStrings.ahak(33148)
         Me.MyTextBox12.ReadOnly = True
-        Me.MyTextBox12.HintText = ""
-        Me.MyTextBox12.ReadOnlyStyle = True
+        Me.MyTextBox12.PromptText = ""
+        Me.MyTextBox12.CustomMenuEnabled = True
         Me.MyTextBox12.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox12.TabIndex = 19
         '
@@ -460,8 +460,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox14.Location = New System.Drawing.Point(84, 316)
         Me.MyTextBox14.Name = Global.Resources2.ResourceStrings.ahak(33096)
         Me.MyTextBox14.ReadOnly = True
-        Me.MyTextBox14.HintText = ""
-        Me.MyTextBox14.ReadOnlyStyle = True
+        Me.MyTextBox14.PromptText = ""
+        Me.MyTextBox14.CustomMenuEnabled = True
         Me.MyTextBox14.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox14.TabIndex = 21
         '
@@ -490,8 +490,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox13.Location = New System.Drawing.Point(84, 277)
         Me.MyTextBox13.Name = Global.Resources2.ResourceStrings.ahak(33042)
         Me.MyTextBox13.ReadOnly = True
-        Me.MyTextBox13.HintText = ""
-        Me.MyTextBox13.ReadOnlyStyle = True
+        Me.MyTextBox13.PromptText = ""
+        Me.MyTextBox13.CustomMenuEnabled = True
         Me.MyTextBox13.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox13.TabIndex = 20
         '
@@ -602,8 +602,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox1.Location = New System.Drawing.Point(84, 45)
         Me.MyTextBox1.Name = Global.Resources2.ResourceStrings.ahak(12662)
         Me.MyTextBox1.ReadOnly = True
-        Me.MyTextBox1.HintText = ""
-        Me.MyTextBox1.ReadOnlyStyle = True
+        Me.MyTextBox1.PromptText = ""
+        Me.MyTextBox1.CustomMenuEnabled = True
         Me.MyTextBox1.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox1.TabIndex = 8
         '
@@ -612,8 +612,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox10.Location = New System.Drawing.Point(84, 389)
         Me.MyTextBox10.Name = Global.Resources2.ResourceStrings.ahak(33254)
         Me.MyTextBox10.ReadOnly = True
-        Me.MyTextBox10.HintText = ""
-        Me.MyTextBox10.ReadOnlyStyle = True
+        Me.MyTextBox10.PromptText = ""
+        Me.MyTextBox10.CustomMenuEnabled = True
         Me.MyTextBox10.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox10.TabIndex = 17
         '
@@ -652,8 +652,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox9.Location = New System.Drawing.Point(84, 350)
         Me.MyTextBox9.Name = Global.Resources2.ResourceStrings.ahak(33308)
         Me.MyTextBox9.ReadOnly = True
-        Me.MyTextBox9.HintText = ""
-        Me.MyTextBox9.ReadOnlyStyle = True
+        Me.MyTextBox9.PromptText = ""
+        Me.MyTextBox9.CustomMenuEnabled = True
         Me.MyTextBox9.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox9.TabIndex = 16
         '
@@ -662,8 +662,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox2.Location = New System.Drawing.Point(84, 82)
         Me.MyTextBox2.Name = Global.Resources2.ResourceStrings.ahak(12856)
         Me.MyTextBox2.ReadOnly = True
-        Me.MyTextBox2.HintText = ""
-        Me.MyTextBox2.ReadOnlyStyle = True
+        Me.MyTextBox2.PromptText = ""
+        Me.MyTextBox2.CustomMenuEnabled = True
         Me.MyTextBox2.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox2.TabIndex = 9
         '
@@ -692,8 +692,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox8.Location = New System.Drawing.Point(84, 313)
         Me.MyTextBox8.Name = Global.Resources2.ResourceStrings.ahak(33358)
         Me.MyTextBox8.ReadOnly = True
-        Me.MyTextBox8.HintText = ""
-        Me.MyTextBox8.ReadOnlyStyle = True
+        Me.MyTextBox8.PromptText = ""
+        Me.MyTextBox8.CustomMenuEnabled = True
         Me.MyTextBox8.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox8.TabIndex = 15
         '
@@ -702,8 +702,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox3.Location = New System.Drawing.Point(84, 119)
         Me.MyTextBox3.Name = Global.Resources2.ResourceStrings.ahak(19724)
         Me.MyTextBox3.ReadOnly = True
-        Me.MyTextBox3.HintText = ""
-        Me.MyTextBox3.ReadOnlyStyle = True
+        Me.MyTextBox3.PromptText = ""
+        Me.MyTextBox3.CustomMenuEnabled = True
         Me.MyTextBox3.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox3.TabIndex = 10
         '
@@ -732,8 +732,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox7.Location = New System.Drawing.Point(84, 274)
         Me.MyTextBox7.Name = Global.Resources2.ResourceStrings.ahak(33390)
         Me.MyTextBox7.ReadOnly = True
-        Me.MyTextBox7.HintText = ""
-        Me.MyTextBox7.ReadOnlyStyle = True
+        Me.MyTextBox7.PromptText = ""
+        Me.MyTextBox7.CustomMenuEnabled = True
         Me.MyTextBox7.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox7.TabIndex = 14
         '
@@ -742,8 +742,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox4.Location = New System.Drawing.Point(84, 157)
         Me.MyTextBox4.Name = Global.Resources2.ResourceStrings.ahak(19768)
         Me.MyTextBox4.ReadOnly = True
-        Me.MyTextBox4.HintText = ""
-        Me.MyTextBox4.ReadOnlyStyle = True
+        Me.MyTextBox4.PromptText = ""
+        Me.MyTextBox4.CustomMenuEnabled = True
         Me.MyTextBox4.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox4.TabIndex = 11
         '
@@ -772,8 +772,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox6.Location = New System.Drawing.Point(84, 233)
         Me.MyTextBox6.Name = Global.Resources2.ResourceStrings.ahak(33422)
         Me.MyTextBox6.ReadOnly = True
-        Me.MyTextBox6.HintText = ""
-        Me.MyTextBox6.ReadOnlyStyle = True
+        Me.MyTextBox6.PromptText = ""
+        Me.MyTextBox6.CustomMenuEnabled = True
         Me.MyTextBox6.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox6.TabIndex = 13
         '
@@ -782,8 +782,8 @@ Partial Friend Class ConfigForm
         Me.MyTextBox5.Location = New System.Drawing.Point(84, 195)
         Me.MyTextBox5.Name = Global.Resources2.ResourceStrings.ahak(19854)
         Me.MyTextBox5.ReadOnly = True
-        Me.MyTextBox5.HintText = ""
-        Me.MyTextBox5.ReadOnlyStyle = True
+        Me.MyTextBox5.PromptText = ""
+        Me.MyTextBox5.CustomMenuEnabled = True
         Me.MyTextBox5.Size = New System.Drawing.Size(131, 21)
         Me.MyTextBox5.TabIndex = 12
         '

@@ -14,32 +14,20 @@ Partial Friend Class ConfigForm
     Friend WithEvents Label26 As System.Windows.Forms.Label
     Friend WithEvents Label25 As System.Windows.Forms.Label
     Friend WithEvents Button2 As System.Windows.Forms.Button
-    Friend WithEvents TextBox18 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label24 As System.Windows.Forms.Label
-    Friend WithEvents TextBox17 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label23 As System.Windows.Forms.Label
     Friend WithEvents Splitter4 As System.Windows.Forms.Splitter
     Friend WithEvents Panel5 As System.Windows.Forms.Panel
-    Friend WithEvents ComboBox4 As Global.ComboWidgets.SearchComboBox
-    Friend WithEvents ComboBox3 As Global.ComboWidgets.SearchComboBox
-    Friend WithEvents ComboBox2 As Global.ComboWidgets.SearchComboBox
-    Friend WithEvents ComboBox1 As Global.ComboWidgets.SearchComboBox
     Friend WithEvents Splitter6 As System.Windows.Forms.Splitter
     Friend WithEvents Panel8 As System.Windows.Forms.Panel
     Friend WithEvents Label22 As System.Windows.Forms.Label
-    Friend WithEvents TextBox11 As Global.App.Controls3.CustomTextBox
-    Friend WithEvents TextBox16 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents Label13 As System.Windows.Forms.Label
-    Friend WithEvents TextBox15 As Global.App.Controls3.CustomTextBox
-    Friend WithEvents TextBox12 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents Label15 As System.Windows.Forms.Label
-    Friend WithEvents TextBox14 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents Label17 As System.Windows.Forms.Label
-    Friend WithEvents TextBox13 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label18 As System.Windows.Forms.Label
     Friend WithEvents Label19 As System.Windows.Forms.Label
     Friend WithEvents Label20 As System.Windows.Forms.Label
@@ -48,24 +36,24 @@ Partial Friend Class ConfigForm
     Friend WithEvents Splitter5 As System.Windows.Forms.Splitter
     Friend WithEvents Panel7 As System.Windows.Forms.Panel
     Friend WithEvents Label21 As System.Windows.Forms.Label
-    Friend WithEvents TextBox1 As Global.App.Controls3.CustomTextBox
-    Friend WithEvents TextBox10 As Global.App.Controls3.CustomTextBox
+    Friend WithEvents MyTextBox1 As Global.App.Controls3.CustomTextBox
+    Friend WithEvents MyTextBox10 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents TextBox9 As Global.App.Controls3.CustomTextBox
-    Friend WithEvents TextBox2 As Global.App.Controls3.CustomTextBox
+    Friend WithEvents MyTextBox9 As Global.App.Controls3.CustomTextBox
+    Friend WithEvents MyTextBox2 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents TextBox8 As Global.App.Controls3.CustomTextBox
-    Friend WithEvents TextBox3 As Global.App.Controls3.CustomTextBox
+    Friend WithEvents MyTextBox8 As Global.App.Controls3.CustomTextBox
+    Friend WithEvents MyTextBox3 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
-    Friend WithEvents TextBox7 As Global.App.Controls3.CustomTextBox
-    Friend WithEvents TextBox4 As Global.App.Controls3.CustomTextBox
+    Friend WithEvents MyTextBox7 As Global.App.Controls3.CustomTextBox
+    Friend WithEvents MyTextBox4 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents TextBox6 As Global.App.Controls3.CustomTextBox
+    Friend WithEvents MyTextBox6 As Global.App.Controls3.CustomTextBox
     Friend WithEvents MyTextBox5 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents PngButton1 As Global.dz.ImageButton

@@ -2,30 +2,84 @@ Namespace App.Ui2
 Partial Friend Class ConfigForm
     Inherits ae.BaseForm
 
+    Public Sub New(ByVal record As bm.WorkerResult)
+        InitializeComponent()
+        _pendingState = record
+    End Sub
+
+    ''' <summary>
+    ''' Shows the source record as the sibling split dialog does, then reads the combos' lists.
+    ''' </summary>
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
+        Dim r As bm.WorkerResult = CType(_pendingState, bm.WorkerResult)
+        MyTextBox1.Text = r.Key1
+        MyTextBox2.Text = r.Key2
+        MyTextBox3.Text = r.Key3
+        MyTextBox4.Text = r.Key4
+        MyTextBox5.Text = r.Key5
+        MyTextBox7.Text = r.Amount1
+        MyTextBox6.Text = r.Key6
+        MyTextBox8.Text = r.Amount2
+        MyTextBox9.Text = r.Amount3
+        MyTextBox10.Text = r.Amount4
+        MyTextBox11.Text = r.Key1
+        MyTextBox12.Text = r.Key2
+        MyComboBox1.Text = r.Key3
+        MyComboBox2.Text = r.Key4
+        MyComboBox3.Text = r.Key5
+        MyComboBox4.Text = r.Key6
+        Label25.Text = r.Key6
+        Label26.Text = r.Key6
+        If Not BackgroundWorker1.IsBusy Then
+            BackgroundWorker1.RunWorkerAsync(New String() {MyTextBox11.Text, MyTextBox12.Text})
+        End If
+    End Sub
+
+    Private Sub OnWorkerDoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        Dim keys As String() = CType(e.Argument, String())
+        Dim lists As String()() = New String(3)() {}
+        If Not Tokens.DataAccess15.TryReadRecordPair(lists(0), keys(0), keys(1)) Then lists(0) = New String(0) {}
+        If Not Tokens.DataAccess15.TryReadNamedRecord(lists(1), keys(0), keys(1)) Then lists(1) = New String(0) {}
+        If Not Tokens.DataAccess15.TryReadSequence(lists(2), keys(0), keys(1)) Then lists(2) = New String(0) {}
+        If Not Tokens.DataAccess15.TryReadBatch(lists(3), keys(0), keys(1)) Then lists(3) = New String(0) {}
+        e.Result = lists
+    End Sub
+
+    Private Sub OnWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        Dim lists As String()() = CType(e.Result, String()())
+        Dim combos As ComboBox() = {MyComboBox1, MyComboBox2, MyComboBox3, MyComboBox4}
+        For k As Integer = 0 To 3
+            combos(k).Items.Clear()
+            For i As Integer = 1 To UBound(lists(k))
+                combos(k).Items.Add(lists(k)(i))
+            Next
+        Next
+    End Sub
+
     ''' <summary>
     ''' Moves an amount between two records after the user confirms: MyTextBox17 is taken from the
     ''' outgoing record and MyTextBox18 is added to the incoming one. Each check that fails shows
     ''' its own message and leaves the form open, so the user can correct the entry and try again.
     ''' </summary>
-    Private Sub PopulateFields(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub PopulateFields(ByVal e As Object, ByVal o As EventArgs) Handles Button2.Click
         Dim defaults As New App.Settings.SessionDefaults
         ' This lookup gets the same six arguments that InvokeSessionGzj gets below. Its fields
         ' become the new incoming record if that lookup returns nothing.
-        defaults = CallLegacyFunction(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text)
+        defaults = Tokens.DataAccess15.ReadRecordWithArgs(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text)
         ' An empty Locale stops the whole operation. It is also the value written to gya when a
         ' new incoming record is created.
         If defaults.Locale <> "" Then
             ' Taken together, these checks require 0 < MyTextBox18 < MyTextBox17 <= MyTextBox7.
             ' For example, 100 / 20 / 5 passes; 100 / 20 / 20 fails the strict check on the next
             ' line.
-            If ParseDouble(MyTextBox7.Text) >= ParseDouble(MyTextBox17.Text) Then
-                If ParseDouble(MyTextBox17.Text) > ParseDouble(MyTextBox18.Text) Then
+            If Val(MyTextBox7.Text) >= Val(MyTextBox17.Text) Then
+                If Val(MyTextBox17.Text) > Val(MyTextBox18.Text) Then
                     ' MyTextBox6 is written to the outgoing record and MyComboBox4 is passed to
                     ' the incoming lookup, and the two must differ.
                     If MyTextBox6.Text <> MyComboBox4.Text Then
                         ' Zero or a negative amount is refused here, so the incoming balance never
                         ' goes down.
-                        If ParseDouble(MyTextBox18.Text) > 0 Then
+                        If Val(MyTextBox18.Text) > 0 Then
                             Dim confirm As New App.Dialogs.StartupDialog(MyTextBox1.Text & Resources2.ResourceStrings.ahak(7790) & MyTextBox17.Text & Resources2.ResourceStrings.ahak(7790) & MyTextBox6.Text & Resources2.ResourceStrings.ahak(34174) & MyTextBox18.Text & Resources2.ResourceStrings.ahak(7790) & MyComboBox4.Text, Resources2.ResourceStrings.ahak(12258))
                             ' Any result other than OK ends the handler silently: nothing has been
                             ' written yet and no message is shown.
@@ -33,28 +87,28 @@ Partial Friend Class ConfigForm
                                 ' The outgoing record is filled only from gya to gyg. Its amount
                                 ' is recomputed from the form, not read back from storage.
                                 Dim outgoing As New bm.WorkerResult
-                                outgoing.gya = MyTextBox1.Text
-                                outgoing.gyb = MyTextBox2.Text
-                                outgoing.gyc = MyTextBox3.Text
-                                outgoing.gyd = MyTextBox4.Text
-                                outgoing.gye = MyTextBox5.Text
-                                outgoing.gyg = MyTextBox6.Text
+                                outgoing.Key1 = MyTextBox1.Text
+                                outgoing.Key2 = MyTextBox2.Text
+                                outgoing.Key3 = MyTextBox3.Text
+                                outgoing.Key4 = MyTextBox4.Text
+                                outgoing.Key5 = MyTextBox5.Text
+                                outgoing.Key6 = MyTextBox6.Text
                                 ' With MyTextBox7 = 100 and MyTextBox17 = 20, gyf is set to 80.
-                                outgoing.gyf = ParseDouble(MyTextBox7.Text) - ParseDouble(MyTextBox17.Text)
+                                outgoing.Amount1 = Val(MyTextBox7.Text) - Val(MyTextBox17.Text)
                                 ' The outgoing record is written first. If that fails, the
                                 ' incoming record is never looked up or touched.
-                                If IsValidSessionGzo(outgoing) Then
+                                If DataAccess6.AccessDataGateway.SaveRecordAmount(outgoing) Then
                                     Dim incoming As New bm.WorkerResult
                                     ' This runs only after the outgoing update has succeeded. Both
                                     ' failure branches below only show a message.
-                                    incoming = InvokeSessionGzj(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text)
+                                    incoming = DataAccess6.AccessDataGateway.LoadRecordFromFields(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text)
                                     ' A non-empty gya means an incoming record already exists, so
                                     ' it is updated; otherwise a new one is built.
-                                    If incoming.gya <> "" Then
+                                    If incoming.Key1 <> "" Then
                                         ' This adds to the stored amount. For example, a stored 50
                                         ' plus MyTextBox18 = 5 is saved as 55.
-                                        incoming.gyf = incoming.gyf + ParseDouble(MyTextBox18.Text)
-                                        If IsValidSessionGzo(incoming) Then
+                                        incoming.Amount1 = incoming.Amount1 + Val(MyTextBox18.Text)
+                                        If DataAccess6.AccessDataGateway.SaveRecordAmount(incoming) Then
                                             Dim tip As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.ahak(34188), Resources2.ResourceStrings.ahak(3964))
                                             tip.ShowDialog()
                                             ' Setting DialogResult on a form shown with ShowDialog
@@ -69,24 +123,24 @@ Partial Friend Class ConfigForm
                                         ' A missing incoming record is created from the looked-up
                                         ' defaults. Its opening amount is just MyTextBox18, and
                                         ' IsSessionGzk is used in place of IsValidSessionGzo.
-                                        incoming.gya = defaults.Locale
-                                        incoming.gyb = defaults.Currency
-                                        incoming.gyc = defaults.TimeZone
-                                        incoming.gyd = defaults.Language
-                                        incoming.gye = defaults.Encoding
+                                        incoming.Key1 = defaults.Locale
+                                        incoming.Key2 = defaults.Currency
+                                        incoming.Key3 = defaults.TimeZone
+                                        incoming.Key4 = defaults.Language
+                                        incoming.Key5 = defaults.Encoding
                                         ' A new record starts at the moved amount only. For
                                         ' example, MyTextBox18 = 5 gives gyf = 5.
-                                        incoming.gyf = ParseDouble(MyTextBox18.Text)
-                                        incoming.gyg = defaults.Culture
-                                        incoming.gyh = defaults.Opacity
-                                        incoming.gyi = defaults.Scale
-                                        incoming.gyj = defaults.Volume
-                                        incoming.gyk = defaults.Theme
-                                        incoming.gyl = defaults.Region
-                                        incoming.gyn = defaults.Brightness
-                                        incoming.gyo = defaults.tab
+                                        incoming.Amount1 = Val(MyTextBox18.Text)
+                                        incoming.Key6 = defaults.Culture
+                                        incoming.Amount2 = defaults.Opacity
+                                        incoming.Amount3 = defaults.Scale
+                                        incoming.Amount4 = defaults.Volume
+                                        incoming.Text1 = defaults.Theme
+                                        incoming.Text2 = defaults.Region
+                                        incoming.Amount5 = defaults.Brightness
+                                        incoming.Text4 = defaults.Remark
                                         ' This branch sets every field from gya to gyo except gym.
-                                        If IsSessionGzk(incoming) Then
+                                        If DataAccess6.AccessDataGateway.InsertRecord(incoming) Then
                                             Dim tip As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.ahak(34188), Resources2.ResourceStrings.ahak(3964))
                                             tip.ShowDialog()
                                             Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -125,18 +179,18 @@ Partial Friend Class ConfigForm
     ''' <summary>
     ''' Returns No, not OK, so the caller can tell a cancel apart from a completed transfer.
     ''' </summary>
-    Private Sub OnCancelClicked(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub OnCancelClicked(ByVal e As Object, ByVal o As EventArgs) Handles Button1.Click
         Me.DialogResult = Windows.Forms.DialogResult.No
-        CloseForm(Me)
+        Me.Close()
     End Sub
 
     ''' <summary>
     ''' This does the same as OnCancelClicked but for the MouseClick event. If both events are wired
     ''' to one control, both handlers run.
     ''' </summary>
-    Private Sub OnCancelMouseClick(ByVal e As Object, ByVal o As MouseEventArgs)
+    Private Sub OnCancelMouseClick(ByVal e As Object, ByVal o As MouseEventArgs) Handles PngButton1.MouseClick
         Me.DialogResult = Windows.Forms.DialogResult.No
-        CloseForm(Me)
+        Me.Close()
     End Sub
 
     ''' <summary>
@@ -160,7 +214,7 @@ Partial Friend Class ConfigForm
     ''' InvalidCastException at the cast, before any field is assigned.
     ''' </summary>
     Friend Shared Sub AssignWorker(ByVal e As Object, ByVal o As Object)
-        CType(e, ConfigForm).SetWorker(CType(o, System.ComponentModel.BackgroundWorker))
+        CType(e, ConfigForm).BackgroundWorker1 = CType(o, System.ComponentModel.BackgroundWorker)
     End Sub
 
     Friend Shared Sub SetPngButton1(ByVal e As Object, ByVal o As Object)
@@ -492,15 +546,15 @@ Partial Friend Class ConfigForm
     ''' at the cast.
     ''' </summary>
     Friend Shared Sub LoadPictureImage(ByVal e As Object, ByVal o As Object)
-        CType(e, dz.ImageButton).qos(CType(o, Image))
+        CType(e, dz.ImageButton).FocusedImage = (CType(o, Image))
     End Sub
 
     Friend Shared Sub SetPictureCaption(ByVal e As Object, ByVal o As Object)
-        CType(e, dz.ImageButton).qou(CType(o, String))
+        CType(e, dz.ImageButton).Caption = (CType(o, String))
     End Sub
 
     Friend Shared Sub LoadPictureBitmap(ByVal e As Object, ByVal o As Object)
-        CType(e, dz.ImageButton).qoq(CType(o, Image))
+        CType(e, dz.ImageButton).HoverImage = (CType(o, Image))
     End Sub
 
 End Class
