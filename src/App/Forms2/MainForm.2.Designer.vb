@@ -10,7 +10,6 @@ Partial Friend Class MainForm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me._components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm))
         Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.DetailsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -162,9 +161,9 @@ Partial Friend Class MainForm
         Me.MyTextBox1.Location = New System.Drawing.Point(0, 3)
         Me.MyTextBox1.MaxLength = 200
         Me.MyTextBox1.Name = ResourceStrings.GetString(12662)
-        Me.MyTextBox1.FieldOptionsText = ResourceStrings.GetString(35218)
-        Me.MyTextBox1.FieldOptionsFlagV = True
-        Me.MyTextBox1.FieldOptionsFlagT = True
+        Me.MyTextBox1.PromptText = ResourceStrings.GetString(35218)
+        Me.MyTextBox1.ShowPrompt = True
+        Me.MyTextBox1.CustomMenuEnabled = True
         Me.MyTextBox1.Size = New System.Drawing.Size(125, 21)
         Me.MyTextBox1.TabIndex = 0
         Me.MyTextBox1.Text = ResourceStrings.GetString(35218)
@@ -218,10 +217,10 @@ Partial Friend Class MainForm
         Me.MtSplitter1.Location = New System.Drawing.Point(708, 0)
         Me.MtSplitter1.Name = ResourceStrings.GetString(6906)
         Me.MtSplitter1.Size = New System.Drawing.Size(4, 516)
-        Me.MtSplitter1.CellAppearanceBackColor = System.Drawing.Color.Transparent
-        Me.MtSplitter1.CellAppearanceForeColor = System.Drawing.Color.FromArgb(CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer))
-        Me.MtSplitter1.CellAppearanceBorderColor = System.Drawing.SystemColors.ButtonHighlight
-        Me.MtSplitter1.CellAppearanceFontSize = 90.0!
+        Me.MtSplitter1.BorderColor = System.Drawing.Color.Transparent
+        Me.MtSplitter1.DarkColor = System.Drawing.Color.FromArgb(CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer))
+        Me.MtSplitter1.LightColor = System.Drawing.SystemColors.ButtonHighlight
+        Me.MtSplitter1.GradientAngle = 90.0!
         Me.MtSplitter1.TabIndex = 10
         Me.MtSplitter1.TabStop = False
         '
@@ -271,13 +270,13 @@ Partial Friend Class MainForm
         Me.MyTextBox4.Location = New System.Drawing.Point(213, 50)
         Me.MyTextBox4.Name = ResourceStrings.GetString(19768)
         Me.MyTextBox4.ShortcutsEnabled = False
-        Me.MyTextBox4.FieldOptionsText = ""
-        Me.MyTextBox4.FieldOptionsFlagT = True
+        Me.MyTextBox4.PromptText = ""
+        Me.MyTextBox4.CustomMenuEnabled = True
         Me.MyTextBox4.Size = New System.Drawing.Size(169, 21)
         Me.MyTextBox4.TabIndex = 5
         Me.MyTextBox4.Text = ResourceStrings.GetString(35304)
         Me.MyTextBox4.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
-        Me.MyTextBox4.FieldOptionsKind = Global.App.Controls3.CustomTextBox.TextDataType.Number
+        Me.MyTextBox4.DataType = Global.App.Controls3.CustomTextBox.TextDataType.Num
         '
         'MyComboBox2
         '
@@ -287,7 +286,7 @@ Partial Friend Class MainForm
         Me.MyComboBox2.Items.AddRange(New Object() {ResourceStrings.GetString(35312), ResourceStrings.GetString(35342), ResourceStrings.GetString(35372)})
         Me.MyComboBox2.Location = New System.Drawing.Point(71, 50)
         Me.MyComboBox2.Name = ResourceStrings.GetString(33834)
-        Me.MyComboBox2.LabelOptionsText = ""
+        Me.MyComboBox2.HintText = ""
         Me.MyComboBox2.Size = New System.Drawing.Size(135, 20)
         Me.MyComboBox2.TabIndex = 4
         '
@@ -315,8 +314,8 @@ Partial Friend Class MainForm
         '
         Me.MyTextBox3.Location = New System.Drawing.Point(423, 16)
         Me.MyTextBox3.Name = ResourceStrings.GetString(19724)
-        Me.MyTextBox3.FieldOptionsText = ""
-        Me.MyTextBox3.FieldOptionsFlagT = True
+        Me.MyTextBox3.PromptText = ""
+        Me.MyTextBox3.CustomMenuEnabled = True
         Me.MyTextBox3.Size = New System.Drawing.Size(274, 21)
         Me.MyTextBox3.TabIndex = 3
         '
@@ -334,8 +333,8 @@ Partial Friend Class MainForm
         '
         Me.MyTextBox2.Location = New System.Drawing.Point(259, 16)
         Me.MyTextBox2.Name = ResourceStrings.GetString(12856)
-        Me.MyTextBox2.FieldOptionsText = ""
-        Me.MyTextBox2.FieldOptionsFlagT = True
+        Me.MyTextBox2.PromptText = ""
+        Me.MyTextBox2.CustomMenuEnabled = True
         Me.MyTextBox2.Size = New System.Drawing.Size(123, 21)
         Me.MyTextBox2.TabIndex = 2
         '
@@ -357,9 +356,9 @@ Partial Friend Class MainForm
         Me.MyComboBox1.FormattingEnabled = True
         Me.MyComboBox1.Location = New System.Drawing.Point(71, 16)
         Me.MyComboBox1.Name = ResourceStrings.GetString(33860)
-        Me.MyComboBox1.LabelOptionsText = ""
-        Me.MyComboBox1.LabelOptionsFlagP = True
-        Me.MyComboBox1.LabelOptionsFlagO = True
+        Me.MyComboBox1.HintText = ""
+        Me.MyComboBox1.ShowContextMenu = True
+        Me.MyComboBox1.AutoCompleteEnabled = True
         Me.MyComboBox1.Size = New System.Drawing.Size(135, 20)
         Me.MyComboBox1.TabIndex = 1
         '
@@ -513,10 +512,10 @@ Partial Friend Class MainForm
         Me.MtSplitter2.Location = New System.Drawing.Point(0, 85)
         Me.MtSplitter2.Name = ResourceStrings.GetString(22888)
         Me.MtSplitter2.Size = New System.Drawing.Size(708, 4)
-        Me.MtSplitter2.CellAppearanceBackColor = System.Drawing.Color.Transparent
-        Me.MtSplitter2.CellAppearanceForeColor = System.Drawing.Color.FromArgb(CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer))
-        Me.MtSplitter2.CellAppearanceBorderColor = System.Drawing.SystemColors.ButtonHighlight
-        Me.MtSplitter2.CellAppearanceFontSize = 90.0!
+        Me.MtSplitter2.BorderColor = System.Drawing.Color.Transparent
+        Me.MtSplitter2.DarkColor = System.Drawing.Color.FromArgb(CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer))
+        Me.MtSplitter2.LightColor = System.Drawing.SystemColors.ButtonHighlight
+        Me.MtSplitter2.GradientAngle = 90.0!
         Me.MtSplitter2.TabIndex = 13
         Me.MtSplitter2.TabStop = False
         '
@@ -533,14 +532,14 @@ Partial Friend Class MainForm
         'MyProgress1
         '
         Me.MyProgress1.BackColor = System.Drawing.Color.FromArgb(CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer))
-        Me.MyProgress1.BackgroundImage = CType(resources.GetObject(ResourceStrings.GetString(35506)), System.Drawing.Image)
-        Me.MyProgress1.FloatValue = 0.0!
-        Me.MyProgress1.BoolValue = False
+        Me.MyProgress1.BackgroundImage = Global.My.Resources.Resources.ButtonImage
+        Me.MyProgress1.Percentage = 0.0!
+        Me.MyProgress1.ShowPercentage = False
         Me.MyProgress1.Location = New System.Drawing.Point(248, 130)
         Me.MyProgress1.Name = ResourceStrings.GetString(35564)
-        Me.MyProgress1.LongValue = CType(0, Long)
-        Me.MyProgress1.StringValueA = ResourceStrings.GetString(35590)
-        Me.MyProgress1.StringValueB = Nothing
+        Me.MyProgress1.SpinTicks = CType(0, Long)
+        Me.MyProgress1.Caption = ResourceStrings.GetString(35590)
+        Me.MyProgress1.Subtitle = Nothing
         Me.MyProgress1.Size = New System.Drawing.Size(267, 79)
         Me.MyProgress1.TabIndex = 9
         Me.MyProgress1.Visible = False

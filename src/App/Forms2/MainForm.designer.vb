@@ -19,7 +19,7 @@ Partial Class MainForm
     Private _components As Object
 
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents 详细信息ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DetailsMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents Splitter4 As System.Windows.Forms.Splitter
     Friend WithEvents Splitter2 As System.Windows.Forms.Splitter
@@ -31,9 +31,9 @@ Partial Class MainForm
     Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
     Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents 拆分ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents 合并ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MergeMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BackgroundWorker3 As System.ComponentModel.BackgroundWorker
     Friend WithEvents BackgroundWorker4 As System.ComponentModel.BackgroundWorker
     Friend WithEvents BackgroundWorker5 As System.ComponentModel.BackgroundWorker
@@ -42,7 +42,7 @@ Partial Class MainForm
     Friend WithEvents BackgroundWorker8 As System.ComponentModel.BackgroundWorker
     Friend WithEvents BackgroundWorker9 As System.ComponentModel.BackgroundWorker
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents 删除记录ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteRecordMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MtSplitter1 As LayoutHosts.Splitter3D
     Friend WithEvents Panel5 As System.Windows.Forms.Panel
     Friend WithEvents Button4 As System.Windows.Forms.Button

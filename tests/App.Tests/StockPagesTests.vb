@@ -1,0 +1,182 @@
+Imports App
+Imports App.Dialogs
+Imports App.Ui
+Imports Mono.Data.Sqlite
+
+''' <summary>
+''' Purchase, return and inventory pages, the Excel export and the stock dialogs, over a database
+''' made from the shipped schema.
+''' </summary>
+Public Class StockPagesTests
+    Implements IDisposable
+
+    Private ReadOnly _path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+
+    Public Sub New()
+        SqliteConnection.CreateFile(_path)
+        Execute(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "schema.sql")))
+        Assert.True(Gateway.TryConnect(_path, ""))
+    End Sub
+
+    Private Shared ReadOnly Property Gateway As App.Data2.DatabaseGateway
+        Get
+            Return CType(AppStartup.Database, App.Data2.DatabaseGateway)
+        End Get
+    End Property
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Gateway.GetOleDbConnection().Close()
+        IO.File.Delete(_path)
+    End Sub
+
+    Private Sub Execute(sql As String, ParamArray values As Object())
+        Using connection As New SqliteConnection("Data Source=" & _path)
+            connection.Open()
+            Using command As New SqliteCommand(sql, connection)
+                For i As Integer = 0 To values.Length - 1
+                    command.Parameters.AddWithValue("@p" & i, values(i))
+                Next
+                command.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Answers every message and confirmation the code opens while a test runs: confirmations get
+    ''' the answer given, messages are closed. Each dialog's kind is kept in order.
+    ''' </summary>
+    Private NotInheritable Class DialogAnswerer
+        Implements IDisposable
+        Private ReadOnly _timer As New Timer With {.Interval = 50}
+        Public ReadOnly Seen As New List(Of String)
+        Public Sub New(confirm As Boolean)
+            AddHandler _timer.Tick, Sub()
+                                        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                            If TypeOf open Is WelcomeDialog Then
+                                                Seen.Add("message")
+                                                CType(open, WelcomeDialog).Button1.PerformClick()
+                                            ElseIf TypeOf open Is StartupDialog Then
+                                                Seen.Add("confirm")
+                                                If confirm Then CType(open, StartupDialog).CommandLink1.PerformClick() Else open.Close()
+                                            ElseIf open.Modal AndAlso TypeOf open Is App.Forms3.ConfigForm Then
+                                                Seen.Add("split:" & CType(open, App.Forms3.ConfigForm).MyTextBox1.Text)
+                                                open.Close()
+                                            ElseIf open.Modal AndAlso TypeOf open Is App.Ui2.ConfigForm Then
+                                                Seen.Add("merge:" & CType(open, App.Ui2.ConfigForm).MyTextBox1.Text)
+                                                open.Close()
+                                            End If
+                                        Next
+                                    End Sub
+            _timer.Start()
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _timer.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>A stock row in the column order of the stock table (bm.WorkerResult).</summary>
+    Private Shared Function StockTable() As DataTable
+        Dim table As New DataTable()
+        For Each name As String In {"Id", "Key1", "Key2", "Key3", "Key4", "Key5", "Amount1", "Key6", "Amount2", "Amount3", "Amount4", "Text1", "Text2", "Text3", "Amount5", "Text4"}
+            table.Columns.Add(name)
+        Next
+        table.Rows.Add(1, "可乐", "饮料", "330ml", "罐", "百事", 24, "箱", 40, 50, 1, "", "", "", 0, "")
+        table.Rows.Add(2, "雪碧", "饮料", "330ml", "罐", "可口", 6, "箱", 38, 48, 1, "", "", "", 0, "")
+        Return table
+    End Function
+
+    ''' <summary>Opens a page as the main window does: as a page of its tab control.</summary>
+    Private Shared Function OpenAsPage(page As Form, host As Form) As k.PrintBinding
+        Dim tabs As New TabControls.CustomTabControl() With {.Dock = DockStyle.Fill}
+        host.Controls.Add(tabs)
+        host.Show()
+        Return tabs.TabPages.Add(page)
+    End Function
+
+    Private Shared Sub WaitFor(worker As ComponentModel.BackgroundWorker)
+        Do
+            Application.DoEvents()
+        Loop While worker.IsBusy
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesAnXlsFileThatNpoiReadsBackWithTheGridsRows()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xls")
+        Using host As New Form(), grid As New DataGridView()
+            host.Controls.Add(grid)
+            grid.DataSource = StockTable()
+            host.Show()
+            Assert.True(DataExport.ExportHelper.ExportTable(grid, file))
+        End Using
+        Dim read As Boolean
+        Dim table As DataTable = DataExport.ExportHelper.ReadWorkbookToTable(file, read)
+        IO.File.Delete(file)
+        Assert.True(read)
+        Assert.Equal(2, table.Rows.Count)
+        Assert.Equal({"2", "雪碧", "6", "箱"}, {table.Rows(1)("Id"), table.Rows(1)("Key1"), table.Rows(1)("Amount1"), table.Rows(1)("Key6")})
+    End Sub
+
+    <Fact>
+    Public Sub ThirdOrderPageOpensEmptyAsATab()
+        Using host As New Form()
+            Dim page As New App2.DataImportForm()
+            Dim binding As k.PrintBinding = OpenAsPage(page, host)
+            Assert.Same(page, binding.Form)
+            Assert.True(page.Visible)
+            Assert.Equal(0, page.DataGridView1.Rows.Count)
+            Assert.Same(page.ContextMenuStrip2, page.DataGridView1.ContextMenuStrip)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InventoryPageOpensTheSplitAndMergeDialogsOnTheCurrentRowAndDropsADeletedRow()
+        Using host As New Form(), answers As New DialogAnswerer(False)
+            Dim page As New App.Forms2.MainForm()
+            OpenAsPage(page, host)
+            page.DataGridView1.DataSource = StockTable()
+            page.DataGridView1.CurrentCell = page.DataGridView1.Rows(1).Cells(1)
+            page.SplitMenuItem.PerformClick()
+            page.MergeMenuItem.PerformClick()
+            Assert.Equal({"split:雪碧", "merge:雪碧"}, answers.Seen)
+            page.ise(0)
+            Assert.Equal(1, page.DataGridView1.Rows.Count)
+            Assert.Equal("1", page.Label12.Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Both unit dialogs find the goods record by the six keys, then refuse to take out more than
+    ''' the stock on hand, before any confirmation or write; within the stock they ask to confirm.
+    ''' </summary>
+    <Fact>
+    Public Sub UnitDialogsRefuseToTakeMoreThanTheStockOnHand()
+        Execute("insert into CheckAd (ADCode, Type, Price, ContentFreq, OpenTime, Period, Status) values ('可乐', '饮料', '330ml', '罐', '百事', '瓶', '1')")
+        Dim record As New bm.WorkerResult With {.Id = 1, .Key1 = "可乐", .Key2 = "饮料", .Key3 = "330ml", .Key4 = "罐", .Key5 = "百事", .Amount1 = 5, .Key6 = "箱"}
+        Using split As New App.Forms3.ConfigForm(record), answers As New DialogAnswerer(False)
+            split.Show()
+            WaitFor(split.BackgroundWorker1)
+            split.MyComboBox4.Text = "瓶"
+            split.MyTextBox17.Text = "6"
+            split.MyTextBox18.Text = "144"
+            split.Button2.PerformClick()
+            split.MyTextBox17.Text = "2"
+            split.Button2.PerformClick()
+            Assert.Equal({"message", "confirm"}, answers.Seen)
+            Assert.Equal(DialogResult.None, split.DialogResult)
+        End Using
+        Using merge As New App.Ui2.ConfigForm(record), answers As New DialogAnswerer(False)
+            merge.Show()
+            WaitFor(merge.BackgroundWorker1)
+            merge.MyComboBox4.Text = "瓶"
+            merge.MyTextBox17.Text = "6"
+            merge.MyTextBox18.Text = "1"
+            merge.Button2.PerformClick()
+            merge.MyTextBox17.Text = "2"
+            merge.Button2.PerformClick()
+            Assert.Equal({"message", "confirm"}, answers.Seen)
+            Assert.Equal(DialogResult.None, merge.DialogResult)
+        End Using
+    End Sub
+
+End Class
