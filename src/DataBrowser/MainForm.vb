@@ -54,8 +54,8 @@ Partial Class MainForm
         BackgroundWorker1.WorkerSupportsCancellation = True
         ' While a load is running, further refresh requests are ignored rather than queued.
         If Not BackgroundWorker1.IsBusy Then
-            MyProgress1.SetSpinTicks(0)
-            MyProgress1.SetSubtitle("")
+            MyProgress1.SpinTicks = 0
+            MyProgress1.Subtitle = ""
             MyProgress1.PositionControls()
             MyProgress1.Visible = True
             BackgroundWorker1.RunWorkerAsync()
@@ -84,6 +84,31 @@ Partial Class MainForm
         MyProgress1.Visible = False
     End Sub
 
+    ''' <summary>
+    ''' The list for the date range in the two pickers: keys and values in slots 1 to UBound.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        IsShow = DataAccess4.OleDbHelper.QueryByDateRange(GridData, ValueData, FromPicker, ToPicker)
+    End Sub
+
+    ''' <summary>
+    ''' The list for the search text, filled as BackgroundWorker1_DoWork fills it.
+    ''' </summary>
+    Private Sub BackgroundWorker3_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        IsShow = DataAccess4.OleDbHelper.QueryByKey(GridData, ValueData, SearchText)
+    End Sub
+
+    ''' <summary>
+    ''' A right click makes the cell under the mouse current, so the grid's menu acts on its row.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+            myrow = e.RowIndex
+            myCell = e.ColumnIndex
+            DataGridView1.CurrentCell = DataGridView1.Rows(myrow).Cells(myCell)
+        End If
+    End Sub
+
     Private Sub BackDataDo(ByVal vdt As DataTable, ByVal e As System.EventArgs)
         DataGridView1.DataSource = vdt
         Label9.Text = CStr(DataGridView1.RowCount)
@@ -104,8 +129,8 @@ Partial Class MainForm
                 ' The record fields above are already filled, so a click while the grid is loading
                 ' changes the fields but not the grid.
                 If Not BackgroundWorker2.IsBusy Then
-                    MyProgress1.SetSpinTicks(0)
-                    MyProgress1.SetSubtitle("")
+                    MyProgress1.SpinTicks = 0
+                    MyProgress1.Subtitle = ""
                     MyProgress1.PositionControls()
                     MyProgress1.Visible = True
                     BackgroundWorker2.RunWorkerAsync()
@@ -144,7 +169,7 @@ Partial Class MainForm
 
     Private Sub ShowRecord(ByVal record As be.SessionRecord)
         MyTextBox1.Text = record.Label
-        MyTextBox2.Text = CStr(record.RecordTime)
+        MyTextBox2.Text = CStr(record.OrderDate)
         MyTextBox3.Text = record.Note
         MyTextBox4.Text = CStr(record.Amount)
         MyTextBox5.Text = CStr(record.Total)
@@ -162,19 +187,19 @@ Partial Class MainForm
     Private Function ReadGridRow(ByVal rowIndex As Integer) As bg.GridRow
         Dim row As bg.GridRow
         row = New bg.GridRow()
-        row.Column0 = CStr(Me.DataGridView1.Rows(rowIndex).Cells(0).Value)
-        row.Column1 = CStr(Me.DataGridView1.Rows(rowIndex).Cells(1).Value)
-        row.Column2 = CStr(Me.DataGridView1.Rows(rowIndex).Cells(2).Value)
-        row.Column3 = CStr(Me.DataGridView1.Rows(rowIndex).Cells(3).Value)
-        row.Column4 = CStr(Me.DataGridView1.Rows(rowIndex).Cells(4).Value)
+        row.Title = CStr(Me.DataGridView1.Rows(rowIndex).Cells(0).Value)
+        row.Prefix = CStr(Me.DataGridView1.Rows(rowIndex).Cells(1).Value)
+        row.Suffix = CStr(Me.DataGridView1.Rows(rowIndex).Cells(2).Value)
+        row.Notes = CStr(Me.DataGridView1.Rows(rowIndex).Cells(3).Value)
+        row.Summary = CStr(Me.DataGridView1.Rows(rowIndex).Cells(4).Value)
         ' Val reads leading digits and gives 0 when there are none; "12abc" gives 12.
-        row.Column5 = Val(Me.DataGridView1.Rows(rowIndex).Cells(5).Value)
-        row.Column6 = CStr(Me.DataGridView1.Rows(rowIndex).Cells(6).Value)
-        row.Column7 = Val(Me.DataGridView1.Rows(rowIndex).Cells(7).Value)
-        row.Column8 = Val(Me.DataGridView1.Rows(rowIndex).Cells(8).Value)
-        row.Column9 = CStr(Me.DataGridView1.Rows(rowIndex).Cells(9).Value)
+        row.Ratio = Val(Me.DataGridView1.Rows(rowIndex).Cells(5).Value)
+        row.Caption = CStr(Me.DataGridView1.Rows(rowIndex).Cells(6).Value)
+        row.Weight = Val(Me.DataGridView1.Rows(rowIndex).Cells(7).Value)
+        row.Scale = Val(Me.DataGridView1.Rows(rowIndex).Cells(8).Value)
+        row.Footer = CStr(Me.DataGridView1.Rows(rowIndex).Cells(9).Value)
         ' CLng, unlike Val, raises an error for text that is not a number.
-        row.Column10 = CLng(Me.DataGridView1.Rows(rowIndex).Cells(10).Value)
+        row.Ticks = CLng(Me.DataGridView1.Rows(rowIndex).Cells(10).Value)
         Return row
     End Function
 

@@ -35,8 +35,8 @@ Partial Class DataBrowserForm
         BackgroundWorker1.WorkerSupportsCancellation = True
         ' RunWorkerAsync throws if the worker is already busy, so every start is guarded.
         If Not BackgroundWorker1.IsBusy Then
-            MyProgress1.SetSpinTicks(0)
-            MyProgress1.SetSubtitle("")
+            MyProgress1.SpinTicks = 0
+            MyProgress1.Subtitle = ""
             MyProgress1.PositionControls()
             MyProgress1.Visible = True
             BackgroundWorker1.RunWorkerAsync()
@@ -69,8 +69,8 @@ Partial Class DataBrowserForm
             ' If a load is already running, the panel still shows the new item, but no new grid
             ' load starts for this click.
             If Not BackgroundWorker2.IsBusy Then
-                MyProgress1.SetSpinTicks(0)
-                MyProgress1.SetSubtitle("")
+                MyProgress1.SpinTicks = 0
+                MyProgress1.Subtitle = ""
                 MyProgress1.PositionControls()
                 MyProgress1.Visible = True
                 BackgroundWorker2.RunWorkerAsync()
@@ -92,8 +92,8 @@ Partial Class DataBrowserForm
         BackgroundWorker1.WorkerReportsProgress = True
         BackgroundWorker1.WorkerSupportsCancellation = True
         If Not BackgroundWorker1.IsBusy Then
-            MyProgress1.SetSpinTicks(0)
-            MyProgress1.SetSubtitle("")
+            MyProgress1.SpinTicks = 0
+            MyProgress1.Subtitle = ""
             MyProgress1.PositionControls()
             MyProgress1.Visible = True
             BackgroundWorker1.RunWorkerAsync()
@@ -137,6 +137,22 @@ Partial Class DataBrowserForm
     Private hisvalues As String()
     Private his_selectnum As Boolean
 
+    ''' <summary>
+    ''' The list for the months in the two pickers: keys and values in slots 1 to UBound.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs)
+        his_selectnum = Checks.OleDbRecordLoader.LoadRowsByDateRange(histable, hisvalues, DateTimePicker1, DateTimePicker2)
+    End Sub
+
+    ''' <summary>
+    ''' A right click makes the cell under the mouse current, so the grid's menu acts on its row.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs)
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+            DataGridView1.CurrentCell = DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
+        End If
+    End Sub
+
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         ListView1.Items.Clear()
         If his_selectnum Then
@@ -160,11 +176,11 @@ Partial Class DataBrowserForm
     Private Sub ShowInPanel(ByVal record As Timing2.TimeStamps)
         MyTextBox1.Text = record.Title
         MyTextBox2.Text = record.Note
-        MyTextBox3.Text = record.Code
+        MyTextBox3.Text = record.Detail
         MyTextBox5.Text = record.Remark
         MyTextBox6.Text = CStr(record.Weight)
-        MyTextBox7.Text = CStr(record.Price)
-        MyTextBox8.Text = CStr(record.StampTime)
+        MyTextBox7.Text = CStr(record.Scale)
+        MyTextBox8.Text = CStr(record.EntryDate)
     End Sub
 End Class
 End Namespace
