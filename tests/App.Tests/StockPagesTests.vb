@@ -72,7 +72,19 @@ Public Class StockPagesTests
         Public Sub Dispose() Implements IDisposable.Dispose
             _timer.Dispose()
         End Sub
-    End Class
+        <Fact>
+    Public Sub NameListEditorRefusesAnEmptyName()
+        Using editor As New App.Forms5.MainForm(), answers As New DialogAnswerer(True)
+            editor.Show()
+            WaitFor(editor.BackgroundWorker1)
+            editor.MyComboBox1.Text = "  "
+            editor.Button1.PerformClick()
+            editor.Button2.PerformClick()
+            Assert.Equal({"message", "message"}, answers.Seen)
+        End Using
+    End Sub
+
+End Class
 
     ''' <summary>A stock row in the column order of the stock table (bm.WorkerResult).</summary>
     Private Shared Function StockTable() As DataTable
@@ -176,6 +188,18 @@ Public Class StockPagesTests
             merge.Button2.PerformClick()
             Assert.Equal({"message", "confirm"}, answers.Seen)
             Assert.Equal(DialogResult.None, merge.DialogResult)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NameListEditorRefusesAnEmptyName()
+        Using editor As New App.Forms5.MainForm(), answers As New DialogAnswerer(True)
+            editor.Show()
+            WaitFor(editor.BackgroundWorker1)
+            editor.MyComboBox1.Text = "  "
+            editor.Button1.PerformClick()
+            editor.Button2.PerformClick()
+            Assert.Equal({"message", "message"}, answers.Seen)
         End Using
     End Sub
 

@@ -179,12 +179,12 @@ Partial Class MainForm
         '
         Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
-        Me.PngButton1.qos(Nothing)
-        Me.PngButton1.qou("")
-        Me.PngButton1.qoq(Nothing)
-        Me.PngButton1.qoy(255)
-        Me.PngButton1.qow(System.Drawing.Color.White)
-        Me.PngButton1.qoo(Nothing)
+        Me.PngButton1.FocusedImage = Nothing
+        Me.PngButton1.Caption = ""
+        Me.PngButton1.HoverImage = Nothing
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.LabelColor = System.Drawing.Color.White
+        Me.PngButton1.NormalImage = Nothing
         Me.PngButton1.Location = New System.Drawing.Point(315, 0)
         Me.PngButton1.Name = ResourceStrings.ahak(12076)
         Me.PngButton1.Size = New System.Drawing.Size(45, 30)

@@ -28,6 +28,33 @@ Partial Friend Class MainForm
         End If
     End Sub
 
+    ''' <summary>
+    ''' Reads the names for the combo, then binds the list to the grid on the UI thread.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        IsClear = DatabaseHelper.ReadColumnValues(ws)
+        Me.Invoke(New EventHandler(AddressOf ShowCustomerDataGridView), New Object() {DatabaseHelper.GetDataTable()})
+    End Sub
+
+    ''' <summary>
+    ''' A right click makes the cell under the mouse current, so the menu's delete acts on its row.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+            DataGridView1.CurrentCell = DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the name of the current row through the delete button's path.
+    ''' </summary>
+    Private Sub 删除ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+        If DataGridView1.CurrentRow IsNot Nothing Then
+            MyComboBox1.Text = CStr(DataGridView1.CurrentRow.Cells(1).Value)
+            Button2.PerformClick()
+        End If
+    End Sub
+
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         ' Clearing first stops each refresh from adding duplicates to the list.
         MyComboBox1.Items.Clear()
