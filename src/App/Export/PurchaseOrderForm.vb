@@ -24,79 +24,182 @@ Partial Class PurchaseOrderForm
 
     Private _pendingText As Object
 
+    Private _orderKeys As String() = New String(0) {}
+    Private _orderValues As String() = New String(0) {}
+    Private _hasOrders As Boolean
+
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        MyProgress1.SetTag(DataGridView1)
+        If Not BackgroundWorker2.IsBusy Then
+            BackgroundWorker2.RunWorkerAsync()
+        End If
+    End Sub
+
+    Private Sub OnRefreshClicked(ByVal sender As Object, ByVal e As EventArgs) Handles 刷新ToolStripMenuItem.Click
+        _pendingText = ""
+        If Not BackgroundWorker2.IsBusy Then
+            BackgroundWorker2.RunWorkerAsync()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The order list, all orders or those for the pending search text, in slots 1 to UBound.
+    ''' </summary>
+    Private Sub OnListDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
+        If CStr(_pendingText) = "" Then
+            _hasOrders = DataAccess10.OleDbHelper.ReadColumnRows(_orderKeys, _orderValues)
+        Else
+            _hasOrders = DataAccess10.OleDbHelper.ReadKeyRows(_orderKeys, _orderValues, _pendingText)
+        End If
+    End Sub
+
+    Private Sub OnListCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
+        ListView1.Items.Clear()
+        If _hasOrders Then
+            For i As Integer = 1 To UBound(_orderKeys)
+                ListView1.Items.Add(New ListViewItem(New String() {_orderKeys(i), _orderValues(i)}))
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the clicked order and loads its lines, as the twin browsers do.
+    ''' </summary>
+    Private Sub OnListClicked(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ListView1.MouseClick
+        If ListView1.SelectedItems.Count = 0 Then Exit Sub
+        FillFromRecord(DataAccess10.OleDbHelper.ReadRecord(ListView1.SelectedItems(0).Text))
+        If Not BackgroundWorker1.IsBusy Then
+            MyProgress1.SpinTicks = 0L
+            MyProgress1.Subtitle = ResourceStrings.GetString(35604)
+            MyProgress1.PositionControls()
+            MyProgress1.Visible = True
+            BackgroundWorker1.RunWorkerAsync(MyTextBox1.Text)
+        End If
+    End Sub
+
+    Private Sub OnGridDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        e.Result = DataAccess11.OleDbQueries.QueryTable(If(e.Argument, MyTextBox1.Text))
+    End Sub
+
+    Private Sub OnGridCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        MyProgress1.Visible = False
+        If e.Error Is Nothing Then
+            DataGridView1.DataSource = e.Result
+        End If
+        Label9.Text = CStr(DataGridView1.Rows.Count)
+    End Sub
+
+    Private Sub DataGridView1_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseDown
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+            DataGridView1.CurrentCell = DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The order header in the header boxes; an empty record clears them.
+    ''' </summary>
+    Private Sub FillFromRecord(ByVal record As UsageRecord)
+        MyTextBox1.Text = record.Label
+        MyTextBox2.Text = CStr(record.StartDate)
+        MyTextBox3.Text = record.Prefix
+        MyTextBox4.Text = record.Suffix
+        MyTextBox5.Text = record.Separator
+        MyTextBox6.Text = CStr(record.Ratio)
+        MyTextBox7.Text = CStr(record.Threshold)
+    End Sub
+
+    ''' <summary>
+    ''' A line of the grid by column position: cells 0 to 8 as the line's fields, cell 9 its id.
+    ''' </summary>
+    Private Function GetRowState(ByVal rowIndex As Integer) As StateMachine
+        Dim cells As DataGridViewCellCollection = DataGridView1.Rows(rowIndex).Cells
+        Dim row As New StateMachine()
+        row.Title = CStr(cells(0).Value)
+        row.Prefix = CStr(cells(1).Value)
+        row.Suffix = CStr(cells(2).Value)
+        row.Notes = CStr(cells(3).Value)
+        row.Summary = CStr(cells(4).Value)
+        row.Ratio = Val(cells(5).Value)
+        row.Caption = CStr(cells(6).Value)
+        row.Weight = Val(cells(7).Value)
+        row.Scale = Val(cells(8).Value)
+        row.Ticks = CLng(Val(cells(9).Value))
+        Return row
+    End Function
+
     ''' <summary>
     ''' Runs only when the trimmed product code is non-empty and numeric; otherwise it does nothing
     ''' and shows no message.
     ''' </summary>
-    Private Sub HandleFormLoad2(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub HandleFormLoad2(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 添加ToolStripMenuItem.Click
 
-        If CompareTextValues(TrimText(GetTextBoxText(GetTextBox1(Me))), "", False) <> 0 Then
-            If IsValueNumeric(TrimText(GetTextBoxText(GetTextBox1(Me)))) Then
+        If CompareStrings(TrimText(MyTextBox1.Text), "", False) <> 0 Then
+            If IsNumeric(TrimText(MyTextBox1.Text)) Then
                 ' CurrentState is replaced before the password dialog opens. The dialog reports
                 ' back through it, and a non-empty Title afterwards is the only thing that lets
                 ' this flow go on.
                 AppStartup.CurrentState = New StateMachine()
                 Dim passwordDialog As New PasswordForm()
-                ShowFormDialog(passwordDialog)
-                If CompareTextValues(CType(AppStartup.CurrentState, StateMachine).Title, "", False) <> 0 Then
-                    CType(AppStartup.CurrentState, StateMachine).Label = TrimText(GetTextBoxText(GetTextBox1(Me)))
+                passwordDialog.ShowDialog()
+                If CompareStrings(CType(AppStartup.CurrentState, StateMachine).Title, "", False) <> 0 Then
+                    CType(AppStartup.CurrentState, StateMachine).Label = TrimText(MyTextBox1.Text)
                     Dim record As New UsageRecord()
                     ' The code is looked up again. The record must carry the Tag from string 53204
                     ' and a non-empty Prefix, or the generic error dialog is shown.
-                    record = CType(ToStoredValue(CType(AppStartup.CurrentState, StateMachine).Label), UsageRecord)
-                    If CompareTextValues(record.Tag, ResourceStrings.GetString(53204), False) = 0 And CompareTextValues(record.Prefix, "", False) <> 0 Then
-                        If IsValueDate(AppStartup.CurrentState) Then
+                    record = CType(DataAccess10.OleDbHelper.ReadRecord(CType(AppStartup.CurrentState, StateMachine).Label), UsageRecord)
+                    If CompareStrings(record.Tag, ResourceStrings.GetString(53204), False) = 0 And CompareStrings(record.Prefix, "", False) <> 0 Then
+                        If DataAccess11.OleDbQueries.InsertRecord(AppStartup.CurrentState) Then
                             Dim quantity As Long = 0L
                             Dim price As Double = 0.0
                             ' Quantity and price are both parsed from the same code text. CLng
                             ' raises an OverflowException when the parsed value is outside Long's
                             ' range, and this handler has no Try.
-                            quantity = CLng(RoundValue(ParseStringValue(ToCleanValue(CType(AppStartup.CurrentState, StateMachine).Label))))
-                            price = ParseStringValue(ToWideValue(CType(AppStartup.CurrentState, StateMachine).Label))
+                            quantity = CLng(Math.Round(Val(DataAccess11.OleDbQueries.ReadStringValue(CType(AppStartup.CurrentState, StateMachine).Label))))
+                            price = Val(DataAccess11.OleDbQueries.ReadFirstString(CType(AppStartup.CurrentState, StateMachine).Label))
                             ' Both values must be strictly positive. Zero or a negative value in
                             ' either one goes to the invalid-value dialog and nothing is stored.
                             If quantity > 0L And price > 0.0 Then
                                 record.Ratio = quantity
                                 record.Threshold = price
-                                If IsValueSet(record) Then
+                                If DataAccess10.OleDbHelper.UpdateRecord(record) Then
                                     ' The record is read back after the save, so the form shows
                                     ' what was stored. An empty Prefix on that re-read shows the
                                     ' not-found dialog, even though the save reported success.
-                                    record = CType(ToStoredValue(CType(AppStartup.CurrentState, StateMachine).Label), UsageRecord)
-                                    If CompareTextValues(record.Prefix, "", False) <> 0 Then
+                                    record = CType(DataAccess10.OleDbHelper.ReadRecord(CType(AppStartup.CurrentState, StateMachine).Label), UsageRecord)
+                                    If CompareStrings(record.Prefix, "", False) <> 0 Then
                                         '加载货品信息
                                         FillFromRecord(record)
-                                        SetWorkerReportsProgress(RunFormInitializer(Me), True)
-                                        SetWorkerSupportsCancellation(RunFormInitializer(Me), True)
+                                        BackgroundWorker1.WorkerReportsProgress = True
+                                        BackgroundWorker1.WorkerSupportsCancellation = True
                                         ' The progress bar is reset and shown only when a new run
                                         ' actually starts, so a run that is already busy keeps its
                                         ' current bar.
-                                        If Not GetWorkerIsBusy(RunFormInitializer(Me)) Then
-                                            SetDataStoreInt64(GetProgressBar(Me), 0L)
-                                            SetDataStoreLabel(GetProgressBar(Me), ResourceStrings.GetString(35604))
-                                            ResetDataStore(GetProgressBar(Me))
-                                            SetControlVisible(GetProgressBar(Me), True)
-                                            StartWorkerAsync(RunFormInitializer(Me))
+                                        If Not BackgroundWorker1.IsBusy Then
+                                            MyProgress1.SpinTicks = 0L
+                                            MyProgress1.Subtitle = ResourceStrings.GetString(35604)
+                                            MyProgress1.PositionControls()
+                                            MyProgress1.Visible = True
+                                            BackgroundWorker1.RunWorkerAsync()
                                         End If
                                     Else
                                         Dim notFoundDialog As New WelcomeDialog(ResourceStrings.GetString(67780), ResourceStrings.GetString(3964))
-                                        ShowFormDialog(notFoundDialog)
+                                        notFoundDialog.ShowDialog()
                                     End If
                                 Else
                                     Dim saveFailedDialog As New WelcomeDialog(ResourceStrings.GetString(57638), ResourceStrings.GetString(3964))
-                                    ShowFormDialog(saveFailedDialog)
+                                    saveFailedDialog.ShowDialog()
                                 End If
                             Else
                                 Dim invalidValueDialog As New WelcomeDialog(ResourceStrings.GetString(57638), ResourceStrings.GetString(3964))
-                                ShowFormDialog(invalidValueDialog)
+                                invalidValueDialog.ShowDialog()
                             End If
                         Else
                             Dim invalidDateDialog As New WelcomeDialog(ResourceStrings.GetString(57638), ResourceStrings.GetString(3964))
-                            ShowFormDialog(invalidDateDialog)
+                            invalidDateDialog.ShowDialog()
                         End If
                     Else
                         Dim invalidRecordDialog As New WelcomeDialog(ResourceStrings.GetString(57638), ResourceStrings.GetString(3964))
-                        ShowFormDialog(invalidRecordDialog)
+                        invalidRecordDialog.ShowDialog()
                     End If
                 End If
             End If
@@ -109,18 +212,18 @@ Partial Class PurchaseOrderForm
     ''' confirmation is offered. Otherwise string 67650 is shown, the same text used when the save
     ''' fails.
     ''' </summary>
-    Private Sub HandleValidateAndSave(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub HandleValidateAndSave(ByVal e As System.Object, ByVal o As System.EventArgs) Handles Button1.Click
 
-        Dim s As String = CStr(TrimText(GetTextBoxText(GetTextBox1(Me))))
+        Dim s As String = CStr(TrimText(MyTextBox1.Text))
         Dim record As New UsageRecord()
-        record = CType(ToStoredValue(s), UsageRecord)
-        If CompareTextValues(record.Tag, ResourceStrings.GetString(53204), False) = 0 And CompareTextValues(record.Prefix, "", False) <> 0 Then
-            Dim confirmDialog As New StartupDialog(CStr(ConcatThreeStrings(ResourceStrings.GetString(67594), s, ResourceStrings.GetString(67836))), ResourceStrings.GetString(12258))
-            If ShowFormDialog(confirmDialog) = DialogResult.OK Then
+        record = CType(DataAccess10.OleDbHelper.ReadRecord(s), UsageRecord)
+        If CompareStrings(record.Tag, ResourceStrings.GetString(53204), False) = 0 And CompareStrings(record.Prefix, "", False) <> 0 Then
+            Dim confirmDialog As New StartupDialog(CStr(ConcatThree(ResourceStrings.GetString(67594), s, ResourceStrings.GetString(67836))), ResourceStrings.GetString(12258))
+            If confirmDialog.ShowDialog() = DialogResult.OK Then
                 Dim quantity As Long = 0L
                 Dim price As Double = 0.0
-                quantity = CLng(RoundValue(ParseStringValue(ToCleanValue(s))))
-                price = ParseStringValue(ToWideValue(s))
+                quantity = CLng(Math.Round(Val(DataAccess11.OleDbQueries.ReadStringValue(s))))
+                price = Val(DataAccess11.OleDbQueries.ReadFirstString(s))
                 ' The parsed price must equal the stored Threshold exactly. Any difference,
                 ' however small, goes to the changed-values branch instead of the
                 ' confirm-and-check path.
@@ -128,23 +231,23 @@ Partial Class PurchaseOrderForm
                     record.Tag = ResourceStrings.GetString(60474)
                     ' The current time is formatted with pattern 3860 and parsed back. LastCheck
                     ' keeps only the parts of the time that this pattern writes out.
-                    record.LastCheck = ParseDateText(FormatValue(GetCurrentDateTime(), ResourceStrings.GetString(3860)))
-                    If IsValueTrimmed(record) Then
+                    record.LastCheck = CDate(Format(Now, ResourceStrings.GetString(3860)))
+                    If DataAccess10.OleDbHelper.DeleteRecord(record) Then
                         Dim failedCount As Long = 0L
                         '逐行检查货品列表
-                        For i As Integer = 0 To GetGridRowCount(GetDataGrid(Me)) - 1
+                        For i As Integer = 0 To DataGridView1.Rows.Count - 1
                             ' This lets the window repaint and take input while every row is
                             ' checked on the UI thread.
-                            ProcessPendingEvents()
+                            Application.DoEvents()
                             Dim rowState As New StateMachine()
                             rowState = GetRowState(i)
                             Dim result As New WorkerResult()
                             ' A non-empty Title means a matching stored entry exists. The row's
                             ' Ratio is added to it, so a stored 5 plus a row's 3 is saved as 8.
-                            result = CType(LoadDataRecords(rowState.Title, rowState.Prefix, rowState.Suffix, rowState.Notes, rowState.Summary, rowState.Caption), WorkerResult)
-                            If CompareTextValues(result.Title, "", False) <> 0 Then
-                                result.Ratio = result.Ratio + rowState.Ratio
-                                If Not HasDataRecords(result) Then
+                            result = CType(DataAccess6.AccessDataGateway.LoadRecordFromFields(rowState.Title, rowState.Prefix, rowState.Suffix, rowState.Notes, rowState.Summary, rowState.Caption), WorkerResult)
+                            If CompareStrings(result.Key1, "", False) <> 0 Then
+                                result.Amount1 = result.Amount1 + rowState.Ratio
+                                If Not DataAccess6.AccessDataGateway.SaveRecordAmount(result) Then
                                     failedCount = failedCount + 1L
                                 End If
                             Else
@@ -152,23 +255,23 @@ Partial Class PurchaseOrderForm
                                 ' plus the defaults returned here. An empty Locale counts the row
                                 ' as failed and builds nothing.
                                 Dim defaults As New SessionDefaults()
-                                defaults = CType(SaveDataRecords(rowState.Title, rowState.Prefix, rowState.Suffix, rowState.Notes, rowState.Summary, rowState.Caption), SessionDefaults)
-                                If CompareTextValues(defaults.Locale, "", False) <> 0 Then
-                                    result.Title = rowState.Title
-                                    result.Prefix = rowState.Prefix
-                                    result.Suffix = rowState.Suffix
-                                    result.Notes = rowState.Notes
-                                    result.Summary = rowState.Summary
-                                    result.Ratio = rowState.Ratio
-                                    result.Caption = rowState.Caption
-                                    result.Weight = rowState.Weight
-                                    result.Scale = defaults.Scale
-                                    result.Volume = defaults.Volume
-                                    result.Theme = defaults.Theme
-                                    result.Region = defaults.Region
-                                    result.Brightness = defaults.Brightness
-                                    result.Tab = defaults.Tab
-                                    If Not IsDataRecordValid(result) Then
+                                defaults = CType(Tokens.DataAccess15.ReadRecordWithArgs(rowState.Title, rowState.Prefix, rowState.Suffix, rowState.Notes, rowState.Summary, rowState.Caption), SessionDefaults)
+                                If CompareStrings(defaults.Locale, "", False) <> 0 Then
+                                    result.Key1 = rowState.Title
+                                    result.Key2 = rowState.Prefix
+                                    result.Key3 = rowState.Suffix
+                                    result.Key4 = rowState.Notes
+                                    result.Key5 = rowState.Summary
+                                    result.Amount1 = rowState.Ratio
+                                    result.Key6 = rowState.Caption
+                                    result.Amount2 = rowState.Weight
+                                    result.Amount3 = defaults.Scale
+                                    result.Amount4 = defaults.Volume
+                                    result.Text1 = defaults.Theme
+                                    result.Text2 = defaults.Region
+                                    result.Amount5 = defaults.Brightness
+                                    result.Text4 = defaults.Remark
+                                    If Not DataAccess6.AccessDataGateway.InsertRecord(result) Then
                                         failedCount = failedCount + 1L
                                     End If
                                 Else
@@ -179,65 +282,65 @@ Partial Class PurchaseOrderForm
 
                         ' Unlike the other paths, neither worker started here resets or shows the
                         ' progress bar first.
-                        SetWorkerReportsProgress(GetDesignerContainer(Me), True)
-                        SetWorkerSupportsCancellation(GetDesignerContainer(Me), True)
-                        If Not GetWorkerIsBusy(GetDesignerContainer(Me)) Then
-                            StartWorkerAsync(GetDesignerContainer(Me))
+                        BackgroundWorker2.WorkerReportsProgress = True
+                        BackgroundWorker2.WorkerSupportsCancellation = True
+                        If Not BackgroundWorker2.IsBusy Then
+                            BackgroundWorker2.RunWorkerAsync()
                         End If
                         _pendingText = ""
-                        SetWorkerReportsProgress(RunFormInitializer(Me), True)
-                        SetWorkerSupportsCancellation(RunFormInitializer(Me), True)
-                        If Not GetWorkerIsBusy(RunFormInitializer(Me)) Then
-                            StartWorkerAsync(RunFormInitializer(Me))
+                        BackgroundWorker1.WorkerReportsProgress = True
+                        BackgroundWorker1.WorkerSupportsCancellation = True
+                        If Not BackgroundWorker1.IsBusy Then
+                            BackgroundWorker1.RunWorkerAsync()
                         End If
                         ' An empty record clears the product fields, and the code box is cleared
                         ' next, so the form is ready for another entry.
                         FillFromRecord(New UsageRecord())
-                        SetTextBoxText(GetTextBox8(Me), "")
+                        MyTextBox8.Text = ""
                         Dim doneDialog As New WelcomeDialog(ResourceStrings.GetString(67636), ResourceStrings.GetString(3964))
-                        ShowFormDialog(doneDialog)
+                        doneDialog.ShowDialog()
                     Else
                         Dim failedDialog As New WelcomeDialog(ResourceStrings.GetString(67650), ResourceStrings.GetString(3964))
-                        ShowFormDialog(failedDialog)
+                        failedDialog.ShowDialog()
                     End If
                 Else
                     '提示用户数量或价格已变更，询问是否保存
                     Dim changedDialog As New StartupDialog(ResourceStrings.GetString(67664), ResourceStrings.GetString(12258))
                     ' Cancelling here leaves the stored quantity and price unchanged and shows no
                     ' message.
-                    If ShowFormDialog(changedDialog) = DialogResult.OK Then
+                    If changedDialog.ShowDialog() = DialogResult.OK Then
                         record.Ratio = quantity
                         record.Threshold = price
-                        If IsValueSet(record) Then
+                        If DataAccess10.OleDbHelper.UpdateRecord(record) Then
                             ' The form is filled from the record in memory, not from a re-read as
                             ' in the load path.
                             FillFromRecord(record)
-                            SetWorkerReportsProgress(RunFormInitializer(Me), True)
-                            SetWorkerSupportsCancellation(RunFormInitializer(Me), True)
-                            If Not GetWorkerIsBusy(RunFormInitializer(Me)) Then
-                                SetDataStoreInt64(GetProgressBar(Me), 0L)
-                                SetDataStoreLabel(GetProgressBar(Me), ResourceStrings.GetString(35604))
-                                ResetDataStore(GetProgressBar(Me))
-                                SetControlVisible(GetProgressBar(Me), True)
-                                StartWorkerAsync(RunFormInitializer(Me))
+                            BackgroundWorker1.WorkerReportsProgress = True
+                            BackgroundWorker1.WorkerSupportsCancellation = True
+                            If Not BackgroundWorker1.IsBusy Then
+                                MyProgress1.SpinTicks = 0L
+                                MyProgress1.Subtitle = ResourceStrings.GetString(35604)
+                                MyProgress1.PositionControls()
+                                MyProgress1.Visible = True
+                                BackgroundWorker1.RunWorkerAsync()
                             End If
                             Dim savedDialog As New WelcomeDialog(ResourceStrings.GetString(67694), ResourceStrings.GetString(3964))
-                            ShowFormDialog(savedDialog)
+                            savedDialog.ShowDialog()
                         Else
                             Dim saveFailedDialog As New WelcomeDialog(ResourceStrings.GetString(67708), ResourceStrings.GetString(3964))
-                            ShowFormDialog(saveFailedDialog)
+                            saveFailedDialog.ShowDialog()
                         End If
                     End If
                 End If
             End If
         Else
             Dim invalidDialog As New WelcomeDialog(ResourceStrings.GetString(67650), ResourceStrings.GetString(3964))
-            ShowFormDialog(invalidDialog)
+            invalidDialog.ShowDialog()
         End If
 
     End Sub
 
-    Private Sub HandleSaveInvoice(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub HandleSaveInvoice(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 修改ToolStripMenuItem.Click
         ' Any exception raised in this handler is swallowed and the handler ends with no message.
         Try
 
@@ -245,70 +348,70 @@ Partial Class PurchaseOrderForm
 
             ' The row under the current cell is the only one that gets edited. A row with an empty
             ' Title ends the handler quietly.
-            ss = GetCellRowIndex(GetCurrentCell(GetDataGrid(Me)))
+            ss = DataGridView1.CurrentCell.RowIndex
             Dim rowState As New StateMachine()
             rowState = GetRowState(ss)
-            If CompareTextValues(rowState.Title, "", False) <> 0 Then
+            If CompareStrings(rowState.Title, "", False) <> 0 Then
                 ' CurrentState is replaced before the estimate dialog opens, and a non-empty Title
                 ' afterwards means the dialog returned values.
                 AppStartup.CurrentState = New StateMachine()
-                Dim estimateDialog As New EstimateForm(rowState)
-                ShowFormDialog(estimateDialog)
+                Dim estimateDialog As New Estimator.EstimateForm(rowState)
+                estimateDialog.ShowDialog()
                 ' Label is overwritten with the code box text before the Title check, so anything
                 ' the dialog left in Label is never used.
-                CType(AppStartup.CurrentState, StateMachine).Label = TrimText(GetTextBoxText(GetTextBox1(Me)))
-                If CompareTextValues(CType(AppStartup.CurrentState, StateMachine).Title, "", False) <> 0 Then
+                CType(AppStartup.CurrentState, StateMachine).Label = TrimText(MyTextBox1.Text)
+                If CompareStrings(CType(AppStartup.CurrentState, StateMachine).Title, "", False) <> 0 Then
                     ' Only Ratio, Weight and Scale are taken from the dialog. The row's other
                     ' fields keep their grid values.
                     rowState.Ratio = CType(AppStartup.CurrentState, StateMachine).Ratio
                     rowState.Weight = CType(AppStartup.CurrentState, StateMachine).Weight
                     rowState.Scale = CType(AppStartup.CurrentState, StateMachine).Scale
                     Dim record As New UsageRecord()
-                    record = CType(ToStoredValue(CType(AppStartup.CurrentState, StateMachine).Label), UsageRecord)
-                    If CompareTextValues(record.Tag, ResourceStrings.GetString(53204), False) = 0 And CompareTextValues(record.Prefix, "", False) <> 0 Then
-                        If IsCellValueEmpty(rowState) Then
+                    record = CType(DataAccess10.OleDbHelper.ReadRecord(CType(AppStartup.CurrentState, StateMachine).Label), UsageRecord)
+                    If CompareStrings(record.Tag, ResourceStrings.GetString(53204), False) = 0 And CompareStrings(record.Prefix, "", False) <> 0 Then
+                        If DataAccess11.OleDbQueries.UpdateAmounts(rowState) Then
                             Dim quantity As Long = 0L
                             Dim price As Double = 0.0
                             ' An overflow in CLng here is caught by the empty Catch below.
-                            quantity = CLng(RoundValue(ParseStringValue(ToCleanValue(CType(AppStartup.CurrentState, StateMachine).Label))))
-                            price = ParseStringValue(ToWideValue(CType(AppStartup.CurrentState, StateMachine).Label))
+                            quantity = CLng(Math.Round(Val(DataAccess11.OleDbQueries.ReadStringValue(CType(AppStartup.CurrentState, StateMachine).Label))))
+                            price = Val(DataAccess11.OleDbQueries.ReadFirstString(CType(AppStartup.CurrentState, StateMachine).Label))
                             If quantity > 0L And price > 0.0 Then
                                 record.Ratio = quantity
                                 record.Threshold = price
-                                If IsValueSet(record) Then
-                                    record = CType(ToStoredValue(CType(AppStartup.CurrentState, StateMachine).Label), UsageRecord)
-                                    If CompareTextValues(record.Prefix, "", False) <> 0 Then
+                                If DataAccess10.OleDbHelper.UpdateRecord(record) Then
+                                    record = CType(DataAccess10.OleDbHelper.ReadRecord(CType(AppStartup.CurrentState, StateMachine).Label), UsageRecord)
+                                    If CompareStrings(record.Prefix, "", False) <> 0 Then
                                         FillFromRecord(record)
-                                        SetWorkerReportsProgress(RunFormInitializer(Me), True)
-                                        SetWorkerSupportsCancellation(RunFormInitializer(Me), True)
-                                        If Not GetWorkerIsBusy(RunFormInitializer(Me)) Then
-                                            SetDataStoreInt64(GetProgressBar(Me), 0L)
-                                            SetDataStoreLabel(GetProgressBar(Me), ResourceStrings.GetString(35604))
-                                            ResetDataStore(GetProgressBar(Me))
-                                            SetControlVisible(GetProgressBar(Me), True)
-                                            StartWorkerAsync(RunFormInitializer(Me))
+                                        BackgroundWorker1.WorkerReportsProgress = True
+                                        BackgroundWorker1.WorkerSupportsCancellation = True
+                                        If Not BackgroundWorker1.IsBusy Then
+                                            MyProgress1.SpinTicks = 0L
+                                            MyProgress1.Subtitle = ResourceStrings.GetString(35604)
+                                            MyProgress1.PositionControls()
+                                            MyProgress1.Visible = True
+                                            BackgroundWorker1.RunWorkerAsync()
                                         End If
                                     Else
                                         Dim notFoundDialog As New WelcomeDialog(ResourceStrings.GetString(67780), ResourceStrings.GetString(3964))
-                                        ShowFormDialog(notFoundDialog)
+                                        notFoundDialog.ShowDialog()
                                     End If
                                 Else
                                     ' Every failure in this handler shows string 57666, where the
                                     ' load handler shows 57638.
                                     Dim saveFailedDialog As New WelcomeDialog(ResourceStrings.GetString(57666), ResourceStrings.GetString(3964))
-                                    ShowFormDialog(saveFailedDialog)
+                                    saveFailedDialog.ShowDialog()
                                 End If
                             Else
                                 Dim invalidValueDialog As New WelcomeDialog(ResourceStrings.GetString(57666), ResourceStrings.GetString(3964))
-                                ShowFormDialog(invalidValueDialog)
+                                invalidValueDialog.ShowDialog()
                             End If
                         Else
                             Dim emptyCellDialog As New WelcomeDialog(ResourceStrings.GetString(57666), ResourceStrings.GetString(3964))
-                            ShowFormDialog(emptyCellDialog)
+                            emptyCellDialog.ShowDialog()
                         End If
                     Else
                         Dim invalidRecordDialog As New WelcomeDialog(ResourceStrings.GetString(57666), ResourceStrings.GetString(3964))
-                        ShowFormDialog(invalidRecordDialog)
+                        invalidRecordDialog.ShowDialog()
                     End If
                 End If
             End If
