@@ -8,44 +8,44 @@ Partial Friend Class PurchaseOrderForm
     ''' and saves the order. If they differ, it offers to update the stored record instead. A
     ''' declined dialog ends the handler with nothing changed and no message.
     ''' </summary>
-    Private Sub RunPurchaseWorkflow(sender As Object, e As System.EventArgs)
+    Private Sub RunPurchaseWorkflow(sender As Object, e As System.EventArgs) Handles Button1.Click
         Dim s As String
         ' Order number from MyTextBox1, trimmed. It is used both for the lookup and inside the
         ' confirmation text.
-        s = CStr(TrimText(GetTextBoxText(GetMyTextBox1(Me))))
+        s = CStr(TrimText(MyTextBox1.Text))
         Dim stamps As New Timing2.TimeStamps
-        stamps = CType(ProcessReValue(s), Timing2.TimeStamps)
+        stamps = CType(Checks.OleDbRecordLoader.LoadRecord(s), Timing2.TimeStamps)
         ' And, not AndAlso, so both comparisons always run. The record must carry the expected Tag
         ' and a non-empty Title, otherwise it counts as not found.
-        If CompareStringsWithCase(stamps.Tag, Resources2.ResourceStrings.GetString(53204), False) = 0 And CompareStringsWithCase(stamps.Title, "", False) <> 0 Then
-            Dim confirm As New App.Dialogs.StartupDialog(CStr(ConcatThreeStrings(Resources2.ResourceStrings.GetString(67594), s, Resources2.ResourceStrings.GetString(67606))), Resources2.ResourceStrings.GetString(12258))
-            If ShowFormDialog(confirm) = DialogResult.OK Then
+        If CompareStrings(stamps.Tag, Resources2.ResourceStrings.GetString(53204), False) = 0 And CompareStrings(stamps.Title, "", False) <> 0 Then
+            Dim confirm As New App.Dialogs.StartupDialog(CStr(ConcatThree(Resources2.ResourceStrings.GetString(67594), s, Resources2.ResourceStrings.GetString(67606))), Resources2.ResourceStrings.GetString(12258))
+            If confirm.ShowDialog() = DialogResult.OK Then
                 Dim weight As Long = 0
                 Dim level As Double = 0
-                weight = CLng(RoundValue(ParseNumericText(ProcessRgValue2(s))))
-                level = ParseNumericText(ProcessRgValue3(s))
+                weight = CLng(Math.Round(Val(ReportData.OleDbQueries.GetScalarText(s))))
+                level = Val(ReportData.OleDbQueries.GetValueText(s))
                 ' Both values must match the stored record exactly. The weight is rounded to a
                 ' whole number first. The level is compared unrounded, so any difference in its
                 ' parsed value leads to the update branch.
-                If stamps.Weight = weight And stamps.Level = level Then
-                    Dim lastRow As Integer = GetGridRowCount(GetDataGridView1(Me)) - 1
+                If stamps.Weight = weight And stamps.Scale = level Then
+                    Dim lastRow As Integer = DataGridView1.Rows.Count - 1
                     ' Every row is checked before any stock is touched. One short row returns
                     ' before the Tag change and the deduction loop, so nothing is written. With an
                     ' empty grid neither loop runs and the order is still saved.
                     For ws As Integer = 0 To lastRow
                         ' Lets pending UI messages run between rows so the form keeps responding
                         ' while each row queries stock.
-                        ProcessPendingEvents()
+                        Application.DoEvents()
                         Dim profile As New App.Runtime.StartupSequence
                         profile = LoadProfile(ws)
                         Dim result As New bm.WorkerResult
-                        result = CType(RunLfOperation(profile.ItemName, profile.Prefix, profile.Suffix, profile.Notes, profile.Spec, profile.Unit), bm.WorkerResult)
+                        result = CType(DataAccess6.AccessDataGateway.LoadRecordFromFields(profile.Title, profile.Prefix, profile.Suffix, profile.Notes, profile.Category, profile.Unit), bm.WorkerResult)
                         ' Only a requested Scale strictly above the Balance is a shortage.
                         ' Requesting exactly the whole balance passes, e.g. Scale 5 against
                         ' Balance 5.
-                        If profile.Scale > result.Balance Then
-                            Dim shortage As New App.Ui.WelcomeDialog(CStr(ConcatStringArray(New String() {Resources2.ResourceStrings.GetString(34740), CStr(profile.ItemName), Resources2.ResourceStrings.GetString(34752), result.Balance.ToString(), Resources2.ResourceStrings.GetString(7790), CStr(profile.Unit), Resources2.ResourceStrings.GetString(67622), profile.Scale.ToString(), Resources2.ResourceStrings.GetString(7790), CStr(profile.Unit)})), Resources2.ResourceStrings.GetString(3964))
-                            ShowFormDialog(shortage)
+                        If profile.Scale > result.Amount1 Then
+                            Dim shortage As New App.Ui.WelcomeDialog(CStr(String.Concat(New String() {Resources2.ResourceStrings.GetString(34740), CStr(profile.Title), Resources2.ResourceStrings.GetString(34752), result.Amount1.ToString(), Resources2.ResourceStrings.GetString(7790), CStr(profile.Unit), Resources2.ResourceStrings.GetString(67622), profile.Scale.ToString(), Resources2.ResourceStrings.GetString(7790), CStr(profile.Unit)})), Resources2.ResourceStrings.GetString(3964))
+                            shortage.ShowDialog()
                             ' Leaves the handler after the first short row. Only that row is
                             ' reported, with its balance and requested amount in its unit.
                             Return
@@ -58,24 +58,24 @@ Partial Friend Class PurchaseOrderForm
                     stamps.Tag = Resources2.ResourceStrings.GetString(60474)
                     ' The current time is formatted with a resource format and parsed back. The
                     ' saved timestamp carries only what that format keeps.
-                    stamps.CreatedAt = ParseDateText(FormatValue(GetCurrentDateTime(), Resources2.ResourceStrings.GetString(3860)))
-                    If CheckReCondition4(stamps) Then
+                    stamps.ModifiedOn = CDate(Format(Now, Resources2.ResourceStrings.GetString(3860)))
+                    If Checks.OleDbRecordLoader.RemoveRecord(stamps) Then
                         Dim skipped As Long = 0
-                        Dim lastIndex As Integer = GetGridRowCount(GetDataGridView1(Me)) - 1
+                        Dim lastIndex As Integer = DataGridView1.Rows.Count - 1
                         ' Stock is fetched again for each row rather than reusing the first loop's
                         ' values. The balance written is therefore the one current at deduction
                         ' time.
                         For i As Integer = 0 To lastIndex
-                            ProcessPendingEvents()
+                            Application.DoEvents()
                             Dim item As New App.Runtime.StartupSequence
                             item = LoadProfile(i)
                             Dim stock As New bm.WorkerResult
-                            stock = CType(RunLfOperation(item.ItemName, item.Prefix, item.Suffix, item.Notes, item.Spec, item.Unit), bm.WorkerResult)
+                            stock = CType(DataAccess6.AccessDataGateway.LoadRecordFromFields(item.Title, item.Prefix, item.Suffix, item.Notes, item.Category, item.Unit), bm.WorkerResult)
                             ' A row whose stock record has an empty Key gets no deduction and is
                             ' counted in skipped. So does a row whose update check fails.
-                            If CompareStringsWithCase(stock.Key, "", False) <> 0 Then
-                                stock.Balance = stock.Balance - item.Scale
-                                If Not CheckLfCondition(stock) Then
+                            If CompareStrings(stock.Key1, "", False) <> 0 Then
+                                stock.Amount1 = stock.Amount1 - item.Scale
+                                If Not DataAccess6.AccessDataGateway.SaveRecordAmount(stock) Then
                                     skipped = skipped + 1
                                 End If
                             Else
@@ -84,54 +84,54 @@ Partial Friend Class PurchaseOrderForm
                         Next
                         ' Each worker is started only when idle. A worker already running is
                         ' neither restarted nor queued, and the save still completes.
-                        SetWorkerReportsProgress(InvokeGeneratedPart1(Me), True)
-                        SetWorkerSupportsCancellation(InvokeGeneratedPart1(Me), True)
-                        If Not GetWorkerIsBusy(InvokeGeneratedPart1(Me)) Then
-                            StartWorker(InvokeGeneratedPart1(Me))
+                        Worker.WorkerReportsProgress = True
+                        Worker.WorkerSupportsCancellation = True
+                        If Not Worker.IsBusy Then
+                            Worker.RunWorkerAsync()
                         End If
                         ' Cleared before the second worker starts so it begins with empty status
                         ' text.
                         _statusText = ""
-                        SetWorkerReportsProgress(InvokeGeneratedPart2(Me), True)
-                        SetWorkerSupportsCancellation(InvokeGeneratedPart2(Me), True)
-                        If Not GetWorkerIsBusy(InvokeGeneratedPart2(Me)) Then
-                            StartWorker(InvokeGeneratedPart2(Me))
+                        SecondaryWorker.WorkerReportsProgress = True
+                        SecondaryWorker.WorkerSupportsCancellation = True
+                        If Not SecondaryWorker.IsBusy Then
+                            SecondaryWorker.RunWorkerAsync()
                         End If
                         ' Saves a new, empty TimeStamps instance once the order has been
                         ' processed. MyTextBox8 is then cleared.
                         SaveTimeStamps(New Timing2.TimeStamps())
-                        SetTextBoxText(GetMyTextBox8(Me), "")
+                        MyTextBox8.Text = ""
                         Dim finished As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(67636), Resources2.ResourceStrings.GetString(3964))
-                        ShowFormDialog(finished)
+                        finished.ShowDialog()
                     Else
                         Dim failed As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(67650), Resources2.ResourceStrings.GetString(3964))
-                        ShowFormDialog(failed)
+                        failed.ShowDialog()
                     End If
                 Else
                     Dim change As New App.Dialogs.StartupDialog(Resources2.ResourceStrings.GetString(67664), Resources2.ResourceStrings.GetString(12258))
-                    If ShowFormDialog(change) = DialogResult.OK Then
+                    If change.ShowDialog() = DialogResult.OK Then
                         ' The stored record takes the entered weight and level only after the user
                         ' agrees. It is saved only if CheckReCondition3 passes.
                         stamps.Weight = weight
-                        stamps.Level = level
-                        If CheckReCondition3(stamps) Then
+                        stamps.Scale = level
+                        If Checks.OleDbRecordLoader.UpdateRecord(stamps) Then
                             SaveTimeStamps(stamps)
-                            SetWorkerReportsProgress(InvokeGeneratedPart2(Me), True)
-                            SetWorkerSupportsCancellation(InvokeGeneratedPart2(Me), True)
+                            SecondaryWorker.WorkerReportsProgress = True
+                            SecondaryWorker.WorkerSupportsCancellation = True
                             ' The progress view is set up and shown only when the second worker is
                             ' idle. It is made visible just before that worker starts.
-                            If Not GetWorkerIsBusy(InvokeGeneratedPart2(Me)) Then
-                                SetTimeoutValue(GetMyProgress1(Me), 0)
-                                SetDescriptionText(GetMyProgress1(Me), Resources2.ResourceStrings.GetString(35604))
-                                RunNwAction(GetMyProgress1(Me))
-                                SetControlVisible(GetMyProgress1(Me), True)
-                                StartWorker(InvokeGeneratedPart2(Me))
+                            If Not SecondaryWorker.IsBusy Then
+                                MyProgress1.SpinTicks = 0
+                                MyProgress1.Subtitle = Resources2.ResourceStrings.GetString(35604)
+                                MyProgress1.PositionControls()
+                                MyProgress1.Visible = True
+                                SecondaryWorker.RunWorkerAsync()
                             End If
                             Dim saved As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(67694), Resources2.ResourceStrings.GetString(3964))
-                            ShowFormDialog(saved)
+                            saved.ShowDialog()
                         Else
                             Dim notSaved As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(67708), Resources2.ResourceStrings.GetString(3964))
-                            ShowFormDialog(notSaved)
+                            notSaved.ShowDialog()
                         End If
                     End If
                 End If
@@ -140,7 +140,7 @@ Partial Friend Class PurchaseOrderForm
             ' Uses the same message resource as a failed CheckReCondition4, so both cases look the
             ' same to the user.
             Dim notFound As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(67650), Resources2.ResourceStrings.GetString(3964))
-            ShowFormDialog(notFound)
+            notFound.ShowDialog()
         End If
     End Sub
 
@@ -186,10 +186,6 @@ Partial Friend Class PurchaseOrderForm
         DirectCast(e, PurchaseOrderForm).Dispose(o)
     End Sub
 
-    Friend Shared Function GetTypeHandle(token As Integer) As RuntimeTypeHandle
-        Return hj.TypeResolver.ResolveHandle(token)
-    End Function
-
     Friend Shared Function ToSystemType(e As RuntimeTypeHandle) As Type
         Return Type.GetTypeFromHandle(e)
     End Function
@@ -199,7 +195,7 @@ Partial Friend Class PurchaseOrderForm
     ''' assigning a field directly.
     ''' </summary>
     Friend Shared Sub SetBackgroundWorker1(e As Object, o As Object)
-        DirectCast(e, PurchaseOrderForm).SetWorker(DirectCast(o, System.ComponentModel.BackgroundWorker))
+        DirectCast(e, PurchaseOrderForm).Worker = DirectCast(o, System.ComponentModel.BackgroundWorker)
     End Sub
 
     Friend Shared Sub SetDeleteMenuItem(e As Object, o As Object)
@@ -227,7 +223,7 @@ Partial Friend Class PurchaseOrderForm
     End Sub
 
     Friend Shared Sub SetBackgroundWorker2(e As Object, o As Object)
-        DirectCast(e, PurchaseOrderForm).SetSecondaryWorker(DirectCast(o, System.ComponentModel.BackgroundWorker))
+        DirectCast(e, PurchaseOrderForm).SecondaryWorker = DirectCast(o, System.ComponentModel.BackgroundWorker)
     End Sub
 
     Friend Shared Sub SetRefreshMenuItem(e As Object, o As Object)
@@ -247,11 +243,11 @@ Partial Friend Class PurchaseOrderForm
     End Sub
 
     Friend Shared Sub SetColumnHeader1(e As Object, o As Object)
-        DirectCast(e, PurchaseOrderForm).SetColumnHeader(DirectCast(o, ColumnHeader))
+        DirectCast(e, PurchaseOrderForm).FirstColumnHeader = DirectCast(o, ColumnHeader)
     End Sub
 
     Friend Shared Sub SetColumnHeader2(e As Object, o As Object)
-        DirectCast(e, PurchaseOrderForm).SetSecondColumnHeader(DirectCast(o, ColumnHeader))
+        DirectCast(e, PurchaseOrderForm).SecondColumnHeader = DirectCast(o, ColumnHeader)
     End Sub
 
     Friend Shared Sub SetListView1(e As Object, o As Object)

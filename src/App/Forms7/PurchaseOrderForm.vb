@@ -56,5 +56,85 @@ Partial Friend Class PurchaseOrderForm
     Private _isLoaded As Boolean
     Private _statusText As Object = ""
 
+    Private _orderKeys As String() = New String(0) {}
+    Private _orderValues As String() = New String(0) {}
+    Private _hasOrders As Boolean
+
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        MyProgress1.SetTag(DataGridView1)
+        If Not Worker.IsBusy Then
+            Worker.RunWorkerAsync()
+        End If
+    End Sub
+
+    Private Sub OnRefreshClicked(ByVal sender As Object, ByVal e As EventArgs) Handles 刷新ToolStripMenuItem.Click
+        _statusText = ""
+        If Not Worker.IsBusy Then
+            Worker.RunWorkerAsync()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The order list in slots 1 to UBound.
+    ''' </summary>
+    Private Sub OnListDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles Worker.DoWork
+        _hasOrders = Checks.OleDbRecordLoader.ReadStringColumns(_orderKeys, _orderValues)
+    End Sub
+
+    Private Sub OnListCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Worker.RunWorkerCompleted
+        ListView1.Items.Clear()
+        If _hasOrders Then
+            For i As Integer = 1 To UBound(_orderKeys)
+                ListView1.Items.Add(New ListViewItem(New String() {_orderKeys(i), _orderValues(i)}))
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the clicked order and loads its lines, as the twin browsers do.
+    ''' </summary>
+    Private Sub OnListClicked(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ListView1.MouseClick
+        If ListView1.SelectedItems.Count = 0 Then Exit Sub
+        SaveTimeStamps(Checks.OleDbRecordLoader.LoadRecord(ListView1.SelectedItems(0).Text))
+        If Not SecondaryWorker.IsBusy Then
+            MyProgress1.SpinTicks = 0L
+            MyProgress1.Subtitle = Resources2.ResourceStrings.ahak(35604)
+            MyProgress1.PositionControls()
+            MyProgress1.Visible = True
+            SecondaryWorker.RunWorkerAsync(MyTextBox1.Text)
+        End If
+    End Sub
+
+    Private Sub OnGridDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles SecondaryWorker.DoWork
+        e.Result = ReportData.OleDbQueries.GetTableForKey(If(e.Argument, MyTextBox1.Text))
+    End Sub
+
+    Private Sub OnGridCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SecondaryWorker.RunWorkerCompleted
+        MyProgress1.Visible = False
+        If e.Error Is Nothing Then
+            DataGridView1.DataSource = e.Result
+        End If
+        Label9.Text = CStr(DataGridView1.Rows.Count)
+    End Sub
+
+    Private Sub DataGridView1_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseDown
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+            DataGridView1.CurrentCell = DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the order header in the header boxes; an empty record clears them.
+    ''' </summary>
+    Private Sub SaveTimeStamps(ByVal stamps As Timing2.TimeStamps)
+        MyTextBox1.Text = stamps.Title
+        MyTextBox2.Text = CStr(stamps.EntryDate)
+        MyTextBox3.Text = stamps.Note
+        MyTextBox5.Text = stamps.Detail
+        MyTextBox6.Text = CStr(stamps.Weight)
+        MyTextBox7.Text = CStr(stamps.Scale)
+    End Sub
+
+
 End Class
 End Namespace
