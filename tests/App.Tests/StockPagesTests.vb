@@ -49,6 +49,8 @@ Public Class StockPagesTests
         Implements IDisposable
         Private ReadOnly _timer As New Timer With {.Interval = 50}
         Public ReadOnly Seen As New List(Of String)
+        ''' <summary>The path a save dialog is answered with.</summary>
+        Public SaveAs As String
         Public Sub New(confirm As Boolean)
             AddHandler _timer.Tick, Sub()
                                         For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -58,6 +60,10 @@ Public Class StockPagesTests
                                             ElseIf TypeOf open Is StartupDialog Then
                                                 Seen.Add("confirm")
                                                 If confirm Then CType(open, StartupDialog).CommandLink1.PerformClick() Else open.Close()
+                                            ElseIf open.GetType().Name = "DialogForm" Then
+                                                Seen.Add("save")
+                                                open.Controls.OfType(Of ComboBox)().Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = SaveAs
+                                                open.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
                                             ElseIf open.Modal AndAlso TypeOf open Is App.Forms3.ConfigForm Then
                                                 Seen.Add("split:" & CType(open, App.Forms3.ConfigForm).MyTextBox1.Text)
                                                 open.Close()
@@ -113,20 +119,23 @@ End Class
     End Sub
 
     <Fact>
-    Public Sub ExportWritesAnXlsFileThatNpoiReadsBackWithTheGridsRows()
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xls")
-        Using host As New Form(), grid As New DataGridView()
+    Public Sub ExportRefusesAGridWithoutRowsAndWritesAnXlsxNamedFileThatNpoiReadsBack()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
+        Using host As New Form(), grid As New DataGridView(), answers As New DialogAnswerer(True) With {.SaveAs = file}
             host.Controls.Add(grid)
-            grid.DataSource = StockTable()
             host.Show()
-            Assert.True(DataExport.ExportHelper.ExportTable(grid, file))
+            grid.DataSource = StockTable().Clone()
+            Assert.False(DataExport.ExportHelper.ExportWithDialog(grid))
+            grid.DataSource = StockTable()
+            Assert.True(DataExport.ExportHelper.ExportWithDialog(grid))
+            Assert.Equal({"message", "save"}, answers.Seen)
         End Using
-        Dim read As Boolean
-        Dim table As DataTable = DataExport.ExportHelper.ReadWorkbookToTable(file, read)
+        Using stream As New IO.FileStream(file, IO.FileMode.Open, IO.FileAccess.Read)
+            Dim sheet As NPOI.SS.UserModel.ISheet = NPOI.SS.UserModel.WorkbookFactory.Create(stream).GetSheetAt(0)
+            Assert.Equal(2, sheet.LastRowNum)
+            Assert.Equal("雪碧", sheet.GetRow(2).GetCell(1).StringCellValue)
+        End Using
         IO.File.Delete(file)
-        Assert.True(read)
-        Assert.Equal(2, table.Rows.Count)
-        Assert.Equal({"2", "雪碧", "6", "箱"}, {table.Rows(1)("Id"), table.Rows(1)("Key1"), table.Rows(1)("Amount1"), table.Rows(1)("Key6")})
     End Sub
 
     <Fact>
