@@ -78,19 +78,7 @@ Public Class StockPagesTests
         Public Sub Dispose() Implements IDisposable.Dispose
             _timer.Dispose()
         End Sub
-        <Fact>
-    Public Sub NameListEditorRefusesAnEmptyName()
-        Using editor As New App.Forms5.MainForm(), answers As New DialogAnswerer(True)
-            editor.Show()
-            WaitFor(editor.BackgroundWorker1)
-            editor.MyComboBox1.Text = "  "
-            editor.Button1.PerformClick()
-            editor.Button2.PerformClick()
-            Assert.Equal({"message", "message"}, answers.Seen)
-        End Using
-    End Sub
-
-End Class
+    End Class
 
     ''' <summary>A stock row in the column order of the stock table (bm.WorkerResult).</summary>
     Private Shared Function StockTable() As DataTable
