@@ -1,7 +1,7 @@
 Imports App.Dialogs
 Imports App.Ui
 Imports Records
-Imports GridViews
+Imports GridScreens
 Imports DataAccess4
 Imports DataAccess6
 
@@ -32,7 +32,7 @@ Partial Class DataEntryForm
 
 
     Private Sub OrderReceisp_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
-        My.Forms.MainForm.HasShopInfo = False
+        My.Forms.BSForm.HasShopInfo = False
     End Sub
     Private Sub OrderReceisp_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         dataGridsp()
@@ -95,12 +95,17 @@ Partial Class DataEntryForm
         ' The order number is the date as yyyyMMdd plus the first unused three-digit sequence,
         ' counting up from 001. If all 999 are taken, MyTextBox2 keeps its earlier text.
         Dim datePart As String = Now.Year.ToString & Format(Now.Month, "00") & Format(Now.Day, "00")
-        For i As Integer = 1 To 999
-            If Not OleDbHelper.CheckRecordExists(datePart & Format(i, "000")) Then
-                Me.MyTextBox2.Text = datePart & Format(i, "000")
-                Exit Sub
-            End If
-        Next
+        Try
+            For i As Integer = 1 To 999
+                If Not OleDbHelper.CheckRecordExists(datePart & Format(i, "000")) Then
+                    Me.MyTextBox2.Text = datePart & Format(i, "000")
+                    Exit Sub
+                End If
+            Next
+        Catch ex As Exception
+            ' A check that cannot run (its SQL is missing) leaves the number as it was: Mono ends
+            ' the program when a page's Load throws.
+        End Try
     End Sub
 
     Private Sub MyTextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyTextBox1.KeyPress
@@ -113,12 +118,12 @@ Partial Class DataEntryForm
                 If Char.IsDigit(CChar(Mid(MyTextBox1.Text.Trim, 1, 1))) Then
                     If Tokens.DataAccess15.TryReadStatusFlag(MyTextBox1.Text.Trim) Then
                         e.Handled = True
-                        ' Reset before the dialog, so an empty GoodsName afterwards means nothing
-                        ' was picked.
+                        ' Reset before the dialog, so an empty Title afterwards means nothing was
+                        ' picked.
                         App.AppStartup.SelectedRow = New bg.GridRow
                         Dim frm As New GridForm(MyTextBox1.Text.Trim, 1)
                         frm.ShowDialog()
-                        If App.AppStartup.SelectedRow.GoodsName <> "" Then
+                        If App.AppStartup.SelectedRow.Title <> "" Then
                             AddGridRow(App.AppStartup.SelectedRow)
                         End If
                     End If
@@ -128,7 +133,7 @@ Partial Class DataEntryForm
                         App.AppStartup.SelectedRow = New bg.GridRow
                         Dim frm As New GridForm(MyTextBox1.Text.Trim, 2)
                         frm.ShowDialog()
-                        If App.AppStartup.SelectedRow.GoodsName <> "" Then
+                        If App.AppStartup.SelectedRow.Title <> "" Then
                             AddGridRow(App.AppStartup.SelectedRow)
                         End If
                     End If
@@ -138,7 +143,7 @@ Partial Class DataEntryForm
                         App.AppStartup.SelectedRow = New bg.GridRow
                         Dim frm As New GridForm(MyTextBox1.Text.Trim, 3)
                         frm.ShowDialog()
-                        If App.AppStartup.SelectedRow.GoodsName <> "" Then
+                        If App.AppStartup.SelectedRow.Title <> "" Then
                             AddGridRow(App.AppStartup.SelectedRow)
                         End If
                     End If
@@ -157,21 +162,30 @@ Partial Class DataEntryForm
 #End Region
 
 
+    ''' <summary>
+    ''' Adds the item picked in the lookup as a new line: its six keys, quantity and unit price;
+    ''' CalculateTotals fills the subtotal.
+    ''' </summary>
+    Private Sub AddGridRow(ByVal item As bg.GridRow)
+        DataGridView1.Rows.Add(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Ratio.ToString, item.Caption, item.Weight.ToString, "", "")
+        CalculateTotals()
+    End Sub
+
     Private Function GetDataGridSp(ByVal n As Integer) As bg.GridRow
 
         Dim row As New bg.GridRow
         With row
 
-            .GoodsName = DataGridView1.Rows(n).Cells(0).Value
-            .Manufacturer = DataGridView1.Rows(n).Cells(1).Value
-            .Specification = DataGridView1.Rows(n).Cells(2).Value
-            .ItemNumber = DataGridView1.Rows(n).Cells(3).Value
-            .Barcode = DataGridView1.Rows(n).Cells(4).Value
-            .Quantity = Val(DataGridView1.Rows(n).Cells(5).Value)
-            .Unit = DataGridView1.Rows(n).Cells(6).Value
-            .Price = Val(DataGridView1.Rows(n).Cells(7).Value)
-            .Subtotal = Val(DataGridView1.Rows(n).Cells(8).Value)
-            .Remark = DataGridView1.Rows(n).Cells(9).Value
+            .Title = DataGridView1.Rows(n).Cells(0).Value
+            .Prefix = DataGridView1.Rows(n).Cells(1).Value
+            .Suffix = DataGridView1.Rows(n).Cells(2).Value
+            .Notes = DataGridView1.Rows(n).Cells(3).Value
+            .Summary = DataGridView1.Rows(n).Cells(4).Value
+            .Ratio = Val(DataGridView1.Rows(n).Cells(5).Value)
+            .Caption = DataGridView1.Rows(n).Cells(6).Value
+            .Weight = Val(DataGridView1.Rows(n).Cells(7).Value)
+            .Scale = Val(DataGridView1.Rows(n).Cells(8).Value)
+            .Footer = DataGridView1.Rows(n).Cells(9).Value
 
         End With
         Return row
@@ -252,70 +266,78 @@ Partial Class DataEntryForm
             orderInfo.Amount = addTotalmoney
             orderInfo.Total = addMaxDiscount
             orderInfo.Remark = MyTextBox5.Text
-            ' Checked again because the number may have been taken since it was generated. A fresh
-            ' number is set and the user must save again.
-            If OleDbHelper.CheckRecordExists(orderInfo.Label) Then
-                Dim existsMsg As New WelcomeDialog("该单号已存在！", "提示")
-                existsMsg.ShowDialog()
-                SetNewOrderNo()
-                EnableInput()
-                Exit Sub
-            End If
-
-            ' All rows are checked before anything is written, so a shortage saves nothing. Each
-            ' row is compared alone, so two rows of the same goods are not summed.
-            For i As Integer = 0 To DataGridView1.RowCount - 1
-                Application.DoEvents()
-                Dim drnew As New bg.GridRow
-                drnew = GetDataGridSp(i)
-                Dim stock As New bm.WorkerResult
-                stock = AccessDataGateway.LoadRecordFromFields(drnew.GoodsName, drnew.Manufacturer, drnew.Specification, drnew.ItemNumber, drnew.Barcode, drnew.Unit)
-                If drnew.Quantity > stock.Stock Then
-                    Dim stockMsg As New WelcomeDialog("商品【" & drnew.GoodsName & "】库存：" & stock.Stock.ToString & " " & drnew.Unit & "，订货：" & drnew.Quantity.ToString & " " & drnew.Unit, "提示")
-                    stockMsg.ShowDialog()
+            Try
+                ' Checked again because the number may have been taken since it was generated. A
+                ' fresh number is set and the user must save again.
+                If OleDbHelper.CheckRecordExists(orderInfo.Label) Then
+                    Dim existsMsg As New WelcomeDialog("该单号已存在！", "提示")
+                    existsMsg.ShowDialog()
+                    SetNewOrderNo()
                     EnableInput()
                     Exit Sub
                 End If
-            Next
 
-            ' The header is written first. Later detail or stock failures are only counted, not
-            ' undone, and the form is not cleared. One row can add up to 2 to errCount.
-            If OleDbHelper.InsertRecord(orderInfo) Then
-                Dim errCount As Long = 0
-                For j As Integer = 0 To DataGridView1.RowCount - 1
+                ' All rows are checked before anything is written, so a shortage saves nothing. Each
+                ' row is compared alone, so two rows of the same goods are not summed.
+                For i As Integer = 0 To DataGridView1.RowCount - 1
                     Application.DoEvents()
-                    Dim item As New bg.GridRow
-                    item = GetDataGridSp(j)
-                    item.OrderNo = orderInfo.Label
-                    If Not App.Data.DataAccess15.InsertKyRecord(item) Then
-                        errCount += 1
-                    End If
-                    Dim itemStock As New bm.WorkerResult
-                    ' Stock is read again rather than reused from the check loop, then lowered by
-                    ' this row's quantity.
-                    itemStock = AccessDataGateway.LoadRecordFromFields(item.GoodsName, item.Manufacturer, item.Specification, item.ItemNumber, item.Barcode, item.Unit)
-                    itemStock.Stock = itemStock.Stock - item.Quantity
-                    If Not AccessDataGateway.SaveRecordAmount(itemStock) Then
-                        errCount += 1
+                    Dim drnew As New bg.GridRow
+                    drnew = GetDataGridSp(i)
+                    Dim stock As New bm.WorkerResult
+                    stock = AccessDataGateway.LoadRecordFromFields(drnew.Title, drnew.Prefix, drnew.Suffix, drnew.Notes, drnew.Summary, drnew.Caption)
+                    If drnew.Ratio > stock.Amount1 Then
+                        Dim stockMsg As New WelcomeDialog("商品【" & drnew.Title & "】库存：" & stock.Amount1.ToString & " " & drnew.Caption & "，订货：" & drnew.Ratio.ToString & " " & drnew.Caption, "提示")
+                        stockMsg.ShowDialog()
+                        EnableInput()
+                        Exit Sub
                     End If
                 Next
-                If errCount > 0 Then
-                    Dim failMsg As New WelcomeDialog("部分明细保存失败！", "提示")
-                    failMsg.ShowDialog()
+
+                ' The header is written first. Later detail or stock failures are only counted, not
+                ' undone, and the form is not cleared. One row can add up to 2 to errCount.
+                If OleDbHelper.InsertRecord(orderInfo) Then
+                    Dim errCount As Long = 0
+                    For j As Integer = 0 To DataGridView1.RowCount - 1
+                        Application.DoEvents()
+                        Dim item As New bg.GridRow
+                        item = GetDataGridSp(j)
+                        item.Label = orderInfo.Label
+                        If Not App.Data.DataAccess15.InsertKyRecord(item) Then
+                            errCount += 1
+                        End If
+                        Dim itemStock As New bm.WorkerResult
+                        ' Stock is read again rather than reused from the check loop, then lowered
+                        ' by this row's quantity.
+                        itemStock = AccessDataGateway.LoadRecordFromFields(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Caption)
+                        itemStock.Amount1 = itemStock.Amount1 - item.Ratio
+                        If Not AccessDataGateway.SaveRecordAmount(itemStock) Then
+                            errCount += 1
+                        End If
+                    Next
+                    If errCount > 0 Then
+                        Dim failMsg As New WelcomeDialog("部分明细保存失败！", "提示")
+                        failMsg.ShowDialog()
+                        EnableInput()
+                        Exit Sub
+                    Else
+                        Dim okMsg As New WelcomeDialog("保存成功！", "提示")
+                        okMsg.ShowDialog()
+                        ClearForm()
+                        EnableInput()
+                    End If
+                Else
+                    Dim saveMsg As New WelcomeDialog("单据保存失败！", "提示")
+                    saveMsg.ShowDialog()
                     EnableInput()
                     Exit Sub
-                Else
-                    Dim okMsg As New WelcomeDialog("保存成功！", "提示")
-                    okMsg.ShowDialog()
-                    ClearForm()
-                    EnableInput()
                 End If
-            Else
+            Catch ex As Exception
+                ' A query that cannot run (its SQL is missing) ends like an order that was not
+                ' saved.
                 Dim saveMsg As New WelcomeDialog("单据保存失败！", "提示")
                 saveMsg.ShowDialog()
                 EnableInput()
-                Exit Sub
-            End If
+            End Try
         End If
     End Sub
 
@@ -332,6 +354,21 @@ Partial Class DataEntryForm
         Label8.Text = "0"
         Label10.Text = "0"
         Label7.Text = "0"
+    End Sub
+
+    ''' <summary>
+    ''' The page has no list to fill in the background.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    End Sub
+
+    ''' <summary>
+    ''' A right click makes the clicked row current, so that the context menu's 删除 removes it.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+            DataGridView1.CurrentCell = DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
+        End If
     End Sub
 
     Private Sub DisableInput()

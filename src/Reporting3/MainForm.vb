@@ -72,14 +72,26 @@ Class MainForm
     Private Sub GenerateOrderNumber()
         Dim prefix As String
         prefix = Now.Year.ToString & Format(Now.Month, ResourceStrings.GetString(34598)) & Format(Now.Day, ResourceStrings.GetString(34598))
-        ' The first serial from 1 to 999 that RecordExists reports as unused is taken. If all 999
-        ' exist, MyTextBox2 keeps its previous text.
-        For serial As Integer = 1 To 999
-            If Not App.Data5.DataAccess15.RecordExists(prefix & Format(serial, ResourceStrings.GetString(34606))) Then
-                Me.MyTextBox2.Text = prefix & Format(serial, ResourceStrings.GetString(34606))
-                Exit Sub
-            End If
-        Next
+        Try
+            ' The first serial from 1 to 999 that RecordExists reports as unused is taken. If all
+            ' 999 exist, MyTextBox2 keeps its previous text.
+            For serial As Integer = 1 To 999
+                If Not App.Data5.DataAccess15.RecordExists(prefix & Format(serial, ResourceStrings.GetString(34606))) Then
+                    Me.MyTextBox2.Text = prefix & Format(serial, ResourceStrings.GetString(34606))
+                    Exit Sub
+                End If
+            Next
+        Catch ex As Exception
+            ' A check that cannot run (its SQL is missing) leaves the number as it was: Mono ends
+            ' the program when a page's Load throws.
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loads the member list for MyComboBox1, from index 1; dataLoaded tells whether any was found.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        dataLoaded = CustomerData.CustomerRepository.LoadRecordKeys(comboItems)
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -102,33 +114,33 @@ Class MainForm
                 If Char.IsDigit(CChar(Mid(Me.MyTextBox1.Text.Trim, 1, 1))) Then
                     If Tokens.DataAccess15.TryReadStatusFlag(Me.MyTextBox1.Text.Trim) Then
                         e.Handled = True
-                        ' This is reset before each lookup, so a Title left empty or Nothing means
-                        ' nothing was chosen. VB treats Nothing as equal to "".
-                        App.AppStartup.SelectedItem = New Startup.StateInitializer
-                        Dim resultForm As New GridViewer.ResultsForm(Me.MyTextBox1.Text.Trim, 1)
+                        ' This is reset before each lookup, so a Title left empty means nothing
+                        ' was chosen.
+                        App.AppStartup.SelectedRow = New bg.GridRow
+                        Dim resultForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 1)
                         resultForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedItem, Startup.StateInitializer).Title <> "" Then
-                            ApplySelection(CType(App.AppStartup.SelectedItem, Startup.StateInitializer))
+                        If CType(App.AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                            ApplySelection(CType(App.AppStartup.SelectedRow, bg.GridRow))
                         End If
                     End If
                 ElseIf Char.IsLower(CChar(Mid(Me.MyTextBox1.Text.Trim, 1, 1))) Or Char.IsUpper(CChar(Mid(Me.MyTextBox1.Text.Trim, 1, 1))) Then
                     If Tokens.DataAccess15.TryReadEntries(Me.MyTextBox1.Text.Trim) Then
                         e.Handled = True
-                        App.AppStartup.SelectedItem = New Startup.StateInitializer
-                        Dim resultForm As New GridViewer.ResultsForm(Me.MyTextBox1.Text.Trim, 2)
+                        App.AppStartup.SelectedRow = New bg.GridRow
+                        Dim resultForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 2)
                         resultForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedItem, Startup.StateInitializer).Title <> "" Then
-                            ApplySelection(CType(App.AppStartup.SelectedItem, Startup.StateInitializer))
+                        If CType(App.AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                            ApplySelection(CType(App.AppStartup.SelectedRow, bg.GridRow))
                         End If
                     End If
                 Else
                     If Tokens.DataAccess15.TryLoadStatusRows(Me.MyTextBox1.Text.Trim) Then
                         e.Handled = True
-                        App.AppStartup.SelectedItem = New Startup.StateInitializer
-                        Dim resultForm As New GridViewer.ResultsForm(Me.MyTextBox1.Text.Trim, 3)
+                        App.AppStartup.SelectedRow = New bg.GridRow
+                        Dim resultForm As New GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 3)
                         resultForm.ShowDialog()
-                        If CType(App.AppStartup.SelectedItem, Startup.StateInitializer).Title <> "" Then
-                            ApplySelection(CType(App.AppStartup.SelectedItem, Startup.StateInitializer))
+                        If CType(App.AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                            ApplySelection(CType(App.AppStartup.SelectedRow, bg.GridRow))
                         End If
                     End If
                 End If
@@ -138,6 +150,15 @@ Class MainForm
                 Me.MyTextBox1.SelectionLength = Len(Me.MyTextBox1.Text)
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Adds the item picked in the lookup as a new line: its six keys, quantity and unit price;
+    ''' RecalculateTotals fills the amount.
+    ''' </summary>
+    Private Sub ApplySelection(ByVal item As bg.GridRow)
+        Me.DataGridView1.Rows.Add(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Ratio.ToString, item.Caption, item.Weight.ToString, "", "")
+        RecalculateTotals()
     End Sub
 
     ''' <summary>
@@ -232,54 +253,62 @@ Class MainForm
             Dim record As New fz.DataRecord
             ' Now is passed through a format string and parsed back, so only what that format
             ' shows is kept.
-            record.RecordDate = CDate(Format(Now, ResourceStrings.GetString(3860)))
-            record.OrderNumber = Me.MyTextBox2.Text
-            record.MemberName = Me.MyComboBox1.Text
-            record.DetailText1 = Me.MyTextBox4.Text
-            record.DetailText2 = Me.MyTextBox3.Text
-            record.TotalQuantity = Me.totalQuantity
-            record.TotalAmount = Me.totalAmount
+            record.EntryDate = CDate(Format(Now, ResourceStrings.GetString(3860)))
+            record.Code = Me.MyTextBox2.Text
+            record.Name = Me.MyComboBox1.Text
+            record.Category = Me.MyTextBox4.Text
+            record.Description = Me.MyTextBox3.Text
+            record.Quantity = Me.totalQuantity
+            record.Amount = Me.totalAmount
             record.Remark = Me.MyTextBox5.Text
-            ' The number was generated when the form loaded or was last reset, so it is checked
-            ' again here. If it has been taken since, a fresh number is generated and the save
-            ' stops so the user can confirm again.
-            If App.Data5.DataAccess15.RecordExists(record.OrderNumber) Then
-                Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(34724), ResourceStrings.GetString(3964))
-                msg.ShowDialog()
-                GenerateOrderNumber()
-                EnableInputs()
-                Exit Sub
-            End If
-            ' The order header is inserted before its lines. If some lines fail, the header stays
-            ' stored and the form keeps its contents; only a fully successful save resets the
-            ' form.
-            If App.Data5.DataAccess15.InsertRecord(record) Then
-                Dim failedCount As Long = 0
-                For i As Integer = 0 To Me.DataGridView1.RowCount - 1
-                    Application.DoEvents()
-                    Dim item As New Startup.StateInitializer
-                    item = GetRowRecord(i)
-                    ' This links each line to its order header.
-                    item.Label = record.OrderNumber
-                    If Not DataAccess12.OleDbHelper.InsertRecord(item) Then
-                        failedCount += 1
-                    End If
-                Next
-                If failedCount > 0 Then
-                    Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(67262), ResourceStrings.GetString(3964))
+            Try
+                ' The number was generated when the form loaded or was last reset, so it is checked
+                ' again here. If it has been taken since, a fresh number is generated and the save
+                ' stops so the user can confirm again.
+                If App.Data5.DataAccess15.RecordExists(record.Code) Then
+                    Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(34724), ResourceStrings.GetString(3964))
                     msg.ShowDialog()
+                    GenerateOrderNumber()
                     EnableInputs()
+                    Exit Sub
+                End If
+                ' The order header is inserted before its lines. If some lines fail, the header
+                ' stays stored and the form keeps its contents; only a fully successful save resets
+                ' the form.
+                If App.Data5.DataAccess15.InsertRecord(record) Then
+                    Dim failedCount As Long = 0
+                    For i As Integer = 0 To Me.DataGridView1.RowCount - 1
+                        Application.DoEvents()
+                        Dim item As New Startup.StateInitializer
+                        item = GetRowRecord(i)
+                        ' This links each line to its order header.
+                        item.Label = record.Code
+                        If Not DataAccess12.OleDbHelper.InsertRecord(item) Then
+                            failedCount += 1
+                        End If
+                    Next
+                    If failedCount > 0 Then
+                        Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(67262), ResourceStrings.GetString(3964))
+                        msg.ShowDialog()
+                        EnableInputs()
+                    Else
+                        Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(61386), ResourceStrings.GetString(3964))
+                        msg.ShowDialog()
+                        ResetForm()
+                        EnableInputs()
+                    End If
                 Else
-                    Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(61386), ResourceStrings.GetString(3964))
+                    Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(67280), ResourceStrings.GetString(3964))
                     msg.ShowDialog()
-                    ResetForm()
                     EnableInputs()
                 End If
-            Else
+            Catch ex As Exception
+                ' A query that cannot run (its SQL is missing) ends like an order that was not
+                ' saved.
                 Dim msg As New App.Ui.WelcomeDialog(ResourceStrings.GetString(67280), ResourceStrings.GetString(3964))
                 msg.ShowDialog()
                 EnableInputs()
-            End If
+            End Try
         End If
     End Sub
 

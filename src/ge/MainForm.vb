@@ -7,7 +7,7 @@ Imports UsageTracking
 Imports DataAccess10
 Imports DataAccess11
 Imports Tokens
-Imports DataLoading
+Imports GridScreens
 
 Namespace ge
 Partial Class MainForm
@@ -28,7 +28,7 @@ Partial Class MainForm
     End Sub
 
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        d.AppContext.AppContext.BSForm.GridDirty = False
+        My.Forms.BSForm.GridDirty = False
     End Sub
 
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
@@ -86,15 +86,37 @@ Partial Class MainForm
         current = Now
         yearValue = current.Year
         datePart = yearValue.ToString & Format(Now.Month, ResourceStrings.ahak(34598)) & Format(Now.Day, ResourceStrings.ahak(34598))
-        ' Takes the first suffix from 1 to 999 that is not yet in the database. If all 999 are
-        ' taken, MyTextBox2 keeps whatever it held before.
-        For index = 1 To 999
-            isFree = Not OleDbHelper.CheckRecordExists(datePart & Format(index, ResourceStrings.ahak(34606)))
-            If isFree Then
-                MyTextBox2.Text = datePart & Format(index, ResourceStrings.ahak(34606))
-                Exit Sub
-            End If
-        Next
+        Try
+            ' Takes the first suffix from 1 to 999 that is not yet in the database. If all 999 are
+            ' taken, MyTextBox2 keeps whatever it held before.
+            For index = 1 To 999
+                isFree = Not OleDbHelper.CheckRecordExists(datePart & Format(index, ResourceStrings.ahak(34606)))
+                If isFree Then
+                    MyTextBox2.Text = datePart & Format(index, ResourceStrings.ahak(34606))
+                    Exit Sub
+                End If
+            Next
+        Catch ex As Exception
+            ' A check that cannot run (its SQL is missing) leaves the number as it was: Mono ends
+            ' the program when a page's Load throws.
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loads the supplier list for MyComboBox1, from index 1; loadSucceeded tells whether any was
+    ''' found.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        loadSucceeded = SupplierLedger.SupplierDatabase.FillRecordArray(comboItems)
+    End Sub
+
+    ''' <summary>
+    ''' A right click makes the clicked row current, so that the context menu's 删除 removes it.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+            DataGridView1.CurrentCell = DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
+        End If
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -111,9 +133,9 @@ Partial Class MainForm
     End Sub
 
     Private Sub MyTextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyTextBox1.KeyPress
-        Dim numberLookup As DataLoadForm
-        Dim letterLookup As DataLoadForm
-        Dim otherLookup As DataLoadForm
+        Dim numberLookup As GridForm
+        Dim letterLookup As GridForm
+        Dim otherLookup As GridForm
         If e.KeyChar = ChrW(13) Then
             If MyTextBox1.Text.Trim() <> "" Then
                 ' The first character picks the lookup mode: digit 1, letter 2, anything else 3.
@@ -121,33 +143,33 @@ Partial Class MainForm
                 If Char.IsDigit(CChar(Mid(MyTextBox1.Text.Trim(), 1, 1))) Then
                     If DataAccess15.TryReadStatusFlag(MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        ' duj is reset before the dialog, so an empty Title afterwards means
-                        ' nothing was picked.
-                        AppStartup.duj = New StateMachine
-                        numberLookup = New DataLoadForm(MyTextBox1.Text.Trim(), 1)
+                        ' SelectedRow is reset before the dialog, so an empty Title afterwards
+                        ' means nothing was picked.
+                        AppStartup.SelectedRow = New bg.GridRow
+                        numberLookup = New GridForm(MyTextBox1.Text.Trim(), 1)
                         numberLookup.ShowDialog()
-                        If CType(AppStartup.duj, StateMachine).Title <> "" Then
-                            ShowRecord(AppStartup.duj)
+                        If CType(AppStartup.SelectedRow, StateMachine).Title <> "" Then
+                            ShowRecord(AppStartup.SelectedRow)
                         End If
                     End If
                 ElseIf Char.IsLower(CChar(Mid(MyTextBox1.Text.Trim(), 1, 1))) Or Char.IsUpper(CChar(Mid(MyTextBox1.Text.Trim(), 1, 1))) Then
                     If DataAccess15.TryReadEntries(MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        AppStartup.duj = New StateMachine
-                        letterLookup = New DataLoadForm(MyTextBox1.Text.Trim(), 2)
+                        AppStartup.SelectedRow = New bg.GridRow
+                        letterLookup = New GridForm(MyTextBox1.Text.Trim(), 2)
                         letterLookup.ShowDialog()
-                        If CType(AppStartup.duj, StateMachine).Title <> "" Then
-                            ShowRecord(AppStartup.duj)
+                        If CType(AppStartup.SelectedRow, StateMachine).Title <> "" Then
+                            ShowRecord(AppStartup.SelectedRow)
                         End If
                     End If
                 Else
                     If DataAccess15.TryLoadStatusRows(MyTextBox1.Text.Trim()) Then
                         e.Handled = True
-                        AppStartup.duj = New StateMachine
-                        otherLookup = New DataLoadForm(MyTextBox1.Text.Trim(), 3)
+                        AppStartup.SelectedRow = New bg.GridRow
+                        otherLookup = New GridForm(MyTextBox1.Text.Trim(), 3)
                         otherLookup.ShowDialog()
-                        If CType(AppStartup.duj, StateMachine).Title <> "" Then
-                            ShowRecord(AppStartup.duj)
+                        If CType(AppStartup.SelectedRow, StateMachine).Title <> "" Then
+                            ShowRecord(AppStartup.SelectedRow)
                         End If
                     End If
                 End If
@@ -157,6 +179,15 @@ Partial Class MainForm
                 MyTextBox1.SelectionLength = Len(MyTextBox1.Text)
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Adds the item picked in the lookup as a new line: its six keys, quantity and unit price;
+    ''' RecalculateTotals fills the amount.
+    ''' </summary>
+    Private Sub ShowRecord(ByVal item As StateMachine)
+        DataGridView1.Rows.Add(item.Title, item.Prefix, item.Suffix, item.Notes, item.Summary, item.Ratio.ToString, item.Caption, item.Weight.ToString, "", "")
+        RecalculateTotals()
     End Sub
 
     ''' <summary>
@@ -271,47 +302,54 @@ Partial Class MainForm
         record.Ratio = totalQuantity
         record.Threshold = totalAmount
         record.Label = MyTextBox5.Text
-        ' If another save took this number meanwhile, a new one is generated and the user must
-        ' save again.
-        If OleDbHelper.CheckRecordExists(record.Prefix) Then
-            Dim duplicate As New WelcomeDialog(ResourceStrings.ahak(34724), ResourceStrings.ahak(3964))
-            duplicate.ShowDialog()
-            GenerateOrderNumber()
+        Try
+            ' If another save took this number meanwhile, a new one is generated and the user must
+            ' save again.
+            If OleDbHelper.CheckRecordExists(record.Prefix) Then
+                Dim duplicate As New WelcomeDialog(ResourceStrings.ahak(34724), ResourceStrings.ahak(3964))
+                duplicate.ShowDialog()
+                GenerateOrderNumber()
+                EnableInputs()
+                Exit Sub
+            End If
+            ' The order header is written before its lines. If a line then fails, the header and any
+            ' lines already written stay, and the form is not reset.
+            If Not OleDbHelper.InsertRecord(record) Then
+                Dim saveFailed As New WelcomeDialog(ResourceStrings.ahak(67280), ResourceStrings.ahak(3964))
+                saveFailed.ShowDialog()
+                EnableInputs()
+                Exit Sub
+            End If
+            Dim failedRows As Long = 0
+            Dim lastRow As Integer = DataGridView1.RowCount - 1
+            Dim i As Integer
+            For i = 0 To lastRow
+                ' The grid is disabled, so rows cannot change while DoEvents runs inside this loop.
+                Application.DoEvents()
+                Dim rowItem As New StateMachine
+                rowItem = ReadRow(i)
+                ' Each line carries the order number as its link to the header.
+                rowItem.Label = record.Prefix
+                If Not OleDbQueries.InsertRecord(rowItem) Then
+                    failedRows += 1
+                End If
+            Next
+            If failedRows > 0 Then
+                Dim rowsFailed As New WelcomeDialog(ResourceStrings.ahak(67262), ResourceStrings.ahak(3964))
+                rowsFailed.ShowDialog()
+                EnableInputs()
+                Exit Sub
+            End If
+            Dim saved As New WelcomeDialog(ResourceStrings.ahak(61386), ResourceStrings.ahak(3964))
+            saved.ShowDialog()
+            ResetForm()
             EnableInputs()
-            Exit Sub
-        End If
-        ' The order header is written before its lines. If a line then fails, the header and any
-        ' lines already written stay, and the form is not reset.
-        If Not OleDbHelper.InsertRecord(record) Then
+        Catch ex As Exception
+            ' A query that cannot run (its SQL is missing) ends like an order that was not saved.
             Dim saveFailed As New WelcomeDialog(ResourceStrings.ahak(67280), ResourceStrings.ahak(3964))
             saveFailed.ShowDialog()
             EnableInputs()
-            Exit Sub
-        End If
-        Dim failedRows As Long = 0
-        Dim lastRow As Integer = DataGridView1.RowCount - 1
-        Dim i As Integer
-        For i = 0 To lastRow
-            ' The grid is disabled, so rows cannot change while DoEvents runs inside this loop.
-            Application.DoEvents()
-            Dim rowItem As New StateMachine
-            rowItem = ReadRow(i)
-            ' Each line carries the order number as its link to the header.
-            rowItem.Label = record.Prefix
-            If Not OleDbQueries.InsertRecord(rowItem) Then
-                failedRows += 1
-            End If
-        Next
-        If failedRows > 0 Then
-            Dim rowsFailed As New WelcomeDialog(ResourceStrings.ahak(67262), ResourceStrings.ahak(3964))
-            rowsFailed.ShowDialog()
-            EnableInputs()
-            Exit Sub
-        End If
-        Dim saved As New WelcomeDialog(ResourceStrings.ahak(61386), ResourceStrings.ahak(3964))
-        saved.ShowDialog()
-        ResetForm()
-        EnableInputs()
+        End Try
     End Sub
 
     Private Sub ResetForm()
