@@ -64,6 +64,9 @@ Public Class StockPagesTests
                                                 Seen.Add("save")
                                                 open.Controls.OfType(Of ComboBox)().Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = SaveAs
                                                 open.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                                            ElseIf TypeOf open Is App.Security.PasswordForm OrElse TypeOf open Is App.Forms8.MainForm Then
+                                                Seen.Add("lookup")
+                                                open.Close()
                                             ElseIf open.Modal AndAlso TypeOf open Is App.Forms3.ConfigForm Then
                                                 Seen.Add("split:" & CType(open, App.Forms3.ConfigForm).MyTextBox1.Text)
                                                 open.Close()
@@ -107,16 +110,16 @@ Public Class StockPagesTests
     End Sub
 
     <Fact>
-    Public Sub ExportRefusesAGridWithoutRowsAndWritesAnXlsxNamedFileThatNpoiReadsBack()
+    Public Sub ReturnOrderPageRefusesToExportAnEmptyOrderAndExportsItsLinesToAnXlsxName()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
-        Using host As New Form(), grid As New DataGridView(), answers As New DialogAnswerer(True) With {.SaveAs = file}
-            host.Controls.Add(grid)
-            host.Show()
-            grid.DataSource = StockTable().Clone()
-            Assert.False(DataExport.ExportHelper.ExportWithDialog(grid))
-            grid.DataSource = StockTable()
-            Assert.True(DataExport.ExportHelper.ExportWithDialog(grid))
-            Assert.Equal({"message", "save"}, answers.Seen)
+        Using host As New Form(), answers As New DialogAnswerer(True) With {.SaveAs = file}
+            Dim page As New App.Forms7.PurchaseOrderForm()
+            OpenAsPage(page, host)
+            page.Button3.PerformClick()
+            Assert.Equal({"message"}, answers.Seen)
+            page.DataGridView1.DataSource = StockTable()
+            page.Button3.PerformClick()
+            Assert.Equal({"message", "save", "message"}, answers.Seen)
         End Using
         Using stream As New IO.FileStream(file, IO.FileMode.Open, IO.FileAccess.Read)
             Dim sheet As NPOI.SS.UserModel.ISheet = NPOI.SS.UserModel.WorkbookFactory.Create(stream).GetSheetAt(0)
@@ -124,6 +127,21 @@ Public Class StockPagesTests
             Assert.Equal("雪碧", sheet.GetRow(2).GetCell(1).StringCellValue)
         End Using
         IO.File.Delete(file)
+    End Sub
+
+    <Fact>
+    Public Sub PurchasePageOpensItsLookupOnlyForANumericOrderCode()
+        Using host As New Form(), answers As New DialogAnswerer(True)
+            Dim page As New App.Export.PurchaseOrderForm()
+            OpenAsPage(page, host)
+            page.添加ToolStripMenuItem.PerformClick()
+            page.MyTextBox1.Text = "A12"
+            page.添加ToolStripMenuItem.PerformClick()
+            Assert.Empty(answers.Seen)
+            page.MyTextBox1.Text = "1001"
+            page.添加ToolStripMenuItem.PerformClick()
+            Assert.Equal({"lookup"}, answers.Seen)
+        End Using
     End Sub
 
     <Fact>

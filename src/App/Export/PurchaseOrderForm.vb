@@ -135,27 +135,27 @@ Partial Class PurchaseOrderForm
 
         If CompareStrings(TrimText(MyTextBox1.Text), "", False) <> 0 Then
             If IsNumeric(TrimText(MyTextBox1.Text)) Then
-                ' CurrentState is replaced before the password dialog opens. The dialog reports
+                ' SelectedRow is replaced before the password dialog opens. The dialog reports
                 ' back through it, and a non-empty Title afterwards is the only thing that lets
                 ' this flow go on.
-                AppStartup.CurrentState = New StateMachine()
+                AppStartup.SelectedRow = New StateMachine()
                 Dim passwordDialog As New PasswordForm()
                 passwordDialog.ShowDialog()
-                If CompareStrings(CType(AppStartup.CurrentState, StateMachine).Title, "", False) <> 0 Then
-                    CType(AppStartup.CurrentState, StateMachine).Label = TrimText(MyTextBox1.Text)
+                If CompareStrings(CType(AppStartup.SelectedRow, StateMachine).Title, "", False) <> 0 Then
+                    CType(AppStartup.SelectedRow, StateMachine).Label = TrimText(MyTextBox1.Text)
                     Dim record As New UsageRecord()
                     ' The code is looked up again. The record must carry the Tag from string 53204
                     ' and a non-empty Prefix, or the generic error dialog is shown.
-                    record = CType(DataAccess10.OleDbHelper.ReadRecord(CType(AppStartup.CurrentState, StateMachine).Label), UsageRecord)
+                    record = CType(DataAccess10.OleDbHelper.ReadRecord(CType(AppStartup.SelectedRow, StateMachine).Label), UsageRecord)
                     If CompareStrings(record.Tag, ResourceStrings.GetString(53204), False) = 0 And CompareStrings(record.Prefix, "", False) <> 0 Then
-                        If DataAccess11.OleDbQueries.InsertRecord(AppStartup.CurrentState) Then
+                        If DataAccess11.OleDbQueries.InsertRecord(AppStartup.SelectedRow) Then
                             Dim quantity As Long = 0L
                             Dim price As Double = 0.0
                             ' Quantity and price are both parsed from the same code text. CLng
                             ' raises an OverflowException when the parsed value is outside Long's
                             ' range, and this handler has no Try.
-                            quantity = CLng(Math.Round(Val(DataAccess11.OleDbQueries.ReadStringValue(CType(AppStartup.CurrentState, StateMachine).Label))))
-                            price = Val(DataAccess11.OleDbQueries.ReadFirstString(CType(AppStartup.CurrentState, StateMachine).Label))
+                            quantity = CLng(Math.Round(Val(DataAccess11.OleDbQueries.ReadStringValue(CType(AppStartup.SelectedRow, StateMachine).Label))))
+                            price = Val(DataAccess11.OleDbQueries.ReadFirstString(CType(AppStartup.SelectedRow, StateMachine).Label))
                             ' Both values must be strictly positive. Zero or a negative value in
                             ' either one goes to the invalid-value dialog and nothing is stored.
                             If quantity > 0L And price > 0.0 Then
@@ -165,7 +165,7 @@ Partial Class PurchaseOrderForm
                                     ' The record is read back after the save, so the form shows
                                     ' what was stored. An empty Prefix on that re-read shows the
                                     ' not-found dialog, even though the save reported success.
-                                    record = CType(DataAccess10.OleDbHelper.ReadRecord(CType(AppStartup.CurrentState, StateMachine).Label), UsageRecord)
+                                    record = CType(DataAccess10.OleDbHelper.ReadRecord(CType(AppStartup.SelectedRow, StateMachine).Label), UsageRecord)
                                     If CompareStrings(record.Prefix, "", False) <> 0 Then
                                         '加载货品信息
                                         FillFromRecord(record)
@@ -352,34 +352,34 @@ Partial Class PurchaseOrderForm
             Dim rowState As New StateMachine()
             rowState = GetRowState(ss)
             If CompareStrings(rowState.Title, "", False) <> 0 Then
-                ' CurrentState is replaced before the estimate dialog opens, and a non-empty Title
+                ' SelectedRow is replaced before the estimate dialog opens, and a non-empty Title
                 ' afterwards means the dialog returned values.
-                AppStartup.CurrentState = New StateMachine()
+                AppStartup.SelectedRow = New StateMachine()
                 Dim estimateDialog As New Estimator.EstimateForm(rowState)
                 estimateDialog.ShowDialog()
                 ' Label is overwritten with the code box text before the Title check, so anything
                 ' the dialog left in Label is never used.
-                CType(AppStartup.CurrentState, StateMachine).Label = TrimText(MyTextBox1.Text)
-                If CompareStrings(CType(AppStartup.CurrentState, StateMachine).Title, "", False) <> 0 Then
+                CType(AppStartup.SelectedRow, StateMachine).Label = TrimText(MyTextBox1.Text)
+                If CompareStrings(CType(AppStartup.SelectedRow, StateMachine).Title, "", False) <> 0 Then
                     ' Only Ratio, Weight and Scale are taken from the dialog. The row's other
                     ' fields keep their grid values.
-                    rowState.Ratio = CType(AppStartup.CurrentState, StateMachine).Ratio
-                    rowState.Weight = CType(AppStartup.CurrentState, StateMachine).Weight
-                    rowState.Scale = CType(AppStartup.CurrentState, StateMachine).Scale
+                    rowState.Ratio = CType(AppStartup.SelectedRow, StateMachine).Ratio
+                    rowState.Weight = CType(AppStartup.SelectedRow, StateMachine).Weight
+                    rowState.Scale = CType(AppStartup.SelectedRow, StateMachine).Scale
                     Dim record As New UsageRecord()
-                    record = CType(DataAccess10.OleDbHelper.ReadRecord(CType(AppStartup.CurrentState, StateMachine).Label), UsageRecord)
+                    record = CType(DataAccess10.OleDbHelper.ReadRecord(CType(AppStartup.SelectedRow, StateMachine).Label), UsageRecord)
                     If CompareStrings(record.Tag, ResourceStrings.GetString(53204), False) = 0 And CompareStrings(record.Prefix, "", False) <> 0 Then
                         If DataAccess11.OleDbQueries.UpdateAmounts(rowState) Then
                             Dim quantity As Long = 0L
                             Dim price As Double = 0.0
                             ' An overflow in CLng here is caught by the empty Catch below.
-                            quantity = CLng(Math.Round(Val(DataAccess11.OleDbQueries.ReadStringValue(CType(AppStartup.CurrentState, StateMachine).Label))))
-                            price = Val(DataAccess11.OleDbQueries.ReadFirstString(CType(AppStartup.CurrentState, StateMachine).Label))
+                            quantity = CLng(Math.Round(Val(DataAccess11.OleDbQueries.ReadStringValue(CType(AppStartup.SelectedRow, StateMachine).Label))))
+                            price = Val(DataAccess11.OleDbQueries.ReadFirstString(CType(AppStartup.SelectedRow, StateMachine).Label))
                             If quantity > 0L And price > 0.0 Then
                                 record.Ratio = quantity
                                 record.Threshold = price
                                 If DataAccess10.OleDbHelper.UpdateRecord(record) Then
-                                    record = CType(DataAccess10.OleDbHelper.ReadRecord(CType(AppStartup.CurrentState, StateMachine).Label), UsageRecord)
+                                    record = CType(DataAccess10.OleDbHelper.ReadRecord(CType(AppStartup.SelectedRow, StateMachine).Label), UsageRecord)
                                     If CompareStrings(record.Prefix, "", False) <> 0 Then
                                         FillFromRecord(record)
                                         BackgroundWorker1.WorkerReportsProgress = True

@@ -21,12 +21,14 @@ Namespace App.Forms7
 
             Dim codeAccepted As Boolean = Checks.OleDbRecordLoader.HasMatchingRows(Trim(MyTextBox1.Text))
             If codeAccepted Then
-                ' duo is replaced before the dialog so a value left from an earlier run never
-                ' counts as a selection. Only a non-empty addu after the dialog lets the flow go
-                ' on; an empty one ends the click without a message.
+                ' The lookup reports the picked goods in SelectedRow, which it resets first, so a
+                ' value left from an earlier run never counts as a selection. Only a non-empty
+                ' Title after the dialog lets the flow go on; an empty one ends the click without
+                ' a message.
                 AppStartup.duo = New StartupSequence()
                 Dim mainWindow As MainForm = New MainForm()
                 mainWindow.ShowDialog()
+                AppStartup.duo = ToLine(CType(AppStartup.SelectedRow, bg.GridRow))
 
                 Dim hasSelection As Boolean = CType(AppStartup.duo, StartupSequence).Title <> ""
                 If hasSelection Then
@@ -197,6 +199,23 @@ Namespace App.Forms7
             Catch ex As Exception
             End Try
         End Sub
+
+        ''' <summary>
+        ''' The goods row the lookup dialogs report, as an order line of this page.
+        ''' </summary>
+        Private Shared Function ToLine(ByVal row As bg.GridRow) As StartupSequence
+            Dim line As New StartupSequence()
+            line.Title = row.Title
+            line.Prefix = row.Prefix
+            line.Suffix = row.Suffix
+            line.Notes = row.Notes
+            line.Category = row.Summary
+            line.Scale = row.Ratio
+            line.Unit = row.Caption
+            line.Count = row.Weight
+            line.Price = row.Scale
+            Return line
+        End Function
 
         ''' <summary>
         ''' Reads columns 0 to 9 by position, so reordering the grid's columns changes which field
