@@ -253,7 +253,7 @@ Namespace App3
 
         Private Sub OnHeaderModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles confirmPurchaseMenuItem.Click
             If Not Me.HasCustomerList Then
-                Me.HeaderModelInstance = NewPage("App.Export.PurchaseOrderForm")
+                Me.HeaderModelInstance = New App.Export.PurchaseOrderForm
                 Me.CustomerList = tabControl1.TabPages.Add(Me.HeaderModelInstance)
                 AddHandler CType(Me.HeaderModelInstance, Form).FormClosed, Sub() Me.HasCustomerList = False
                 Me.HasCustomerList = True
@@ -274,7 +274,7 @@ Namespace App3
 
         Private Sub OnColorModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles confirmReturnMenuItem.Click
             If Not Me.ColorDirty Then
-                Me.ColorModelInstance = NewPage("App2.DataImportForm")
+                Me.ColorModelInstance = New App2.DataImportForm
                 Me.ColorModelRef = tabControl1.TabPages.Add(Me.ColorModelInstance)
                 AddHandler CType(Me.ColorModelInstance, Form).FormClosed, Sub() Me.ColorDirty = False
                 Me.ColorDirty = True

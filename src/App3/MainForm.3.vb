@@ -22,7 +22,7 @@ Partial Friend Class BSForm
     Private Sub OnSaveClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles confirmWholesaleMenuItem.Click
 
         If Not HasSalesItems Then
-            Dim form As Form = NewPage("App.Forms7.PurchaseOrderForm")
+            Dim form As New App.Forms7.PurchaseOrderForm
             PaymentRequest = tabControl1.TabPages.Add(form)
             AddHandler form.FormClosed, Sub() HasSalesItems = False
             ' The flag is set only after TabPages.Add returns. If that call throws, the flag
@@ -50,7 +50,7 @@ Partial Friend Class BSForm
     Private Sub OnRefreshClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles inventoryQueryMenuItem.Click
 
         If Not HasExpenseItems Then
-            Dim form As Form = NewPage("App.Forms2.MainForm")
+            Dim form As New App.Forms2.MainForm
             ExpenseItems = tabControl1.TabPages.Add(form)
             AddHandler form.FormClosed, Sub() HasExpenseItems = False
             HasExpenseItems = True
@@ -248,7 +248,7 @@ Partial Friend Class BSForm
         ' Shares HasExpenseItems and ExpenseItems with OnRefreshClicked, so both open or reuse one
         ' form.
         If Not HasExpenseItems Then
-            Dim form As Form = NewPage("App.Forms2.MainForm")
+            Dim form As New App.Forms2.MainForm
             ExpenseItems = tabControl1.TabPages.Add(form)
             AddHandler form.FormClosed, Sub() HasExpenseItems = False
             HasExpenseItems = True

@@ -22,7 +22,7 @@ Namespace App3
         Private Sub ProcessLookup(ByVal sender As Object, ByVal e As System.EventArgs) Handles imageButton4.Click
             Dim isFirstOpen As Boolean = Not Me.HasExpenseItems
             If isFirstOpen Then
-                Dim lookupForm As Form = NewPage("App.Forms2.MainForm")
+                Dim lookupForm As New App.Forms2.MainForm()
                 Me.ExpenseItems = tabControl1.TabPages.Add(lookupForm)
                 AddHandler lookupForm.FormClosed, Sub() Me.HasExpenseItems = False
                 Me.HasExpenseItems = True

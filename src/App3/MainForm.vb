@@ -31,7 +31,7 @@ Namespace App3
         Public HasReportHistory As Boolean
         Public HasSalesItems As Boolean
         Public HasSalesHistory As Boolean
-        Public InventoryState As Object = NewPage("App.Forms2.MainForm")
+        Public InventoryState As Object = New App.Forms2.MainForm()
         Public HasExpenseItems As Boolean
         Public ExpenseHistory
         Public HasShopInfo As Boolean
