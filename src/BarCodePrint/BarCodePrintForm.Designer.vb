@@ -24,7 +24,6 @@ Partial Class BarCodePrintForm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(BarCodePrintForm))
         Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
         Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker
         Me.BackgroundWorker2 = New System.ComponentModel.BackgroundWorker()
@@ -315,14 +314,13 @@ Partial Class BarCodePrintForm
         'MyProgress1
         '
         Me.MyProgress1.BackColor = System.Drawing.Color.FromArgb(CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer))
-        Me.MyProgress1.BackgroundImage = CType(resources.GetObject("MyProgress1.BackgroundImage"), System.Drawing.Image)
-        Me.MyProgress1.SetSpinAngle(0.0!)
-        Me.MyProgress1.SetShowPercentage(False)
+        Me.MyProgress1.Percentage = 0.0!
+        Me.MyProgress1.ShowPercentage = False
         Me.MyProgress1.Location = New System.Drawing.Point(225, 148)
         Me.MyProgress1.Name = "MyProgress1"
-        Me.MyProgress1.SetSpinTicks(0)
-        Me.MyProgress1.SetCaption("")
-        Me.MyProgress1.SetSubtitle(Nothing)
+        Me.MyProgress1.SpinTicks = 0
+        Me.MyProgress1.Caption = ""
+        Me.MyProgress1.Subtitle = Nothing
         Me.MyProgress1.Size = New System.Drawing.Size(263, 78)
         Me.MyProgress1.TabIndex = 11
         Me.MyProgress1.Visible = False

@@ -42,7 +42,7 @@ Partial Class BarCodePrintForm
 
     Private Sub BarCodePrintForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        My.Forms.MainForm.AlignDirty = False
+        My.Forms.BSForm.AlignDirty = False
 
     End Sub
 
@@ -53,8 +53,8 @@ Partial Class BarCodePrintForm
         ' Starts the name list load when the form opens. The template is loaded on the UI thread
         ' right after, whether or not the worker started.
         If Not Me.BackgroundWorker1.IsBusy Then
-            Me.MyProgress1.SetSpinTicks(0)
-            Me.MyProgress1.SetSubtitle("")
+            Me.MyProgress1.SpinTicks = 0
+            Me.MyProgress1.Subtitle = ""
             Me.MyProgress1.PositionControls()
             Me.MyProgress1.Visible = True
             Me.BackgroundWorker1.RunWorkerAsync()
@@ -65,6 +65,11 @@ Partial Class BarCodePrintForm
 
     Private Sub BarCodePrintForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Me.MyProgress1.PositionControls()
+    End Sub
+
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        ' The receipt numbers between the two dates, from index 1; the completed handler lists them.
+        DataReady = DataAccess13.DataAccessor.LoadDistinctValues(ListData, DateTimePicker1, DateTimePicker2)
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -96,8 +101,8 @@ Partial Class BarCodePrintForm
                 ' A click while a load is running is ignored, not queued. The text boxes still
                 ' show the newly clicked record.
                 If Not Me.BackgroundWorker2.IsBusy Then
-                    Me.MyProgress1.SetSpinTicks(0)
-                    Me.MyProgress1.SetSubtitle("")
+                    Me.MyProgress1.SpinTicks = 0
+                    Me.MyProgress1.Subtitle = ""
                     Me.MyProgress1.PositionControls()
                     Me.MyProgress1.Visible = True
                     Me.BackgroundWorker2.RunWorkerAsync()
@@ -349,8 +354,8 @@ Partial Class BarCodePrintForm
         Me.BackgroundWorker1.WorkerReportsProgress = True
         Me.BackgroundWorker1.WorkerSupportsCancellation = True
         If Not Me.BackgroundWorker1.IsBusy Then
-            Me.MyProgress1.SetSpinTicks(0)
-            Me.MyProgress1.SetSubtitle("")
+            Me.MyProgress1.SpinTicks = 0
+            Me.MyProgress1.Subtitle = ""
             Me.MyProgress1.PositionControls()
             Me.MyProgress1.Visible = True
             Me.BackgroundWorker1.RunWorkerAsync()

@@ -33,44 +33,44 @@ Partial Friend Class BarCodePrintForm
         Label4.Text = Format(TotalAmount, ResourceStrings.ahak(34616))
     End Sub
 
-    Private Sub HandleGridKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub HandleGridKeyPress(sender As Object, e As KeyPressEventArgs) Handles MyTextBox1.KeyPress
         ' Only Enter starts a lookup. Any other key falls through to normal typing.
         Dim isEnter As Boolean = e.KeyChar = ChrW(13)
         If Not isEnter Then
             Return
         End If
         If Trim(MyTextBox1.Text) <> "" Then
-            ' The first character picks the lookup mode passed to GridColumnSpec: 1 for a digit, 2
-            ' for a letter, 3 for anything else.
+            ' The first character picks the lookup mode passed to GridForm: 1 for a digit, 2 for a
+            ' letter, 3 for anything else.
             If Char.IsDigit(CChar(Mid(Trim(MyTextBox1.Text), 1, 1))) Then
                 If IsTextValid(Trim(MyTextBox1.Text)) Then
                     e.Handled = True
-                    ' AppStartup.dun is reset before the dialog, so an empty acze afterwards means
-                    ' the dialog returned nothing and no row is added.
-                    AppStartup.dun = New ColumnRecord()
-                    Dim codeSpec As New GridColumnSpec(Trim(MyTextBox1.Text), 1, CheckBox2.Checked, CheckBox3.Checked)
+                    ' AppStartup.SelectedRow is reset before the dialog, so an empty Title afterwards
+                    ' means the dialog returned nothing and no row is added.
+                    AppStartup.SelectedRow = New Effects.StateMachine()
+                    Dim codeSpec As New GridScreens.GridForm(Trim(MyTextBox1.Text), 1, CheckBox2.Checked)
                     codeSpec.ShowDialog()
-                    If CType(AppStartup.dun, ColumnRecord).acze <> "" Then
-                        AddRecord(CType(AppStartup.dun, ColumnRecord))
+                    If CType(AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                        AddRecord(CType(AppStartup.SelectedRow, Effects.StateMachine))
                     End If
                 End If
             ElseIf Char.IsLower(CChar(Mid(Trim(MyTextBox1.Text), 1, 1))) Or Char.IsUpper(CChar(Mid(Trim(MyTextBox1.Text), 1, 1))) Then
                 If IsTextAllowed(Trim(MyTextBox1.Text)) Then
                     e.Handled = True
-                    AppStartup.dun = New ColumnRecord()
-                    Dim letterSpec As New GridColumnSpec(Trim(MyTextBox1.Text), 2, CheckBox2.Checked, CheckBox3.Checked)
+                    AppStartup.SelectedRow = New Effects.StateMachine()
+                    Dim letterSpec As New GridScreens.GridForm(Trim(MyTextBox1.Text), 2, CheckBox2.Checked)
                     letterSpec.ShowDialog()
-                    If CType(AppStartup.dun, ColumnRecord).acze <> "" Then
-                        AddRecord(CType(AppStartup.dun, ColumnRecord))
+                    If CType(AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                        AddRecord(CType(AppStartup.SelectedRow, Effects.StateMachine))
                     End If
                 End If
             ElseIf IsTextRestricted(Trim(MyTextBox1.Text)) Then
                 e.Handled = True
-                AppStartup.dun = New ColumnRecord()
-                Dim otherSpec As New GridColumnSpec(Trim(MyTextBox1.Text), 3, CheckBox2.Checked, CheckBox3.Checked)
+                AppStartup.SelectedRow = New Effects.StateMachine()
+                Dim otherSpec As New GridScreens.GridForm(Trim(MyTextBox1.Text), 3, CheckBox2.Checked)
                 otherSpec.ShowDialog()
-                If CType(AppStartup.dun, ColumnRecord).acze <> "" Then
-                    AddRecord(CType(AppStartup.dun, ColumnRecord))
+                If CType(AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
+                    AddRecord(CType(AppStartup.SelectedRow, Effects.StateMachine))
                 End If
             End If
             ' Selecting the whole text lets the next entry overwrite it.
@@ -80,15 +80,32 @@ Partial Friend Class BarCodePrintForm
         End If
     End Sub
 
-    Private Sub OnCellClick(sender As Object, e As DataGridViewCellEventArgs)
+    ''' <summary>
+    ''' One grid row per item picked in the lookup, in the columns ReadRecord reads back: 1-5 the
+    ''' goods keys, 6 the quantity, 7 the unit, 8 the price.
+    ''' </summary>
+    Private Sub AddRecord(ByVal item As Effects.StateMachine)
+        Dim rowIndex As Integer = AddGridRow(DataGridView1.Rows)
+        DataGridView1.Rows(rowIndex).Cells(1).Value = item.Title
+        DataGridView1.Rows(rowIndex).Cells(2).Value = item.Prefix
+        DataGridView1.Rows(rowIndex).Cells(3).Value = item.Suffix
+        DataGridView1.Rows(rowIndex).Cells(4).Value = item.Notes
+        DataGridView1.Rows(rowIndex).Cells(5).Value = item.Summary
+        DataGridView1.Rows(rowIndex).Cells(6).Value = item.Ratio.ToString()
+        DataGridView1.Rows(rowIndex).Cells(7).Value = item.Caption
+        DataGridView1.Rows(rowIndex).Cells(8).Value = item.Weight.ToString()
         RecalculateTotals()
     End Sub
 
-    Private Sub OnCellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs)
+    Private Sub OnCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         RecalculateTotals()
     End Sub
 
-    Private Sub SaveChanges(sender As Object, e As EventArgs)
+    Private Sub OnCellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
+        RecalculateTotals()
+    End Sub
+
+    Private Sub SaveChanges(sender As Object, e As EventArgs) Handles Button2.Click
         Dim sourceText As String = ""
         RecalculateTotals()
         Dim confirmDialog As New StartupDialog(ResourceStrings.ahak(74200), ResourceStrings.ahak(12258))
@@ -118,8 +135,8 @@ Partial Friend Class BarCodePrintForm
             TaxAmount = 0
             sourceText = MyTextBox2.Text
 
-            ' When IsAcxpValid is True the save stops before any row is read.
-            If IsAcxpValid(tracker.Label) Then
+            ' When RecordExists is True the save stops before any row is read.
+            If DataAccess13.DataAccessor.RecordExists(tracker.Label) Then
                 Dim existsMessage As New WelcomeDialog(ResourceStrings.ahak(34724), ResourceStrings.ahak(3964))
                 existsMessage.ShowDialog()
                 FormatDateValue()
@@ -136,9 +153,9 @@ Partial Friend Class BarCodePrintForm
                 Dim record As New ColumnRecord()
                 record = ReadRecord(rowIndex)
                 Dim stockResult As New WorkerResult()
-                stockResult = CType(InvokeReportRun(record.acze, record.aczf, record.aczg, record.aczh, record.aczi, record.aczk), WorkerResult)
-                If record.aczj > stockResult.gyf Then
-                    Dim shortageMessage As New WelcomeDialog(ResourceStrings.ahak(34740) & record.acze & ResourceStrings.ahak(34752) & stockResult.gyf.ToString() & ResourceStrings.ahak(7790) & record.aczk & ResourceStrings.ahak(74232) & record.aczj.ToString() & ResourceStrings.ahak(7790) & record.aczk, ResourceStrings.ahak(3964))
+                stockResult = CType(InvokeReportRun(record.MemberName, record.IdCardNumber, record.Telephone, record.BornDay, record.Memo, record.DatabaseId), WorkerResult)
+                If record.Discount > stockResult.Amount1 Then
+                    Dim shortageMessage As New WelcomeDialog(ResourceStrings.ahak(34740) & record.MemberName & ResourceStrings.ahak(34752) & stockResult.Amount1.ToString() & ResourceStrings.ahak(7790) & record.DatabaseId & ResourceStrings.ahak(74232) & record.Discount.ToString() & ResourceStrings.ahak(7790) & record.DatabaseId, ResourceStrings.ahak(3964))
                     shortageMessage.ShowDialog()
                     EnableEditing()
                     Return
@@ -156,24 +173,24 @@ Partial Friend Class BarCodePrintForm
                 Application.DoEvents()
                 Dim item As New ColumnRecord()
                 item = ReadRecord(itemIndex)
-                item.aczd = tracker.Label
+                item.CardNo = tracker.Label
                 Dim defaults As New SessionDefaults()
-                defaults = CType(RunTextOperation(item.acze, item.aczf, item.aczg, item.aczh, item.aczi, item.aczk), SessionDefaults)
-                unitSum = CLng(unitSum + item.aczj)
-                amountSum += item.aczm
-                ' The tax and net amounts are derived from defaults.Opacity × aczj. With Opacity
-                ' 0.5, aczj 4 and aczm 10, aczn is 2 and aczo is 8.
-                taxSum += defaults.Opacity * item.aczj
-                netSum += item.aczm - defaults.Opacity * item.aczj
-                item.aczn = defaults.Opacity * item.aczj
-                item.aczo = item.aczm - defaults.Opacity * item.aczj
+                defaults = CType(RunTextOperation(item.MemberName, item.IdCardNumber, item.Telephone, item.BornDay, item.Memo, item.DatabaseId), SessionDefaults)
+                unitSum = CLng(unitSum + item.Discount)
+                amountSum += item.BirthMonth
+                ' The cost and profit are derived from defaults.Opacity × quantity. With Opacity 0.5,
+                ' quantity 4 and amount 10, the cost (BirthYear) is 2 and the profit (Balance) 8.
+                taxSum += defaults.Opacity * item.Discount
+                netSum += item.BirthMonth - defaults.Opacity * item.Discount
+                item.BirthYear = defaults.Opacity * item.Discount
+                item.Balance = item.BirthMonth - defaults.Opacity * item.Discount
                 If Not IsValidData(item) Then
                     failedCount = failedCount + 1
                 End If
                 Dim stock As New WorkerResult()
-                stock = CType(InvokeReportRun(item.acze, item.aczf, item.aczg, item.aczh, item.aczi, item.aczk), WorkerResult)
-                ' Stock is reduced by the received quantity before IsReportReady is called.
-                stock.gyf = stock.gyf - item.aczj
+                stock = CType(InvokeReportRun(item.MemberName, item.IdCardNumber, item.Telephone, item.BornDay, item.Memo, item.DatabaseId), WorkerResult)
+                ' Stock is reduced by the sold quantity before IsReportReady is called.
+                stock.Amount1 = stock.Amount1 - item.Discount
                 If Not IsReportReady(stock) Then
                     failedCount = failedCount + 1
                 End If
@@ -245,7 +262,7 @@ Partial Friend Class BarCodePrintForm
         CheckBox2.Checked = False
     End Sub
 
-    Private Sub ImportRecords(sender As Object, e As EventArgs)
+    Private Sub ImportRecords(sender As Object, e As EventArgs) Handles 删除ToolStripMenuItem.Click
         Try
             Dim rowIndex As Integer = -1
             Dim itemName As String

@@ -6,11 +6,11 @@ Namespace App.Import
 Partial Friend Class BarCodePrintForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs) Handles 清空ToolStripMenuItem.Click
         Dim 默认模板 As StartupDialog
         Dim 是否确定 As Boolean
         默认模板 = New StartupDialog(Resources2.ResourceStrings.GetString(73578), Resources2.ResourceStrings.GetString(12258))
-        是否确定 = ShowFormDialog(默认模板) = System.Windows.Forms.DialogResult.OK
+        是否确定 = 默认模板.ShowDialog() = System.Windows.Forms.DialogResult.OK
         ' Totals are reset only after the dialog returns OK. Any other result leaves them as they
         ' are.
         If Not 是否确定 Then
@@ -19,14 +19,14 @@ Partial Friend Class BarCodePrintForm
         ResetTotals()
     End Sub
 
-    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox2.CheckedChanged
         Dim 是否选中 As Boolean
-        是否选中 = IsCheckBoxChecked(ReadCheckBox2(Me))
-        ' The label's visibility follows the check box state at closing time.
+        是否选中 = IsCheckBoxChecked(CheckBox2)
+        ' The label's visibility follows the check box state.
         If 是否选中 Then
-            SetControlVisible(GetLabel14(Me), True)
+            Label14.Visible = True
         Else
-            SetControlVisible(GetLabel14(Me), False)
+            Label14.Visible = False
         End If
     End Sub
 
@@ -40,11 +40,11 @@ Partial Friend Class BarCodePrintForm
     Private Sub ApplySourceToPreview()
         ' The configured printer name is set on the document's default page settings before
         ' printing, so the page goes to that printer.
-        SetPrinterName(GetPageSettingsPrinter(GetDefaultPageSettings(GetDocumentPrinterSettings(InitializeMenuItems(Me)))), AppStartup.Settings.PrinterName)
-        PrintDocument(InitializeMenuItems(Me))
+        SetPrinterName(GetPageSettingsPrinter(GetDefaultPageSettings(GetDocumentPrinterSettings(PrintDocument))), AppStartup.Settings.PrinterName)
+        PrintPages(PrintDocument)
     End Sub
 
-    Private Sub OnPrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+    Private Sub OnPrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDocument.PrintPage
         DrawReportPage(e)
     End Sub
 
@@ -137,17 +137,17 @@ Partial Friend Class BarCodePrintForm
                         DrawTextOnGraphics(GetPrintGraphics(e), .Text, .Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(.Location, .Size)), 排列方式)
                     ElseIf CompareStrings(种类, Resources2.ResourceStrings.GetString(74320), False) = 0 Then
                         Dim 文本 As String = ""
-                        Dim 字段 As String = .FieldName
+                        Dim 字段 As String = .Source
                         If CompareStrings(字段, Resources2.ResourceStrings.GetString(74332), False) = 0 Then
-                            文本 = AppStartup.Settings.ShopName
+                            文本 = AppStartup.Settings.ReportField1
                         ElseIf CompareStrings(字段, Resources2.ResourceStrings.GetString(33414), False) = 0 Then
                             文本 = 数据集.MinimumValue.ToString()
                         ElseIf CompareStrings(字段, Resources2.ResourceStrings.GetString(34590), False) = 0 Then
                             文本 = 数据集.AverageValue.ToString()
                         ElseIf CompareStrings(字段, Resources2.ResourceStrings.GetString(74340), False) = 0 Then
-                            文本 = AppStartup.Settings.ShopPhone
+                            文本 = AppStartup.Settings.ReportField2
                         ElseIf CompareStrings(字段, Resources2.ResourceStrings.GetString(74348), False) = 0 Then
-                            文本 = CStr(FormatValue(GetNow(), Resources2.ResourceStrings.GetString(3860)))
+                            文本 = Format(Now, Resources2.ResourceStrings.GetString(3860))
                         End If
                         ' Field names with no match leave the text empty, and those items are not
                         ' drawn.
@@ -175,17 +175,17 @@ Partial Friend Class BarCodePrintForm
                         DrawTextOnGraphics(GetPrintGraphics(e), .Text, .Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(New System.Drawing.Point(.Location.X, CInt(.Location.Y + 行偏移)), .Size)), 排列方式)
                     ElseIf CompareStrings(类型, Resources2.ResourceStrings.GetString(74320), False) = 0 Then
                         Dim 内容 As String = ""
-                        Dim 字段名 As String = .FieldName
+                        Dim 字段名 As String = .Source
                         If CompareStrings(字段名, Resources2.ResourceStrings.GetString(74332), False) = 0 Then
-                            内容 = AppStartup.Settings.ShopName
+                            内容 = AppStartup.Settings.ReportField1
                         ElseIf CompareStrings(字段名, Resources2.ResourceStrings.GetString(33414), False) = 0 Then
                             内容 = 数据集.MinimumValue.ToString()
                         ElseIf CompareStrings(字段名, Resources2.ResourceStrings.GetString(34590), False) = 0 Then
                             内容 = 数据集.AverageValue.ToString()
                         ElseIf CompareStrings(字段名, Resources2.ResourceStrings.GetString(74340), False) = 0 Then
-                            内容 = AppStartup.Settings.ShopPhone
+                            内容 = AppStartup.Settings.ReportField2
                         ElseIf CompareStrings(字段名, Resources2.ResourceStrings.GetString(74348), False) = 0 Then
-                            内容 = CStr(FormatValue(GetNow(), Resources2.ResourceStrings.GetString(3860)))
+                            内容 = Format(Now, Resources2.ResourceStrings.GetString(3860))
                         End If
                         If CompareStrings(内容, "", False) <> 0 Then
                             DrawTextOnGraphics(GetPrintGraphics(e), 内容, .Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(New System.Drawing.Point(.Location.X, CInt(.Location.Y + 行偏移)), .Size)), 排列方式)
@@ -204,10 +204,10 @@ Partial Friend Class BarCodePrintForm
         ' header's X, size and font, so all four headers must be in the layout whenever there are
         ' records.
         For 行 As Integer = 1 To GetArrayUpperBound(明细, 1)
-            DrawTextOnGraphics(GetPrintGraphics(e), 明细(行).Name, 名称列.Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(New System.Drawing.Point(名称列.Location.X, 名称列.Location.Y + 30 + (行 - 1) * 20), 名称列.Size)), 排列方式)
-            DrawTextOnGraphics(GetPrintGraphics(e), 明细(行).Code.ToString(), 编码列.Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(New System.Drawing.Point(编码列.Location.X, 编码列.Location.Y + 30 + (行 - 1) * 20), 编码列.Size)), 排列方式)
-            DrawTextOnGraphics(GetPrintGraphics(e), ToStringValue(明细(行).Quantity), 数量列.Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(New System.Drawing.Point(数量列.Location.X, 数量列.Location.Y + 30 + (行 - 1) * 20), 数量列.Size)), 排列方式)
-            DrawTextOnGraphics(GetPrintGraphics(e), ToStringValue(明细(行).Amount), 金额列.Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(New System.Drawing.Point(金额列.Location.X, 金额列.Location.Y + 30 + (行 - 1) * 20), 金额列.Size)), 排列方式)
+            DrawTextOnGraphics(GetPrintGraphics(e), 明细(行).MemberName, 名称列.Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(New System.Drawing.Point(名称列.Location.X, 名称列.Location.Y + 30 + (行 - 1) * 20), 名称列.Size)), 排列方式)
+            DrawTextOnGraphics(GetPrintGraphics(e), 明细(行).Discount.ToString(), 编码列.Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(New System.Drawing.Point(编码列.Location.X, 编码列.Location.Y + 30 + (行 - 1) * 20), 编码列.Size)), 排列方式)
+            DrawTextOnGraphics(GetPrintGraphics(e), ToStringValue(明细(行).PhoneNo), 数量列.Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(New System.Drawing.Point(数量列.Location.X, 数量列.Location.Y + 30 + (行 - 1) * 20), 数量列.Size)), 排列方式)
+            DrawTextOnGraphics(GetPrintGraphics(e), ToStringValue(明细(行).BirthMonth), 金额列.Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(New System.Drawing.Point(金额列.Location.X, 金额列.Location.Y + 30 + (行 - 1) * 20), 金额列.Size)), 排列方式)
         Next
     End Sub
 End Class

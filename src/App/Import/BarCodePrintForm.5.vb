@@ -7,22 +7,22 @@ Namespace App.Import
             Dim count As Long
 
             ' Always leaves slot 0 so Items is never Nothing and entries from an earlier load are
-            ' dropped. If the data file is missing, only this slot remains and Header keeps its
+            ' dropped. If the data file is missing, only this slot remains and PageSize keeps its
             ' earlier value.
             ReDim _importBuffer.Items(0)
 
-            fileExists = IsFlagSet(JoinTwoStrings(GetStartupPath(), Resources2.ResourceStrings.GetString(74360)))
+            fileExists = IsFlagSet(CombinePaths(GetStartupPath(), Resources2.ResourceStrings.GetString(74360)))
             If fileExists Then
                 ResetImportSource(_importData)
-                OpenImportSource(_importData, JoinTwoStrings(GetStartupPath(), Resources2.ResourceStrings.GetString(74360)))
-                _importBuffer.Header = ReadImportHeader(_importData)
+                OpenImportSource(_importData, CombinePaths(GetStartupPath(), Resources2.ResourceStrings.GetString(74360)))
+                _importBuffer.PageSize = ReadImportHeader(_importData)
                 count = ReadImportCount(_importData)
                 ' Entries are 1-based. A count of 3 gives slots 0 to 3, with slot 0 unused. CInt
                 ' throws OverflowException if count exceeds Integer.MaxValue.
                 ReDim _importBuffer.Items(CInt(count))
 
                 For i As Long = 1 To count
-                    DirectCast(_importData, SideSingleTemplate.MDImportData).GetOneData(_importBuffer.Items(i).Field1, _importBuffer.Items(i).Field2, _importBuffer.Items(i).Field3, _importBuffer.Items(i).Field4, _importBuffer.Items(i).Field5, _importBuffer.Items(i).Field6, _importBuffer.Items(i).Field7, _importBuffer.Items(i).Field8, _importBuffer.Items(i).Field9, _importBuffer.Items(i).Field10, i)
+                    DirectCast(_importData, SideSingleTemplate.MDImportData).GetOneData(_importBuffer.Items(i).Location, _importBuffer.Items(i).Size, _importBuffer.Items(i).Font, _importBuffer.Items(i).Kind, _importBuffer.Items(i).Source, _importBuffer.Items(i).Text, _importBuffer.Items(i).Extra, _importBuffer.Items(i).LineStart, _importBuffer.Items(i).LineEnd, _importBuffer.Items(i).Picture, i)
                 Next
             End If
         End Sub
@@ -31,19 +31,19 @@ Namespace App.Import
         ''' Checked writes resource 4000 and unchecked writes 7520 under key 74154. CheckBox3 uses
         ''' the same file and section with key 74174.
         ''' </summary>
-        Private Sub ValidateCheckBox1(sender As Object, e As EventArgs)
+        Private Sub ValidateCheckBox1(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
             If IsCheckBoxChecked(CheckBox1) Then
-                ComputeNumericResult(JoinTwoStrings(GetStartupPath(), Resources2.ResourceStrings.GetString(74128)), Resources2.ResourceStrings.GetString(3736), Resources2.ResourceStrings.GetString(74154), Resources2.ResourceStrings.GetString(4000))
+                ComputeNumericResult(CombinePaths(GetStartupPath(), Resources2.ResourceStrings.GetString(74128)), Resources2.ResourceStrings.GetString(3736), Resources2.ResourceStrings.GetString(74154), Resources2.ResourceStrings.GetString(4000))
             Else
-                ComputeNumericResult(JoinTwoStrings(GetStartupPath(), Resources2.ResourceStrings.GetString(74128)), Resources2.ResourceStrings.GetString(3736), Resources2.ResourceStrings.GetString(74154), Resources2.ResourceStrings.GetString(7520))
+                ComputeNumericResult(CombinePaths(GetStartupPath(), Resources2.ResourceStrings.GetString(74128)), Resources2.ResourceStrings.GetString(3736), Resources2.ResourceStrings.GetString(74154), Resources2.ResourceStrings.GetString(7520))
             End If
         End Sub
 
-        Private Sub ValidateCheckBox3(sender As Object, e As EventArgs)
+        Private Sub ValidateCheckBox3(sender As Object, e As EventArgs) Handles CheckBox3.CheckedChanged
             If IsCheckBoxChecked(CheckBox3) Then
-                ComputeNumericResult(JoinTwoStrings(GetStartupPath(), Resources2.ResourceStrings.GetString(74128)), Resources2.ResourceStrings.GetString(3736), Resources2.ResourceStrings.GetString(74174), Resources2.ResourceStrings.GetString(4000))
+                ComputeNumericResult(CombinePaths(GetStartupPath(), Resources2.ResourceStrings.GetString(74128)), Resources2.ResourceStrings.GetString(3736), Resources2.ResourceStrings.GetString(74174), Resources2.ResourceStrings.GetString(4000))
             Else
-                ComputeNumericResult(JoinTwoStrings(GetStartupPath(), Resources2.ResourceStrings.GetString(74128)), Resources2.ResourceStrings.GetString(3736), Resources2.ResourceStrings.GetString(74174), Resources2.ResourceStrings.GetString(7520))
+                ComputeNumericResult(CombinePaths(GetStartupPath(), Resources2.ResourceStrings.GetString(74128)), Resources2.ResourceStrings.GetString(3736), Resources2.ResourceStrings.GetString(74174), Resources2.ResourceStrings.GetString(7520))
             End If
         End Sub
 

@@ -196,7 +196,7 @@ Partial Class BarCodePrintForm
     ''' <summary>
     ''' PrintPage handlers run synchronously inside this call, so their exceptions surface here.
     ''' </summary>
-    Friend Shared Sub PrintDocument(document As Object)
+    Friend Shared Sub PrintPages(document As Object)
         DirectCast(document, System.Drawing.Printing.PrintDocument).Print()
     End Sub
 
@@ -276,19 +276,19 @@ Partial Class BarCodePrintForm
         Return AppStartup.IsLargeFile(value)
     End Function
 
-    Friend Shared Sub aglp(importData As Object)
+    Friend Shared Sub ResetImportSource(importData As Object)
         DirectCast(importData, MDImportData).IntLoad()
     End Sub
 
-    Friend Shared Function aglq(importData As Object, fileName As Object) As Boolean
+    Friend Shared Function OpenImportSource(importData As Object, fileName As Object) As Boolean
         Return DirectCast(importData, MDImportData).InPutData(DirectCast(fileName, String))
     End Function
 
-    Friend Shared Function aglr(importData As Object) As Size
+    Friend Shared Function ReadImportHeader(importData As Object) As Size
         Return DirectCast(importData, MDImportData).GetSize()
     End Function
 
-    Friend Shared Function agls(importData As Object) As Long
+    Friend Shared Function ReadImportCount(importData As Object) As Long
         Return DirectCast(importData, MDImportData).GetZongShu()
     End Function
 
