@@ -117,7 +117,7 @@ Partial Class BarCodePrintForm
     Private Sub ShowRecord(ByVal record As Timing.TimestampTracker)
         Me.MyTextBox2.Text = record.Label
         Me.MyTextBox3.Text = record.Tag
-        Me.MyTextBox5.Text = record.Remark
+        Me.MyTextBox5.Text = record.acxe
         Me.Label4.Text = Format(record.AverageValue, "")
     End Sub
 
@@ -161,8 +161,8 @@ Partial Class BarCodePrintForm
 
     Private Sub Unity()
         ' The printer name is read from settings on every print, so a changed setting takes effect
-        ' without reopening the form.
-        Me.Print_BarCode.PrinterSettings.DefaultPageSettings.PrinterSettings.PrinterName = App.AppStartup.Settings.PrinterName
+        ' without reopening the form. Where the settings give none, the default printer prints.
+        If App.AppStartup.Settings.PrinterName <> "" Then Me.Print_BarCode.PrinterSettings.DefaultPageSettings.PrinterSettings.PrinterName = App.AppStartup.Settings.PrinterName
         Me.Print_BarCode.Print()
     End Sub
 
@@ -266,13 +266,13 @@ Partial Class BarCodePrintForm
                             fieldText = ""
                             Select Case PrintLayout.Items(k).Source
                                 Case ""
-                                    fieldText = App.AppStartup.Settings.ShopName
+                                    fieldText = App.AppStartup.Settings.ReportField1
                                 Case ""
                                     fieldText = record.MinimumValue.ToString()
                                 Case ""
                                     fieldText = record.AverageValue.ToString()
                                 Case ""
-                                    fieldText = App.AppStartup.Settings.ShopContact
+                                    fieldText = App.AppStartup.Settings.ReportField2
                                 Case ""
                                     fieldText = Format(Now, "")
                             End Select
@@ -298,13 +298,13 @@ Partial Class BarCodePrintForm
                             fieldText = ""
                             Select Case PrintLayout.Items(k).Source
                                 Case ""
-                                    fieldText = App.AppStartup.Settings.ShopName
+                                    fieldText = App.AppStartup.Settings.ReportField1
                                 Case ""
                                     fieldText = record.MinimumValue.ToString()
                                 Case ""
                                     fieldText = record.AverageValue.ToString()
                                 Case ""
-                                    fieldText = App.AppStartup.Settings.ShopContact
+                                    fieldText = App.AppStartup.Settings.ReportField2
                                 Case ""
                                     fieldText = Format(Now, "")
                             End Select
@@ -323,10 +323,10 @@ Partial Class BarCodePrintForm
                 ' Row j is drawn 30 units below its column's template item, plus 20 per earlier
                 ' row. Row 1 sits at +30 and row 3 at +70, matching the 20-unit step used for
                 ' rowsOffset.
-                e.Graphics.DrawString(rows(j).ItemName, column1.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column1.Location.X, column1.Location.Y + 30 + (j - 1) * 20), column1.Size), fmt)
-                e.Graphics.DrawString(rows(j).ItemCode.ToString(), column2.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column2.Location.X, column2.Location.Y + 30 + (j - 1) * 20), column2.Size), fmt)
-                e.Graphics.DrawString(CStr(rows(j).Price), column3.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column3.Location.X, column3.Location.Y + 30 + (j - 1) * 20), column3.Size), fmt)
-                e.Graphics.DrawString(CStr(rows(j).Amount), column4.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column4.Location.X, column4.Location.Y + 30 + (j - 1) * 20), column4.Size), fmt)
+                e.Graphics.DrawString(rows(j).MemberName, column1.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column1.Location.X, column1.Location.Y + 30 + (j - 1) * 20), column1.Size), fmt)
+                e.Graphics.DrawString(rows(j).Discount.ToString(), column2.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column2.Location.X, column2.Location.Y + 30 + (j - 1) * 20), column2.Size), fmt)
+                e.Graphics.DrawString(CStr(rows(j).PhoneNo), column3.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column3.Location.X, column3.Location.Y + 30 + (j - 1) * 20), column3.Size), fmt)
+                e.Graphics.DrawString(CStr(rows(j).BirthMonth), column4.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column4.Location.X, column4.Location.Y + 30 + (j - 1) * 20), column4.Size), fmt)
             Next
         End If
 

@@ -189,8 +189,11 @@ Partial Class BarCodePrintForm
         Return DirectCast(pageSettings, PageSettings).PrinterSettings
     End Function
 
+    ''' <summary>
+    ''' Where the settings give no printer name, the printer stays the machine's default one.
+    ''' </summary>
     Friend Shared Sub SetPrinterName(settings As Object, printerName As Object)
-        DirectCast(settings, PrinterSettings).PrinterName = DirectCast(printerName, String)
+        If CStr(printerName) <> "" Then DirectCast(settings, PrinterSettings).PrinterName = DirectCast(printerName, String)
     End Sub
 
     ''' <summary>
