@@ -123,8 +123,9 @@ Partial Class BarCodePrintForm
 
     Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         ' Arguments are evaluated before Invoke, so the query runs on the worker thread. Only the
-        ' grid assignment is marshalled to the UI thread, where the control must be touched.
-        Me.Invoke(New EventHandler(AddressOf BackgroundWorker2_OK), New Object() {DataAccess14.RecordRepository.QueryTable(SelectedName)})
+        ' grid assignment is marshalled to the UI thread, where the control must be touched. Mono
+        ' passes Invoke's arguments as they are, so the handler's EventArgs goes along.
+        Me.Invoke(New EventHandler(AddressOf BackgroundWorker2_OK), New Object() {DataAccess14.RecordRepository.QueryTable(SelectedName), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
