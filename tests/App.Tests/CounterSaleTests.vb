@@ -66,7 +66,7 @@ Public Class CounterSaleTests
         ' ends there and the page gets no number.
         Assert.IsType(Of SqliteException)(Assert.Single(failures))
         Assert.Equal("", page.MyTextBox2.Text)
-        page.Close()
+        page.Dispose()
     End Sub
 
     <Fact>
@@ -98,6 +98,6 @@ Public Class CounterSaleTests
         AppStartup.Settings.PrinterName = "PDF"
         history.ToolStripButton2.PerformClick()
         Assert.NotNull(NewReceipt(before))
-        history.Close()
+        history.Dispose()
     End Sub
 End Class
