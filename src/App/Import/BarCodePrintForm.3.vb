@@ -47,30 +47,30 @@ Partial Friend Class BarCodePrintForm
                     e.Handled = True
                     ' AppStartup.SelectedRow is reset before the dialog, so an empty Title afterwards
                     ' means the dialog returned nothing and no row is added.
-                    AppStartup.SelectedRow = New Effects.StateMachine()
+                    AppStartup.SelectedRow = New bg.GridRow()
                     Dim codeSpec As New GridScreens.GridForm(Trim(MyTextBox1.Text), 1, CheckBox2.Checked)
                     codeSpec.ShowDialog()
-                    If CType(AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
-                        AddRecord(CType(AppStartup.SelectedRow, Effects.StateMachine))
+                    If CType(AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                        AddRecord(CType(AppStartup.SelectedRow, bg.GridRow))
                     End If
                 End If
             ElseIf Char.IsLower(CChar(Mid(Trim(MyTextBox1.Text), 1, 1))) Or Char.IsUpper(CChar(Mid(Trim(MyTextBox1.Text), 1, 1))) Then
                 If IsTextAllowed(Trim(MyTextBox1.Text)) Then
                     e.Handled = True
-                    AppStartup.SelectedRow = New Effects.StateMachine()
+                    AppStartup.SelectedRow = New bg.GridRow()
                     Dim letterSpec As New GridScreens.GridForm(Trim(MyTextBox1.Text), 2, CheckBox2.Checked)
                     letterSpec.ShowDialog()
-                    If CType(AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
-                        AddRecord(CType(AppStartup.SelectedRow, Effects.StateMachine))
+                    If CType(AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                        AddRecord(CType(AppStartup.SelectedRow, bg.GridRow))
                     End If
                 End If
             ElseIf IsTextRestricted(Trim(MyTextBox1.Text)) Then
                 e.Handled = True
-                AppStartup.SelectedRow = New Effects.StateMachine()
+                AppStartup.SelectedRow = New bg.GridRow()
                 Dim otherSpec As New GridScreens.GridForm(Trim(MyTextBox1.Text), 3, CheckBox2.Checked)
                 otherSpec.ShowDialog()
-                If CType(AppStartup.SelectedRow, Effects.StateMachine).Title <> "" Then
-                    AddRecord(CType(AppStartup.SelectedRow, Effects.StateMachine))
+                If CType(AppStartup.SelectedRow, bg.GridRow).Title <> "" Then
+                    AddRecord(CType(AppStartup.SelectedRow, bg.GridRow))
                 End If
             End If
             ' Selecting the whole text lets the next entry overwrite it.
@@ -84,7 +84,7 @@ Partial Friend Class BarCodePrintForm
     ''' One grid row per item picked in the lookup, in the columns ReadRecord reads back: 1-5 the
     ''' goods keys, 6 the quantity, 7 the unit, 8 the price.
     ''' </summary>
-    Private Sub AddRecord(ByVal item As Effects.StateMachine)
+    Private Sub AddRecord(ByVal item As bg.GridRow)
         Dim rowIndex As Integer = AddGridRow(DataGridView1.Rows)
         DataGridView1.Rows(rowIndex).Cells(1).Value = item.Title
         DataGridView1.Rows(rowIndex).Cells(2).Value = item.Prefix
