@@ -6,11 +6,7 @@ Namespace App.Import
 Partial Friend Class BarCodePrintForm
     Inherits System.Windows.Forms.Form
 
-<<<<<<< HEAD
     Private Sub HandleFormClosing(ByVal e As Object, ByVal o As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-=======
-    Private Sub HandleFormClosing(ByVal e As Object, ByVal o As System.Windows.Forms.FormClosingEventArgs)
->>>>>>> main
         My.Forms.BSForm.HasPrintTemplates = False
     End Sub
 
