@@ -129,12 +129,17 @@ Partial Friend Class BarCodePrintForm
         Dim datePart As String = Now.Year.ToString() & Format(Now.Month, ResourceStrings.GetString(34598)) & Format(Now.Day, ResourceStrings.GetString(34598))
         ' Takes the first suffix from 1 to 9999 for which RecordExists is false. If every suffix is
         ' taken, the text box keeps its old value.
-        For i As Integer = 1 To 9999
-            If Not DataAccess13.DataAccessor.RecordExists(datePart & Format(i, ResourceStrings.GetString(37210))) Then
-                MyTextBox2.Text = datePart & Format(i, ResourceStrings.GetString(37210))
-                Return
-            End If
-        Next
+        Try
+            For i As Integer = 1 To 9999
+                If Not DataAccess13.DataAccessor.RecordExists(datePart & Format(i, ResourceStrings.GetString(37210))) Then
+                    MyTextBox2.Text = datePart & Format(i, ResourceStrings.GetString(37210))
+                    Return
+                End If
+            Next
+        Catch ex As Exception
+            ' A check that cannot run (its SQL is missing) leaves the number as it was: Mono ends
+            ' the program when a page's Load throws.
+        End Try
     End Sub
 
     Private Sub ApplyDefaultSettings()

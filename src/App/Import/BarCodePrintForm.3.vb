@@ -135,98 +135,106 @@ Partial Friend Class BarCodePrintForm
             TaxAmount = 0
             sourceText = MyTextBox2.Text
 
-            ' When RecordExists is True the save stops before any row is read.
-            If DataAccess13.DataAccessor.RecordExists(tracker.Label) Then
-                Dim existsMessage As New WelcomeDialog(ResourceStrings.ahak(34724), ResourceStrings.ahak(3964))
-                existsMessage.ShowDialog()
-                FormatDateValue()
-                EnableEditing()
-                Return
-            End If
-
-            ' This pass checks every row against stock before anything is recorded, so a shortage
-            ' on any row aborts the whole batch.
-            For rowIndex As Integer = 0 To DataGridView1.RowCount - 1
-                ' DoEvents keeps the window painting. The grid is already disabled, so the rows
-                ' cannot change while they are read.
-                Application.DoEvents()
-                Dim record As New ColumnRecord()
-                record = ReadRecord(rowIndex)
-                Dim stockResult As New WorkerResult()
-                stockResult = CType(InvokeReportRun(record.MemberName, record.IdCardNumber, record.Telephone, record.BornDay, record.Memo, record.DatabaseId), WorkerResult)
-                If record.Discount > stockResult.Amount1 Then
-                    Dim shortageMessage As New WelcomeDialog(ResourceStrings.ahak(34740) & record.MemberName & ResourceStrings.ahak(34752) & stockResult.Amount1.ToString() & ResourceStrings.ahak(7790) & record.DatabaseId & ResourceStrings.ahak(74232) & record.Discount.ToString() & ResourceStrings.ahak(7790) & record.DatabaseId, ResourceStrings.ahak(3964))
-                    shortageMessage.ShowDialog()
+            Try
+                ' When RecordExists is True the save stops before any row is read.
+                If DataAccess13.DataAccessor.RecordExists(tracker.Label) Then
+                    Dim existsMessage As New WelcomeDialog(ResourceStrings.ahak(34724), ResourceStrings.ahak(3964))
+                    existsMessage.ShowDialog()
+                    FormatDateValue()
                     EnableEditing()
                     Return
                 End If
-            Next
 
-            Dim failedCount As Long = 0
-            Dim unitSum As Long = 0
-            Dim amountSum As Double = 0
-            Dim taxSum As Double = 0
-            Dim netSum As Double = 0
-            ' A failing row is counted but does not stop the loop. The totals are written to the
-            ' tracker only after all rows succeed.
-            For itemIndex As Integer = 0 To DataGridView1.RowCount - 1
-                Application.DoEvents()
-                Dim item As New ColumnRecord()
-                item = ReadRecord(itemIndex)
-                item.CardNo = tracker.Label
-                Dim defaults As New SessionDefaults()
-                defaults = CType(RunTextOperation(item.MemberName, item.IdCardNumber, item.Telephone, item.BornDay, item.Memo, item.DatabaseId), SessionDefaults)
-                unitSum = CLng(unitSum + item.Discount)
-                amountSum += item.BirthMonth
-                ' The cost and profit are derived from defaults.Opacity × quantity. With Opacity 0.5,
-                ' quantity 4 and amount 10, the cost (BirthYear) is 2 and the profit (Balance) 8.
-                taxSum += defaults.Opacity * item.Discount
-                netSum += item.BirthMonth - defaults.Opacity * item.Discount
-                item.BirthYear = defaults.Opacity * item.Discount
-                item.Balance = item.BirthMonth - defaults.Opacity * item.Discount
-                If Not IsValidData(item) Then
-                    failedCount = failedCount + 1
-                End If
-                Dim stock As New WorkerResult()
-                stock = CType(InvokeReportRun(item.MemberName, item.IdCardNumber, item.Telephone, item.BornDay, item.Memo, item.DatabaseId), WorkerResult)
-                ' Stock is reduced by the sold quantity before IsReportReady is called.
-                stock.Amount1 = stock.Amount1 - item.Discount
-                If Not IsReportReady(stock) Then
-                    failedCount = failedCount + 1
-                End If
-            Next
+                ' This pass checks every row against stock before anything is recorded, so a shortage
+                ' on any row aborts the whole batch.
+                For rowIndex As Integer = 0 To DataGridView1.RowCount - 1
+                    ' DoEvents keeps the window painting. The grid is already disabled, so the rows
+                    ' cannot change while they are read.
+                    Application.DoEvents()
+                    Dim record As New ColumnRecord()
+                    record = ReadRecord(rowIndex)
+                    Dim stockResult As New WorkerResult()
+                    stockResult = CType(InvokeReportRun(record.MemberName, record.IdCardNumber, record.Telephone, record.BornDay, record.Memo, record.DatabaseId), WorkerResult)
+                    If record.Discount > stockResult.Amount1 Then
+                        Dim shortageMessage As New WelcomeDialog(ResourceStrings.ahak(34740) & record.MemberName & ResourceStrings.ahak(34752) & stockResult.Amount1.ToString() & ResourceStrings.ahak(7790) & record.DatabaseId & ResourceStrings.ahak(74232) & record.Discount.ToString() & ResourceStrings.ahak(7790) & record.DatabaseId, ResourceStrings.ahak(3964))
+                        shortageMessage.ShowDialog()
+                        EnableEditing()
+                        Return
+                    End If
+                Next
 
-            If failedCount > 0 Then
-                Dim failMessage As New WelcomeDialog(ResourceStrings.ahak(74246), ResourceStrings.ahak(3964))
-                failMessage.ShowDialog()
+                Dim failedCount As Long = 0
+                Dim unitSum As Long = 0
+                Dim amountSum As Double = 0
+                Dim taxSum As Double = 0
+                Dim netSum As Double = 0
+                ' A failing row is counted but does not stop the loop. The totals are written to the
+                ' tracker only after all rows succeed.
+                For itemIndex As Integer = 0 To DataGridView1.RowCount - 1
+                    Application.DoEvents()
+                    Dim item As New ColumnRecord()
+                    item = ReadRecord(itemIndex)
+                    item.CardNo = tracker.Label
+                    Dim defaults As New SessionDefaults()
+                    defaults = CType(RunTextOperation(item.MemberName, item.IdCardNumber, item.Telephone, item.BornDay, item.Memo, item.DatabaseId), SessionDefaults)
+                    unitSum = CLng(unitSum + item.Discount)
+                    amountSum += item.BirthMonth
+                    ' The cost and profit are derived from defaults.Opacity × quantity. With Opacity 0.5,
+                    ' quantity 4 and amount 10, the cost (BirthYear) is 2 and the profit (Balance) 8.
+                    taxSum += defaults.Opacity * item.Discount
+                    netSum += item.BirthMonth - defaults.Opacity * item.Discount
+                    item.BirthYear = defaults.Opacity * item.Discount
+                    item.Balance = item.BirthMonth - defaults.Opacity * item.Discount
+                    If Not IsValidData(item) Then
+                        failedCount = failedCount + 1
+                    End If
+                    Dim stock As New WorkerResult()
+                    stock = CType(InvokeReportRun(item.MemberName, item.IdCardNumber, item.Telephone, item.BornDay, item.Memo, item.DatabaseId), WorkerResult)
+                    ' Stock is reduced by the sold quantity before IsReportReady is called.
+                    stock.Amount1 = stock.Amount1 - item.Discount
+                    If Not IsReportReady(stock) Then
+                        failedCount = failedCount + 1
+                    End If
+                Next
+
+                If failedCount > 0 Then
+                    Dim failMessage As New WelcomeDialog(ResourceStrings.ahak(74246), ResourceStrings.ahak(3964))
+                    failMessage.ShowDialog()
+                    EnableEditing()
+                    Return
+                End If
+
+                ' The tracker fields were zeroed earlier and get their real values only here, once
+                ' every row has passed.
+                tracker.MinimumValue = unitSum
+                tracker.MaximumValue = taxSum
+                tracker.AverageValue = amountSum
+                tracker.SumValue = netSum
+                If Not IsPrinterAvailable(tracker) Then
+                    Dim errorMessage As New WelcomeDialog(ResourceStrings.ahak(74264), ResourceStrings.ahak(3964))
+                    errorMessage.ShowDialog()
+                    EnableEditing()
+                    Return
+                End If
+
+                ' A failure in SetCurrentSource is ignored and does not stop the completion message.
+                If CheckBox1.Checked Then
+                    Try
+                        SetCurrentSource(sourceText)
+                    Catch ex As Exception
+                    End Try
+                End If
+                Dim doneMessage As New WelcomeDialog(ResourceStrings.ahak(74278), ResourceStrings.ahak(3964))
+                doneMessage.ShowDialog()
+                ResetTotals()
                 EnableEditing()
-                Return
-            End If
-
-            ' The tracker fields were zeroed earlier and get their real values only here, once
-            ' every row has passed.
-            tracker.MinimumValue = unitSum
-            tracker.MaximumValue = taxSum
-            tracker.AverageValue = amountSum
-            tracker.SumValue = netSum
-            If Not IsPrinterAvailable(tracker) Then
+            Catch ex As Exception
+                ' A query that cannot run (its SQL is missing) ends like a sale whose header was not
+                ' saved.
                 Dim errorMessage As New WelcomeDialog(ResourceStrings.ahak(74264), ResourceStrings.ahak(3964))
                 errorMessage.ShowDialog()
                 EnableEditing()
-                Return
-            End If
-
-            ' A failure in SetCurrentSource is ignored and does not stop the completion message.
-            If CheckBox1.Checked Then
-                Try
-                    SetCurrentSource(sourceText)
-                Catch ex As Exception
-                End Try
-            End If
-            Dim doneMessage As New WelcomeDialog(ResourceStrings.ahak(74278), ResourceStrings.ahak(3964))
-            doneMessage.ShowDialog()
-            ResetTotals()
-            EnableEditing()
+            End Try
         End If
     End Sub
 
