@@ -53,8 +53,8 @@ Partial Class BarCodePrintForm
         ' Starts the name list load when the form opens. The template is loaded on the UI thread
         ' right after, whether or not the worker started.
         If Not Me.BackgroundWorker1.IsBusy Then
-            Me.MyProgress1.SetSpinTicks(0)
-            Me.MyProgress1.SetSubtitle("")
+            Me.MyProgress1.SpinTicks = 0
+            Me.MyProgress1.Subtitle = ""
             Me.MyProgress1.PositionControls()
             Me.MyProgress1.Visible = True
             Me.BackgroundWorker1.RunWorkerAsync()
@@ -65,6 +65,11 @@ Partial Class BarCodePrintForm
 
     Private Sub BarCodePrintForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Me.MyProgress1.PositionControls()
+    End Sub
+
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        ' The receipt numbers between the two dates, from index 1; the completed handler lists them.
+        DataReady = DataAccess13.DataAccessor.LoadDistinctValues(ListData, DateTimePicker1, DateTimePicker2)
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -96,8 +101,8 @@ Partial Class BarCodePrintForm
                 ' A click while a load is running is ignored, not queued. The text boxes still
                 ' show the newly clicked record.
                 If Not Me.BackgroundWorker2.IsBusy Then
-                    Me.MyProgress1.SetSpinTicks(0)
-                    Me.MyProgress1.SetSubtitle("")
+                    Me.MyProgress1.SpinTicks = 0
+                    Me.MyProgress1.Subtitle = ""
                     Me.MyProgress1.PositionControls()
                     Me.MyProgress1.Visible = True
                     Me.BackgroundWorker2.RunWorkerAsync()
@@ -112,14 +117,15 @@ Partial Class BarCodePrintForm
     Private Sub ShowRecord(ByVal record As Timing.TimestampTracker)
         Me.MyTextBox2.Text = record.Label
         Me.MyTextBox3.Text = record.Tag
-        Me.MyTextBox5.Text = record.Remark
+        Me.MyTextBox5.Text = record.acxe
         Me.Label4.Text = Format(record.AverageValue, "")
     End Sub
 
     Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         ' Arguments are evaluated before Invoke, so the query runs on the worker thread. Only the
-        ' grid assignment is marshalled to the UI thread, where the control must be touched.
-        Me.Invoke(New EventHandler(AddressOf BackgroundWorker2_OK), New Object() {DataAccess14.RecordRepository.QueryTable(SelectedName)})
+        ' grid assignment is marshalled to the UI thread, where the control must be touched. Mono
+        ' passes Invoke's arguments as they are, so the handler's EventArgs goes along.
+        Me.Invoke(New EventHandler(AddressOf BackgroundWorker2_OK), New Object() {DataAccess14.RecordRepository.QueryTable(SelectedName), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
@@ -156,8 +162,8 @@ Partial Class BarCodePrintForm
 
     Private Sub Unity()
         ' The printer name is read from settings on every print, so a changed setting takes effect
-        ' without reopening the form.
-        Me.Print_BarCode.PrinterSettings.DefaultPageSettings.PrinterSettings.PrinterName = App.AppStartup.Settings.PrinterName
+        ' without reopening the form. Where the settings give none, the default printer prints.
+        If App.AppStartup.Settings.PrinterName <> "" Then Me.Print_BarCode.PrinterSettings.DefaultPageSettings.PrinterSettings.PrinterName = App.AppStartup.Settings.PrinterName
         Me.Print_BarCode.Print()
     End Sub
 
@@ -261,13 +267,13 @@ Partial Class BarCodePrintForm
                             fieldText = ""
                             Select Case PrintLayout.Items(k).Source
                                 Case ""
-                                    fieldText = App.AppStartup.Settings.ShopName
+                                    fieldText = App.AppStartup.Settings.ReportField1
                                 Case ""
                                     fieldText = record.MinimumValue.ToString()
                                 Case ""
                                     fieldText = record.AverageValue.ToString()
                                 Case ""
-                                    fieldText = App.AppStartup.Settings.ShopContact
+                                    fieldText = App.AppStartup.Settings.ReportField2
                                 Case ""
                                     fieldText = Format(Now, "")
                             End Select
@@ -293,13 +299,13 @@ Partial Class BarCodePrintForm
                             fieldText = ""
                             Select Case PrintLayout.Items(k).Source
                                 Case ""
-                                    fieldText = App.AppStartup.Settings.ShopName
+                                    fieldText = App.AppStartup.Settings.ReportField1
                                 Case ""
                                     fieldText = record.MinimumValue.ToString()
                                 Case ""
                                     fieldText = record.AverageValue.ToString()
                                 Case ""
-                                    fieldText = App.AppStartup.Settings.ShopContact
+                                    fieldText = App.AppStartup.Settings.ReportField2
                                 Case ""
                                     fieldText = Format(Now, "")
                             End Select
@@ -318,10 +324,10 @@ Partial Class BarCodePrintForm
                 ' Row j is drawn 30 units below its column's template item, plus 20 per earlier
                 ' row. Row 1 sits at +30 and row 3 at +70, matching the 20-unit step used for
                 ' rowsOffset.
-                e.Graphics.DrawString(rows(j).ItemName, column1.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column1.Location.X, column1.Location.Y + 30 + (j - 1) * 20), column1.Size), fmt)
-                e.Graphics.DrawString(rows(j).ItemCode.ToString(), column2.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column2.Location.X, column2.Location.Y + 30 + (j - 1) * 20), column2.Size), fmt)
-                e.Graphics.DrawString(CStr(rows(j).Price), column3.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column3.Location.X, column3.Location.Y + 30 + (j - 1) * 20), column3.Size), fmt)
-                e.Graphics.DrawString(CStr(rows(j).Amount), column4.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column4.Location.X, column4.Location.Y + 30 + (j - 1) * 20), column4.Size), fmt)
+                e.Graphics.DrawString(rows(j).MemberName, column1.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column1.Location.X, column1.Location.Y + 30 + (j - 1) * 20), column1.Size), fmt)
+                e.Graphics.DrawString(rows(j).Discount.ToString(), column2.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column2.Location.X, column2.Location.Y + 30 + (j - 1) * 20), column2.Size), fmt)
+                e.Graphics.DrawString(CStr(rows(j).PhoneNo), column3.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column3.Location.X, column3.Location.Y + 30 + (j - 1) * 20), column3.Size), fmt)
+                e.Graphics.DrawString(CStr(rows(j).BirthMonth), column4.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column4.Location.X, column4.Location.Y + 30 + (j - 1) * 20), column4.Size), fmt)
             Next
         End If
 
@@ -349,8 +355,8 @@ Partial Class BarCodePrintForm
         Me.BackgroundWorker1.WorkerReportsProgress = True
         Me.BackgroundWorker1.WorkerSupportsCancellation = True
         If Not Me.BackgroundWorker1.IsBusy Then
-            Me.MyProgress1.SetSpinTicks(0)
-            Me.MyProgress1.SetSubtitle("")
+            Me.MyProgress1.SpinTicks = 0
+            Me.MyProgress1.Subtitle = ""
             Me.MyProgress1.PositionControls()
             Me.MyProgress1.Visible = True
             Me.BackgroundWorker1.RunWorkerAsync()

@@ -189,14 +189,17 @@ Partial Class BarCodePrintForm
         Return DirectCast(pageSettings, PageSettings).PrinterSettings
     End Function
 
+    ''' <summary>
+    ''' Where the settings give no printer name, the printer stays the machine's default one.
+    ''' </summary>
     Friend Shared Sub SetPrinterName(settings As Object, printerName As Object)
-        DirectCast(settings, PrinterSettings).PrinterName = DirectCast(printerName, String)
+        If CStr(printerName) <> "" Then DirectCast(settings, PrinterSettings).PrinterName = DirectCast(printerName, String)
     End Sub
 
     ''' <summary>
     ''' PrintPage handlers run synchronously inside this call, so their exceptions surface here.
     ''' </summary>
-    Friend Shared Sub PrintDocument(document As Object)
+    Friend Shared Sub PrintPages(document As Object)
         DirectCast(document, System.Drawing.Printing.PrintDocument).Print()
     End Sub
 
@@ -276,24 +279,33 @@ Partial Class BarCodePrintForm
         Return AppStartup.IsLargeFile(value)
     End Function
 
-    Friend Shared Sub aglp(importData As Object)
+    Friend Shared Sub ResetImportSource(importData As Object)
         DirectCast(importData, MDImportData).IntLoad()
     End Sub
 
-    Friend Shared Function aglq(importData As Object, fileName As Object) As Boolean
+    Friend Shared Function OpenImportSource(importData As Object, fileName As Object) As Boolean
         Return DirectCast(importData, MDImportData).InPutData(DirectCast(fileName, String))
     End Function
 
-    Friend Shared Function aglr(importData As Object) As Size
+    Friend Shared Function ReadImportHeader(importData As Object) As Size
         Return DirectCast(importData, MDImportData).GetSize()
     End Function
 
-    Friend Shared Function agls(importData As Object) As Long
+    Friend Shared Function ReadImportCount(importData As Object) As Long
         Return DirectCast(importData, MDImportData).GetZongShu()
     End Function
 
+    ''' <summary>
+    ''' As kernel32's WritePrivateProfileString, a file that cannot be written gives 0, not an error.
+    ''' </summary>
     Friend Shared Function ComputeNumericResult(arg1 As Object, arg2 As Object, arg3 As Object, arg4 As Object) As Long
-        Return IniFileApi.WriteIni(arg1, arg2, arg3, arg4)
+        Try
+            Return IniFileApi.WriteIni(arg1, arg2, arg3, arg4)
+        Catch ex As IO.IOException
+            Return 0
+        Catch ex As UnauthorizedAccessException
+            Return 0
+        End Try
     End Function
 
 End Class
