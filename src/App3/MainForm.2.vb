@@ -307,9 +307,9 @@ Namespace App3
 
         Private Sub OnMarginModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles retailMenuItem.Click
             ' Only the binding is kept in a field. The form itself lives in this local variable.
-            Dim barCodeForm As Form
+            Dim barCodeForm As App.Import.BarCodePrintForm
             If Not Me.HasPrintTemplates Then
-                barCodeForm = NewPage("App.Import.BarCodePrintForm")
+                barCodeForm = New App.Import.BarCodePrintForm
                 Me.MarginModelRef = tabControl1.TabPages.Add(barCodeForm)
                 Me.HasPrintTemplates = True
             Else
@@ -318,9 +318,9 @@ Namespace App3
         End Sub
 
         Private Sub OnAlignModelChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles retailRecordsMenuItem.Click
-            Dim barCodeForm As Form
+            Dim barCodeForm As BarCodePrint.BarCodePrintForm
             If Not Me.AlignDirty Then
-                barCodeForm = NewPage("BarCodePrint.BarCodePrintForm")
+                barCodeForm = New BarCodePrint.BarCodePrintForm
                 Me.AlignModelRef = tabControl1.TabPages.Add(barCodeForm)
                 Me.AlignDirty = True
             Else

@@ -224,7 +224,7 @@ Partial Friend Class BSForm
     Public Sub RefreshStock()
 
         If Not HasPrintTemplates Then
-            Dim form As Form = NewPage("App.Import.BarCodePrintForm")
+            Dim form As New App.Import.BarCodePrintForm
             MarginModelRef = tabControl1.TabPages.Add(form)
             HasPrintTemplates = True
         Else
@@ -303,7 +303,7 @@ Partial Friend Class BSForm
         ' Shares HasPrintTemplates and MarginModelRef with RefreshStock, so both open or reuse one
         ' BarCodePrintForm.
         If Not HasPrintTemplates Then
-            Dim form As Form = NewPage("App.Import.BarCodePrintForm")
+            Dim form As New App.Import.BarCodePrintForm
             MarginModelRef = tabControl1.TabPages.Add(form)
             HasPrintTemplates = True
         Else

@@ -25,7 +25,7 @@ Namespace App3
         Public AuditSent As Boolean
         Public ColorDirty As Boolean
         Public BorderDirty As Boolean
-        Public PrinterService As Object = NewPage("App.Import.BarCodePrintForm")
+        Public PrinterService As Object = New App.Import.BarCodePrintForm()
         Public HasPrintTemplates As Boolean
         Public AlignDirty As Boolean
         Public HasReportHistory As Boolean
