@@ -5,17 +5,23 @@ Imports Mono.Data.Sqlite
 
 ''' <summary>
 ''' Purchase, return and inventory pages, the Excel export and the stock dialogs, over a database
-''' made from the shipped schema.
+''' made from the shipped schema, behind the login: the pages open from the main window's entries.
 ''' </summary>
 Public Class StockPagesTests
     Implements IDisposable
 
     Private ReadOnly _path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
 
+    ' The program's My.Forms, which this project's own My namespace hides.
+    Private Shared ReadOnly DefaultInstance As Reflection.PropertyInfo = GetType(App3.BSForm).Assembly.GetType("My.MyProject+MyForms").GetProperty("BSForm")
+    Private Shared ReadOnly Forms As Object = GetType(App3.BSForm).Assembly.GetType("My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+    Private ReadOnly _main As App3.BSForm = CType(DefaultInstance.GetValue(Forms), App3.BSForm)
+
     Public Sub New()
         SqliteConnection.CreateFile(_path)
         Execute(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "schema.sql")))
         Assert.True(Gateway.TryConnect(_path, ""))
+        _main.Show()
     End Sub
 
     Private Shared ReadOnly Property Gateway As App.Data2.DatabaseGateway
@@ -25,6 +31,9 @@ Public Class StockPagesTests
     End Property
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' Dropping the status worker unhooks its retries against the licence server.
+        _main.statusWorker = Nothing
+        DefaultInstance.SetValue(Forms, Nothing)
         Gateway.GetOleDbConnection().Close()
         IO.File.Delete(_path)
     End Sub
@@ -94,12 +103,10 @@ Public Class StockPagesTests
         Return table
     End Function
 
-    ''' <summary>Opens a page as the main window does: as a page of its tab control.</summary>
-    Private Shared Function OpenAsPage(page As Form, host As Form) As k.PrintBinding
-        Dim tabs As New TabControls.CustomTabControl() With {.Dock = DockStyle.Fill}
-        host.Controls.Add(tabs)
-        host.Show()
-        Return tabs.TabPages.Add(page)
+    ''' <summary>Opens a page from the main window's entry: a tab of its tab control.</summary>
+    Private Function OpenPage(Of T As Form)(entry As ToolStripItem) As T
+        entry.PerformClick()
+        Return CType(_main.tabControl1.SelectedTab.Form, T)
     End Function
 
     Private Shared Sub WaitFor(worker As ComponentModel.BackgroundWorker)
@@ -112,9 +119,8 @@ Public Class StockPagesTests
     <Fact>
     Public Sub ReturnOrderPageRefusesToExportAnEmptyOrderAndExportsItsLinesToAnXlsxName()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
-        Using host As New Form(), answers As New DialogAnswerer(True) With {.SaveAs = file}
-            Dim page As New App.Forms7.PurchaseOrderForm()
-            OpenAsPage(page, host)
+        Using answers As New DialogAnswerer(True) With {.SaveAs = file}
+            Dim page As App.Forms7.PurchaseOrderForm = OpenPage(Of App.Forms7.PurchaseOrderForm)(_main.confirmWholesaleMenuItem)
             page.Button3.PerformClick()
             Assert.Equal({"message"}, answers.Seen)
             page.DataGridView1.DataSource = StockTable()
@@ -131,9 +137,8 @@ Public Class StockPagesTests
 
     <Fact>
     Public Sub PurchasePageOpensItsLookupOnlyForANumericOrderCode()
-        Using host As New Form(), answers As New DialogAnswerer(True)
-            Dim page As New App.Export.PurchaseOrderForm()
-            OpenAsPage(page, host)
+        Using answers As New DialogAnswerer(True)
+            Dim page As App.Export.PurchaseOrderForm = OpenPage(Of App.Export.PurchaseOrderForm)(_main.confirmPurchaseMenuItem)
             page.添加ToolStripMenuItem.PerformClick()
             page.MyTextBox1.Text = "A12"
             page.添加ToolStripMenuItem.PerformClick()
@@ -144,23 +149,28 @@ Public Class StockPagesTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The third order page opens empty; the two browsers clear the main window's flag when they
+    ''' close, so their entries open them again.
+    ''' </summary>
     <Fact>
-    Public Sub ThirdOrderPageOpensEmptyAsATab()
-        Using host As New Form()
-            Dim page As New App2.DataImportForm()
-            Dim binding As k.PrintBinding = OpenAsPage(page, host)
-            Assert.Same(page, binding.Form)
-            Assert.True(page.Visible)
-            Assert.Equal(0, page.DataGridView1.Rows.Count)
-            Assert.Same(page.ContextMenuStrip2, page.DataGridView1.ContextMenuStrip)
-        End Using
+    Public Sub ThirdOrderPageOpensEmptyAndTheBrowsersOpenAgainAfterTheyClose()
+        Dim orders As App2.DataImportForm = OpenPage(Of App2.DataImportForm)(_main.confirmReturnMenuItem)
+        Assert.Equal(0, orders.DataGridView1.Rows.Count)
+        Dim statistics As DataBrowser.MainForm = OpenPage(Of DataBrowser.MainForm)(_main.lossQueryMenuItem)
+        Dim history As DataBrowser4.DataBrowserForm = OpenPage(Of DataBrowser4.DataBrowserForm)(_main.wholesaleOrderQueryMenuItem)
+        Assert.True(_main.ExportSent And _main.HasSalesHistory)
+        statistics.Close()
+        history.Close()
+        Assert.False(_main.ExportSent Or _main.HasSalesHistory)
+        Assert.NotSame(statistics, OpenPage(Of DataBrowser.MainForm)(_main.lossQueryMenuItem))
+        Assert.NotSame(history, OpenPage(Of DataBrowser4.DataBrowserForm)(_main.wholesaleOrderQueryMenuItem))
     End Sub
 
     <Fact>
     Public Sub InventoryPageOpensTheSplitAndMergeDialogsOnTheCurrentRowAndDropsADeletedRow()
-        Using host As New Form(), answers As New DialogAnswerer(False)
-            Dim page As New App.Forms2.MainForm()
-            OpenAsPage(page, host)
+        Using answers As New DialogAnswerer(False)
+            Dim page As App.Forms2.MainForm = OpenPage(Of App.Forms2.MainForm)(_main.inventoryQueryMenuItem)
             page.DataGridView1.DataSource = StockTable()
             page.DataGridView1.CurrentCell = page.DataGridView1.Rows(1).Cells(1)
             page.SplitMenuItem.PerformClick()
