@@ -39,7 +39,7 @@ Partial Friend Class BSForm
     Private Sub OnLoadClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles wholesaleOrderQueryMenuItem.Click
 
         If Not HasSalesHistory Then
-            Dim form As Form = NewPage("DataBrowser4.DataBrowserForm")
+            Dim form As New DataBrowser4.DataBrowserForm
             SalesHistory = tabControl1.TabPages.Add(form)
             HasSalesHistory = True
         Else
@@ -88,7 +88,7 @@ Partial Friend Class BSForm
     Private Sub OnExportClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles lossQueryMenuItem.Click
 
         If Not ExportSent Then
-            Dim form As Form = NewPage("DataBrowser.MainForm")
+            Dim form As New DataBrowser.MainForm
             BackupItems = tabControl1.TabPages.Add(form)
             ExportSent = True
         Else
