@@ -55,7 +55,6 @@ Namespace App3
         Private _isConnected As Boolean = False
         Private _checkoutCart As Object = New App.Data2.DatabaseGateway(ek.SessionKinds.SessionKind.MySql)
 
-
         Public Sub New()
             InitializeComponent()
         End Sub
