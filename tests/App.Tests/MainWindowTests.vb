@@ -1,5 +1,4 @@
 Imports System.Diagnostics
-Imports System.ComponentModel
 
 ''' <summary>
 ''' The main window as the login shows it: the My.Forms default instance, which the home page's
