@@ -4,6 +4,13 @@ Class FieldEntryDialog
     Private MainWindow As App.Forms2.MainForm
     Private ProgressValue As Integer
 
+    Public Sub New(data As bm.WorkerResult, mainWindow As App.Forms2.MainForm, index As Integer)
+        InitializeComponent()
+        Datas = data
+        Me.MainWindow = mainWindow
+        ProgressValue = index
+    End Sub
+
     ''' <summary>
     ''' Datas must be set before the form loads, because 赋值 reads its fields directly and fails on
     ''' Nothing.

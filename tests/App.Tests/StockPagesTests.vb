@@ -82,6 +82,9 @@ Public Class StockPagesTests
                                             ElseIf open.Modal AndAlso TypeOf open Is App.Ui2.ConfigForm Then
                                                 Seen.Add("merge:" & CType(open, App.Ui2.ConfigForm).MyTextBox1.Text)
                                                 open.Close()
+                                            ElseIf open.Modal AndAlso TypeOf open Is FieldEntry.FieldEntryDialog Then
+                                                Seen.Add("details:" & CType(open, FieldEntry.FieldEntryDialog).MyTextBox1.Text)
+                                                open.Close()
                                             End If
                                         Next
                                     End Sub
@@ -168,14 +171,15 @@ Public Class StockPagesTests
     End Sub
 
     <Fact>
-    Public Sub InventoryPageOpensTheSplitAndMergeDialogsOnTheCurrentRowAndDropsADeletedRow()
+    Public Sub InventoryPageOpensTheSplitMergeAndDetailsDialogsOnTheCurrentRowAndDropsADeletedRow()
         Using answers As New DialogAnswerer(False)
             Dim page As App.Forms2.MainForm = OpenPage(Of App.Forms2.MainForm)(_main.inventoryQueryMenuItem)
             page.DataGridView1.DataSource = StockTable()
             page.DataGridView1.CurrentCell = page.DataGridView1.Rows(1).Cells(1)
             page.SplitMenuItem.PerformClick()
             page.MergeMenuItem.PerformClick()
-            Assert.Equal({"split:雪碧", "merge:雪碧"}, answers.Seen)
+            page.DetailsMenuItem.PerformClick()
+            Assert.Equal({"split:雪碧", "merge:雪碧", "details:雪碧"}, answers.Seen)
             page.ise(0)
             Assert.Equal(1, page.DataGridView1.Rows.Count)
             Assert.Equal("1", page.Label12.Text)

@@ -52,6 +52,13 @@ Partial Class MainForm
         Return r
     End Function
 
+    Private Sub OnDetailsClicked(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
+        If DataGridView1.CurrentRow IsNot Nothing Then
+            Dim dialog As New FieldEntry.FieldEntryDialog(CurrentRecord(), Me, DataGridView1.CurrentRow.Index)
+            dialog.ShowDialog()
+        End If
+    End Sub
+
     Private Sub OnSplitClicked(sender As Object, e As EventArgs) Handles SplitMenuItem.Click
         If DataGridView1.CurrentRow IsNot Nothing Then
             Dim dialog As New App.Forms3.ConfigForm(CurrentRecord())
