@@ -41,4 +41,14 @@ Public Module ObfuscatorHooks
     End Sub
     Public Sub lyk(instance As Object)
     End Sub
+    Public Sub AttachInstance(instance As Object)
+    End Sub
+    Public Sub Register(instance As Object)
+    End Sub
+    Public Sub ssw(instance As Object)
+    End Sub
+    Public Sub dnn(instance As Object)
+    End Sub
+    Public Sub RegisterForm(instance As Object)
+    End Sub
 End Module
