@@ -24,8 +24,19 @@ Class IniFileApi
         Return defaultValue
     End Function
 
-    ''' <summary>Sets key in section to value, adding the file, section or key where absent. Returns 1.</summary>
+    ''' <summary>
+    ''' Sets key in section to value, adding the file, section or key where absent. Returns 1, or 0
+    ''' when the file cannot be read or written (a folder, say), as WritePrivateProfileString does.
+    ''' </summary>
     Public Shared Function WriteIni(path As String, section As String, key As String, value As String) As Long
+        Try
+            Return WriteIniFile(path, section, key, value)
+        Catch ex As Exception When TypeOf ex Is IO.IOException OrElse TypeOf ex Is UnauthorizedAccessException
+            Return 0
+        End Try
+    End Function
+
+    Private Shared Function WriteIniFile(path As String, section As String, key As String, value As String) As Long
         Dim lines As New List(Of String)
         If IO.File.Exists(path) Then lines.AddRange(IO.File.ReadAllLines(path, FileEncoding))
         Dim sectionAt As Integer = -1

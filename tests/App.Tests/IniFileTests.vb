@@ -13,6 +13,8 @@ Public Class IniFileTests
             Assert.Equal("58", IniFileApi.GetIni(path, "打印", "纸宽", ""))
             Assert.Equal("无", IniFileApi.GetIni(path, "导出设置", "最低价优先", "无"))
             Assert.Equal("无", IniFileApi.GetIni(path & ".absent", "打印", "纸宽", "无"))
+            ' A hidden file name leaves the program's folder as the path: the write fails with 0.
+            Assert.Equal(0L, IniFileApi.WriteIni(IO.Path.GetTempPath(), "打印", "纸宽", "58"))
         Finally
             IO.File.Delete(path)
         End Try

@@ -295,17 +295,8 @@ Partial Class BarCodePrintForm
         Return DirectCast(importData, MDImportData).GetZongShu()
     End Function
 
-    ''' <summary>
-    ''' As kernel32's WritePrivateProfileString, a file that cannot be written gives 0, not an error.
-    ''' </summary>
     Friend Shared Function ComputeNumericResult(arg1 As Object, arg2 As Object, arg3 As Object, arg4 As Object) As Long
-        Try
-            Return IniFileApi.WriteIni(arg1, arg2, arg3, arg4)
-        Catch ex As IO.IOException
-            Return 0
-        Catch ex As UnauthorizedAccessException
-            Return 0
-        End Try
+        Return IniFileApi.WriteIni(arg1, arg2, arg3, arg4)
     End Function
 
 End Class
