@@ -1,5 +1,4 @@
 Imports App
-Imports Mono.Data.Sqlite
 
 ''' <summary>
 ''' The five bill-entry pages, each opened as the main window opens it, over a database made from
@@ -10,45 +9,20 @@ Imports Mono.Data.Sqlite
 Public Class BillEntryTests
     Implements IDisposable
 
-    Private Shared ReadOnly StockRow As Reflection.FieldInfo = GetType(Estimator.EstimateForm).GetField("drr", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-    Private ReadOnly _path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+    Private ReadOnly _path As String = NewDatabasePath()
     Private ReadOnly _notices As New List(Of String)
-
-    ' The main window as the login shows it: the program's My.Forms default instance, which the
-    ' pages reach when they close. This project's own My namespace hides the program's.
-    Private Shared ReadOnly DefaultInstance As Reflection.PropertyInfo = GetType(App3.BSForm).Assembly.GetType("My.MyProject+MyForms").GetProperty("BSForm")
-    Private Shared ReadOnly Forms As Object = GetType(App3.BSForm).Assembly.GetType("My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-    Private ReadOnly _main As App3.BSForm = CType(DefaultInstance.GetValue(Forms), App3.BSForm)
+    Private ReadOnly _main As App3.BSForm = MainWindow()
 
     ''' <summary>Two goods that the scan box finds by their codes B0001 and B0002.</summary>
     Public Sub New()
-        SqliteConnection.CreateFile(_path)
-        Using connection As New SqliteConnection("Data Source=" & _path)
-            connection.Open()
-            Using command As New SqliteCommand(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "schema.sql")) &
-                                               "insert into Advertisement (ADCode, AdContent, AdPrice, OpenTime, ReleaseTime, items) values ('B0001', '可乐', '箱', '330ml', '6901', '1'), ('B0002', '雪碧', '箱', '500ml', '6902', '2');", connection)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
-        Assert.True(CType(AppStartup.Database, App.Data2.DatabaseGateway).TryConnect(_path, ""))
+        ConnectDatabase(_path, TwoGoods)
         _main.Show()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' Dropping the status worker unhooks its retries against the licence server.
-        _main.statusWorker = Nothing
-        DefaultInstance.SetValue(Forms, Nothing)
-        CType(AppStartup.Database, App.Data2.DatabaseGateway).GetOleDbConnection().Close()
-        IO.File.Delete(_path)
+        DropMainWindow(_main)
+        CloseDatabase(_path)
     End Sub
-
-    ''' <summary>Opens a page from its menu entry, as a tab of the main window.</summary>
-    Private Function OpenPage(Of T As Form)(entry As ToolStripItem) As T
-        entry.PerformClick()
-        Dim page As T = CType(_main.tabControl1.SelectedTab.Form, T)
-        PumpUntil(Function() page.IsHandleCreated)
-        Return page
-    End Function
 
     ''' <summary>Closing the page clears the main window's flag, so its entry opens a new one.</summary>
     Private Function ClosesAndClears(page As Form, flag As Func(Of Boolean)) As Boolean
@@ -56,67 +30,9 @@ Public Class BillEntryTests
         Return Not flag()
     End Function
 
-    Private Shared Sub PumpUntil(done As Func(Of Boolean))
-        Dim limit As Date = Now.AddSeconds(10)
-        Do Until done() OrElse Now > limit
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-    End Sub
-
-    Private Shared Sub Raise(target As Object, method As String, args As EventArgs)
-        target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, New Object() {args})
-    End Sub
-
-    ''' <summary>
-    ''' Runs act while answering the dialogs it opens: a confirmation is confirmed, each notice is
-    ''' closed and its text kept, the lookup list takes its first match with Enter and the price ×
-    ''' quantity dialog gets price and quantity.
-    ''' </summary>
-    Private Sub Answering(act As Action, Optional price As String = "", Optional quantity As String = "")
-        Using responder As New Timer With {.Interval = 50}
-            AddHandler responder.Tick,
-                Sub()
-                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                        If TypeOf f Is App.Ui.WelcomeDialog Then
-                            _notices.Add(CType(f, App.Ui.WelcomeDialog).Label1.Text)
-                            f.Close()
-                        ElseIf TypeOf f Is App.Dialogs.StartupDialog Then
-                            CType(f, App.Dialogs.StartupDialog).CommandLink1.PerformClick()
-                        ElseIf TypeOf f Is GridScreens.GridForm AndAlso CType(f, GridScreens.GridForm).DataGridView1.RowCount > 0 AndAlso f.Tag Is Nothing Then
-                            f.Tag = "taken"
-                            ' Enter opens the next dialog modally, so it runs after this tick.
-                            f.BeginInvoke(New Action(Sub() Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Enter))))
-                        ElseIf TypeOf f Is Estimator.EstimateForm AndAlso Not CType(f, Estimator.EstimateForm).BackgroundWorker1.IsBusy Then
-                            Dim estimate As Estimator.EstimateForm = CType(f, Estimator.EstimateForm)
-                            ' The stock query's SQL is hidden, so the worker finds no stock row;
-                            ' the dialog gets the row that query would give.
-                            If StockRow.GetValue(estimate) Is Nothing Then
-                                StockRow.SetValue(estimate, New bm.WorkerResult With {.Amount1 = 100})
-                                estimate.Button1.Enabled = True
-                            End If
-                            estimate.MyTextBox1.Text = price
-                            estimate.MyTextBox2.Text = quantity
-                            estimate.Button1.PerformClick()
-                        End If
-                    Next
-                End Sub
-            responder.Start()
-            act()
-        End Using
-    End Sub
-
-    ''' <summary>Scans the two goods: 4 × 2.5 and 1 × 3, 5 pieces for 13 in all.</summary>
-    Private Sub AddTwoLines(scanBox As Control)
-        For Each line As String() In {New String() {"B0001", "2.5", "4"}, New String() {"B0002", "3", "1"}}
-            scanBox.Text = line(0)
-            Answering(Sub() Raise(scanBox, "OnKeyPress", New KeyPressEventArgs(ChrW(13))), line(1), line(2))
-        Next
-    End Sub
-
     Private Function Save(button As Button) As List(Of String)
         _notices.Clear()
-        Answering(Sub() button.PerformClick())
+        Answering(Sub() button.PerformClick(), _notices)
         Return _notices
     End Function
 
@@ -142,16 +58,16 @@ Public Class BillEntryTests
     ''' 2 rows, 5 pieces and 13 in Label7, 8 and 10, and the save ends in its save-failed message.
     ''' </summary>
     Private Sub TotalsTwoLinesAndEndsInItsSaveFailedMessage(scanBox As Control, totals As Label(), saveButton As Button, grid As DataGridView)
-        AddTwoLines(scanBox)
+        ScanTwoGoods(scanBox, _notices)
         Assert.Equal({"2", "5", "13"}, totals.Select(Function(l) l.Text))
         EndsInItsSaveFailedMessage(saveButton, grid)
     End Sub
 
     <Fact>
     Public Sub WholesaleOrderNeedsACustomerAndLinesTotalsThemAndEndsInItsSaveFailedMessage()
-        Dim page As DataEntry.MainForm = OpenPage(Of DataEntry.MainForm)(_main.newWholesaleOrderMenuItem)
+        Dim page As DataEntry.MainForm = OpenPage(Of DataEntry.MainForm)(_main, _main.newWholesaleOrderMenuItem)
         RefusesAnEmptyBill(page.Button2, page.MyComboBox1)
-        AddTwoLines(page.MyTextBox1)
+        ScanTwoGoods(page.MyTextBox1, _notices)
         With page.DataGridView1.Rows(0)
             Assert.Equal({"1", "B0001", "4", "2.5", "10"}, { .Cells(0).Value, .Cells(2).Value, .Cells(6).Value, .Cells(8).Value, .Cells(9).Value})
         End With
@@ -162,9 +78,9 @@ Public Class BillEntryTests
 
     <Fact>
     Public Sub OrderWithStockRefusesAnEmptyOrderTotalsTwoLinesAndEndsInItsSaveFailedMessage()
-        Dim page As DataEntryApp.DataEntryForm = OpenPage(Of DataEntryApp.DataEntryForm)(_main.productLossMenuItem)
+        Dim page As DataEntryApp.DataEntryForm = OpenPage(Of DataEntryApp.DataEntryForm)(_main, _main.productLossMenuItem)
         Assert.Equal({"没有可保存的商品！"}, Save(page.Button2))
-        AddTwoLines(page.MyTextBox1)
+        ScanTwoGoods(page.MyTextBox1, _notices)
         Assert.Equal({"2", "5", "13.00", "10.00"}, {page.Label7.Text, page.Label8.Text, page.Label10.Text, page.DataGridView1.Rows(0).Cells(8).Value})
         Assert.Equal({"单据保存失败！"}, Save(page.Button2))
         Assert.Equal(2, page.DataGridView1.RowCount)
@@ -173,7 +89,7 @@ Public Class BillEntryTests
 
     <Fact>
     Public Sub StockReceiptRefusesAnEmptyBillTotalsTwoLinesAndEndsInItsSaveFailedMessage()
-        Dim page As Reporting.ReportForm = OpenPage(Of Reporting.ReportForm)(_main.productGainMenuItem)
+        Dim page As Reporting.ReportForm = OpenPage(Of Reporting.ReportForm)(_main, _main.productGainMenuItem)
         Assert.Single(Save(page.Button2))
         TotalsTwoLinesAndEndsInItsSaveFailedMessage(page.MyTextBox1, {page.Label7, page.Label8, page.Label10}, page.Button2, page.DataGridView1)
         Assert.True(ClosesAndClears(page, Function() _main.HasMaintenance))
@@ -181,7 +97,7 @@ Public Class BillEntryTests
 
     <Fact>
     Public Sub MemberConsumptionNeedsAMemberAndLinesTotalsThemAndEndsInItsSaveFailedMessage()
-        Dim page As Reporting3.MainForm = OpenPage(Of Reporting3.MainForm)(_main.newReturnOrderMenuItem)
+        Dim page As Reporting3.MainForm = OpenPage(Of Reporting3.MainForm)(_main, _main.newReturnOrderMenuItem)
         RefusesAnEmptyBill(page.Button2, page.MyComboBox1)
         TotalsTwoLinesAndEndsInItsSaveFailedMessage(page.MyTextBox1, {page.Label7, page.Label8, page.Label10}, page.Button2, page.DataGridView1)
         Assert.True(ClosesAndClears(page, Function() _main.AuditSent))
@@ -189,7 +105,7 @@ Public Class BillEntryTests
 
     <Fact>
     Public Sub PurchaseBillNeedsASupplierAndLinesTotalsThemAndEndsInItsSaveFailedMessage()
-        Dim page As ge.MainForm = OpenPage(Of ge.MainForm)(_main.newPurchaseOrderMenuItem)
+        Dim page As ge.MainForm = OpenPage(Of ge.MainForm)(_main, _main.newPurchaseOrderMenuItem)
         RefusesAnEmptyBill(page.Button2, page.MyComboBox1)
         TotalsTwoLinesAndEndsInItsSaveFailedMessage(page.MyTextBox1, {page.Label7, page.Label8, page.Label10}, page.Button2, page.DataGridView1)
         Assert.True(ClosesAndClears(page, Function() _main.GridDirty))

@@ -4,36 +4,18 @@ Imports Mono.Data.Sqlite
 Public Class DataClassesTests
     Implements IDisposable
 
-    Private ReadOnly _path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+    Private ReadOnly _path As String = NewDatabasePath()
 
     ''' <summary>
     ''' A database made from the schema that ships with the program, opened through the local
     ''' gateway's own TryConnect.
     ''' </summary>
     Public Sub New()
-        SqliteConnection.CreateFile(_path)
-        Run(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "schema.sql")))
-        Assert.True(Gateway.TryConnect(_path, ""))
+        ConnectDatabase(_path)
     End Sub
-
-    Private Shared ReadOnly Property Gateway As App.Data2.DatabaseGateway
-        Get
-            Return CType(AppStartup.Database, App.Data2.DatabaseGateway)
-        End Get
-    End Property
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Gateway.GetOleDbConnection().Close()
-        IO.File.Delete(_path)
-    End Sub
-
-    Private Sub Run(sql As String)
-        Using connection As New SqliteConnection("Data Source=" & _path)
-            connection.Open()
-            Using command As New SqliteCommand(sql, connection)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
+        CloseDatabase(_path)
     End Sub
 
     Private Function ReadRow(sql As String) As Object()
@@ -70,7 +52,7 @@ Public Class DataClassesTests
 
     <Fact>
     Public Sub ReceiptLinesOfOneInvoiceComeWithTheirItemNames()
-        Run("insert into cost_item values (1, '可乐'); insert into cost_item values (2, '雪碧');" &
+        Execute(_path, "insert into cost_item values (1, '可乐'); insert into cost_item values (2, '雪碧');" &
             "insert into db_sales_retail values (1, 'R001', '2026-12-01'); insert into db_sales_retail values (2, 'R001', '2026-12-01');" &
             "insert into db_sales_retail values (1, 'R002', '2026-12-02')")
         Dim lines As DataTable = DataAccess14.RecordRepository.QueryTable("R001")
@@ -79,7 +61,7 @@ Public Class DataClassesTests
 
     <Fact>
     Public Sub ShopRecordIsListedReadUpdatedAndDeleted()
-        Run("insert into 店铺资料库 (店铺名称, 户主名称, 租金金额, 押金金额, 分类编号, 单位编号, 店铺位置, 店铺状态, 月数截止, 年份截止, 商品名称) " &
+        Execute(_path, "insert into 店铺资料库 (店铺名称, 户主名称, 租金金额, 押金金额, 分类编号, 单位编号, 店铺位置, 店铺状态, 月数截止, 年份截止, 商品名称) " &
             "values ('12号', '张三', '100', '50', 'A', '个', 3, '在租', 6, 2026, '苹果'), ('13号', '赵七', '90', '40', 'B', '箱', 1, '空置', 1, 2026, '梨')")
         Assert.Equal(1, DataAccess12.OleDbHelper.LoadTable("在租").Rows.Count)
         Assert.True(DataAccess12.OleDbHelper.RecordExists("12号"))
@@ -103,7 +85,7 @@ Public Class DataClassesTests
 
     <Fact>
     Public Sub PinyinLookupsGiveTheLettersTheSyllableOrTheirFallback()
-        Run("insert into 拼音库 values ('Z', 'zhang')")
+        Execute(_path, "insert into 拼音库 values ('Z', 'zhang')")
         Assert.Equal("Z", DataAccess12.OleDbHelper.ReadFirstValue("zhang"))
         Assert.Equal("zhang", DataAccess12.OleDbHelper.ReadStringValue("ang"))
         Assert.Equal("空", DataAccess12.OleDbHelper.ReadFirstValue("li"))
@@ -123,17 +105,8 @@ Public Class DataClassesTests
     ''' </summary>
     <Fact>
     Public Sub LineListWhoseSqlIsHiddenEndsInItsOwnMessageAndAnEmptyTable()
-        Dim shown As New List(Of Form)
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                        shown.Add(form)
-                                        form.Close()
-                                    Next
-                                End Sub
-        closer.Start()
-        Dim table As DataTable = ReportData.OleDbQueries.GetTableForKey("B0001")
-        closer.Stop()
+        Dim table As DataTable = Nothing
+        Dim shown As List(Of Form) = ClosingEachWindow(Sub() table = ReportData.OleDbQueries.GetTableForKey("B0001"))
         Assert.Single(shown)
         Assert.Equal(0, table.Rows.Count)
     End Sub

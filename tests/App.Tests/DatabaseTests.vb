@@ -1,48 +1,25 @@
 Imports App
 Imports App.Settings
-Imports Mono.Data.Sqlite
 
 Public Class DatabaseTests
     Implements IDisposable
 
-    Private ReadOnly _path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+    Private ReadOnly _path As String = NewDatabasePath()
 
     ''' <summary>
     ''' A database made from the schema that ships with the program, opened through the local
     ''' gateway's own TryConnect.
     ''' </summary>
     Public Sub New()
-        SqliteConnection.CreateFile(_path)
-        Using connection As New SqliteConnection("Data Source=" & _path)
-            connection.Open()
-            Using command As New SqliteCommand(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "schema.sql")), connection)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
-        Assert.True(Gateway.TryConnect(_path, ""))
+        ConnectDatabase(_path)
     End Sub
 
-    Private Shared ReadOnly Property Gateway As App.Data2.DatabaseGateway
-        Get
-            Return CType(AppStartup.Database, App.Data2.DatabaseGateway)
-        End Get
-    End Property
-
     Public Sub Dispose() Implements IDisposable.Dispose
-        Gateway.GetOleDbConnection().Close()
-        IO.File.Delete(_path)
+        CloseDatabase(_path)
     End Sub
 
     Private Sub AddAdvertisement(code As String, items As String, active As Boolean)
-        Using connection As New SqliteConnection("Data Source=" & _path)
-            connection.Open()
-            Using command As New SqliteCommand("insert into Advertisement (ADCode, items, Status) values (@code, @items, @active)", connection)
-                command.Parameters.AddWithValue("@code", code)
-                command.Parameters.AddWithValue("@items", items)
-                command.Parameters.AddWithValue("@active", active)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
+        Execute(_path, "insert into Advertisement (ADCode, items, Status) values (@p0, @p1, @p2)", code, items, active)
     End Sub
 
     <Fact>
@@ -103,17 +80,8 @@ Public Class DatabaseTests
     ''' </summary>
     <Fact>
     Public Sub StockListWhoseSqlIsHiddenEndsInItsOwnMessageAndAnEmptyTable()
-        Dim shown As New List(Of Form)
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                        shown.Add(form)
-                                        form.Close()
-                                    Next
-                                End Sub
-        closer.Start()
-        Dim table As DataTable = DataAccess6.AccessDataGateway.LoadTable()
-        closer.Stop()
+        Dim table As DataTable = Nothing
+        Dim shown As List(Of Form) = ClosingEachWindow(Sub() table = DataAccess6.AccessDataGateway.LoadTable())
         Assert.Single(shown)
         Assert.Equal(0, table.Rows.Count)
         Assert.Equal(0, table.Columns.Count)
