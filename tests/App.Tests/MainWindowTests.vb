@@ -7,26 +7,10 @@ Imports System.Diagnostics
 Public Class MainWindowTests
     Implements IDisposable
 
-    ' The program's My.Forms, which this project's own My namespace hides.
-    Private Shared ReadOnly DefaultInstance As Reflection.PropertyInfo = GetType(App3.BSForm).Assembly.GetType("My.MyProject+MyForms").GetProperty("BSForm")
-    Private Shared ReadOnly Forms As Object = GetType(App3.BSForm).Assembly.GetType("My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-
-    Private ReadOnly _main As App3.BSForm = CType(DefaultInstance.GetValue(Forms), App3.BSForm)
+    Private ReadOnly _main As App3.BSForm = MainWindow()
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' The status worker retries for as long as the server cannot be reached; dropping it
-        ' unhooks the window's handlers, so that no retry outlives the test. Disposing runs no
-        ' closing path.
-        _main.statusWorker = Nothing
-        DefaultInstance.SetValue(Forms, Nothing)
-    End Sub
-
-    Private Shared Sub PumpUntil(done As Func(Of Boolean))
-        Dim limit As Date = Now.AddSeconds(20)
-        Do Until done() OrElse Now > limit
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
+        DropMainWindow(_main)
     End Sub
 
     ''' <summary>
@@ -61,7 +45,7 @@ Public Class MainWindowTests
         Dim checks As Integer
         AddHandler _main.statusWorker.RunWorkerCompleted, Sub() checks += 1
         _main.Show()
-        PumpUntil(Function() checks >= 3)
+        PumpUntil(Function() checks >= 3, 20)
 
         Assert.IsType(Of MainUi2.MainForm)(_main.tabControl1.TabPages(0).Form)
         Assert.Same(_main.tabControl1.TabPages(0), _main.tabControl1.SelectedTab)

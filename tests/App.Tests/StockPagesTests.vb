@@ -1,7 +1,6 @@
 Imports App
 Imports App.Dialogs
 Imports App.Ui
-Imports Mono.Data.Sqlite
 
 ''' <summary>
 ''' Purchase, return and inventory pages, the Excel export and the stock dialogs, over a database
@@ -10,44 +9,17 @@ Imports Mono.Data.Sqlite
 Public Class StockPagesTests
     Implements IDisposable
 
-    Private ReadOnly _path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
-
-    ' The program's My.Forms, which this project's own My namespace hides.
-    Private Shared ReadOnly DefaultInstance As Reflection.PropertyInfo = GetType(App3.BSForm).Assembly.GetType("My.MyProject+MyForms").GetProperty("BSForm")
-    Private Shared ReadOnly Forms As Object = GetType(App3.BSForm).Assembly.GetType("My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-    Private ReadOnly _main As App3.BSForm = CType(DefaultInstance.GetValue(Forms), App3.BSForm)
+    Private ReadOnly _path As String = NewDatabasePath()
+    Private ReadOnly _main As App3.BSForm = MainWindow()
 
     Public Sub New()
-        SqliteConnection.CreateFile(_path)
-        Execute(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "schema.sql")))
-        Assert.True(Gateway.TryConnect(_path, ""))
+        ConnectDatabase(_path)
         _main.Show()
     End Sub
 
-    Private Shared ReadOnly Property Gateway As App.Data2.DatabaseGateway
-        Get
-            Return CType(AppStartup.Database, App.Data2.DatabaseGateway)
-        End Get
-    End Property
-
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' Dropping the status worker unhooks its retries against the licence server.
-        _main.statusWorker = Nothing
-        DefaultInstance.SetValue(Forms, Nothing)
-        Gateway.GetOleDbConnection().Close()
-        IO.File.Delete(_path)
-    End Sub
-
-    Private Sub Execute(sql As String, ParamArray values As Object())
-        Using connection As New SqliteConnection("Data Source=" & _path)
-            connection.Open()
-            Using command As New SqliteCommand(sql, connection)
-                For i As Integer = 0 To values.Length - 1
-                    command.Parameters.AddWithValue("@p" & i, values(i))
-                Next
-                command.ExecuteNonQuery()
-            End Using
-        End Using
+        DropMainWindow(_main)
+        CloseDatabase(_path)
     End Sub
 
     ''' <summary>
@@ -106,12 +78,6 @@ Public Class StockPagesTests
         Return table
     End Function
 
-    ''' <summary>Opens a page from the main window's entry: a tab of its tab control.</summary>
-    Private Function OpenPage(Of T As Form)(entry As ToolStripItem) As T
-        entry.PerformClick()
-        Return CType(_main.tabControl1.SelectedTab.Form, T)
-    End Function
-
     Private Shared Sub WaitFor(worker As ComponentModel.BackgroundWorker)
         Do
             Application.DoEvents()
@@ -123,7 +89,7 @@ Public Class StockPagesTests
     Public Sub ReturnOrderPageRefusesToExportAnEmptyOrderAndExportsItsLinesToAnXlsxName()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
         Using answers As New DialogAnswerer(True) With {.SaveAs = file}
-            Dim page As App.Forms7.PurchaseOrderForm = OpenPage(Of App.Forms7.PurchaseOrderForm)(_main.confirmWholesaleMenuItem)
+            Dim page As App.Forms7.PurchaseOrderForm = OpenPage(Of App.Forms7.PurchaseOrderForm)(_main, _main.confirmWholesaleMenuItem)
             page.Button3.PerformClick()
             Assert.Equal({"message"}, answers.Seen)
             page.DataGridView1.DataSource = StockTable()
@@ -141,7 +107,7 @@ Public Class StockPagesTests
     <Fact>
     Public Sub PurchasePageOpensItsLookupOnlyForANumericOrderCode()
         Using answers As New DialogAnswerer(True)
-            Dim page As App.Export.PurchaseOrderForm = OpenPage(Of App.Export.PurchaseOrderForm)(_main.confirmPurchaseMenuItem)
+            Dim page As App.Export.PurchaseOrderForm = OpenPage(Of App.Export.PurchaseOrderForm)(_main, _main.confirmPurchaseMenuItem)
             page.添加ToolStripMenuItem.PerformClick()
             page.MyTextBox1.Text = "A12"
             page.添加ToolStripMenuItem.PerformClick()
@@ -158,22 +124,22 @@ Public Class StockPagesTests
     ''' </summary>
     <Fact>
     Public Sub ThirdOrderPageOpensEmptyAndTheBrowsersOpenAgainAfterTheyClose()
-        Dim orders As App2.DataImportForm = OpenPage(Of App2.DataImportForm)(_main.confirmReturnMenuItem)
+        Dim orders As App2.DataImportForm = OpenPage(Of App2.DataImportForm)(_main, _main.confirmReturnMenuItem)
         Assert.Equal(0, orders.DataGridView1.Rows.Count)
-        Dim statistics As DataBrowser.MainForm = OpenPage(Of DataBrowser.MainForm)(_main.lossQueryMenuItem)
-        Dim history As DataBrowser4.DataBrowserForm = OpenPage(Of DataBrowser4.DataBrowserForm)(_main.wholesaleOrderQueryMenuItem)
+        Dim statistics As DataBrowser.MainForm = OpenPage(Of DataBrowser.MainForm)(_main, _main.lossQueryMenuItem)
+        Dim history As DataBrowser4.DataBrowserForm = OpenPage(Of DataBrowser4.DataBrowserForm)(_main, _main.wholesaleOrderQueryMenuItem)
         Assert.True(_main.ExportSent And _main.HasSalesHistory)
         statistics.Close()
         history.Close()
         Assert.False(_main.ExportSent Or _main.HasSalesHistory)
-        Assert.NotSame(statistics, OpenPage(Of DataBrowser.MainForm)(_main.lossQueryMenuItem))
-        Assert.NotSame(history, OpenPage(Of DataBrowser4.DataBrowserForm)(_main.wholesaleOrderQueryMenuItem))
+        Assert.NotSame(statistics, OpenPage(Of DataBrowser.MainForm)(_main, _main.lossQueryMenuItem))
+        Assert.NotSame(history, OpenPage(Of DataBrowser4.DataBrowserForm)(_main, _main.wholesaleOrderQueryMenuItem))
     End Sub
 
     <Fact>
     Public Sub InventoryPageOpensTheSplitMergeAndDetailsDialogsOnTheCurrentRowAndDropsADeletedRow()
         Using answers As New DialogAnswerer(False)
-            Dim page As App.Forms2.MainForm = OpenPage(Of App.Forms2.MainForm)(_main.inventoryQueryMenuItem)
+            Dim page As App.Forms2.MainForm = OpenPage(Of App.Forms2.MainForm)(_main, _main.inventoryQueryMenuItem)
             page.DataGridView1.DataSource = StockTable()
             page.DataGridView1.CurrentCell = page.DataGridView1.Rows(1).Cells(1)
             page.SplitMenuItem.PerformClick()
@@ -192,7 +158,7 @@ Public Class StockPagesTests
     ''' </summary>
     <Fact>
     Public Sub UnitDialogsRefuseToTakeMoreThanTheStockOnHand()
-        Execute("insert into CheckAd (ADCode, Type, Price, ContentFreq, OpenTime, Period, Status) values ('可乐', '饮料', '330ml', '罐', '百事', '瓶', '1')")
+        Execute(_path, "insert into CheckAd (ADCode, Type, Price, ContentFreq, OpenTime, Period, Status) values ('可乐', '饮料', '330ml', '罐', '百事', '瓶', '1')")
         Dim record As New bm.WorkerResult With {.Id = 1, .Key1 = "可乐", .Key2 = "饮料", .Key3 = "330ml", .Key4 = "罐", .Key5 = "百事", .Amount1 = 5, .Key6 = "箱"}
         Using split As New App.Forms3.ConfigForm(record), answers As New DialogAnswerer(False)
             split.Show()
