@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports App.Controls3
 Imports Itboy.Components
@@ -95,11 +94,6 @@ Public Class ControlTypesTests
             Assert.Equal(2, clicks)
             Assert.Equal({New Point(5, button.Label1.Top + 6), New Point(5, button.Panel2.Top + 6)}, mouseClicks.ToArray())
         End Using
-    End Sub
-
-    Private Shared Sub Raise(control As Control, method As String, args As EventArgs)
-        Dim target As MethodInfo = GetType(Control).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic)
-        target.Invoke(control, {args})
     End Sub
 
 End Class

@@ -8,7 +8,7 @@ Imports Licensing.Forms
 Public Class LoginTests
 
     Private Shared Sub PressEnterInCaptchaBox(form As RegistrationForm)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.MyTextBox2, New Object() {New KeyPressEventArgs(ChrW(13))})
+        Raise(form.MyTextBox2, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
     End Sub
 
     <Fact>
@@ -29,10 +29,7 @@ Public Class LoginTests
             Assert.False(form.CrystalButton1.Enabled)
 
             ' The maker's server can't be reached, so the login is refused and may be tried again.
-            Dim deadline As Date = Now.AddSeconds(30)
-            Do Until form.CrystalButton1.Enabled OrElse Now > deadline
-                Application.DoEvents()
-            Loop
+            PumpUntil(Function() form.CrystalButton1.Enabled, 30)
             Assert.True(form.CrystalButton1.Enabled)
             Assert.False(form.BackgroundWorker2.IsBusy)
         End Using

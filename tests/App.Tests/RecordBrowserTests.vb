@@ -1,7 +1,5 @@
-Imports System.Reflection
 Imports App
 Imports App.Settings
-Imports Mono.Data.Sqlite
 
 ''' <summary>
 ''' The record browser page, its dialogs and the code lookup chain, on a database made from the
@@ -10,15 +8,13 @@ Imports Mono.Data.Sqlite
 Public Class RecordBrowserTests
     Implements IDisposable
 
-    Private ReadOnly _path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+    Private ReadOnly _path As String = NewDatabasePath()
     Private ReadOnly _forms As New List(Of Form)
     Private ReadOnly _answered As New List(Of Form)
     Private ReadOnly _answerer As New Timer With {.Interval = 50}
 
     Public Sub New()
-        SqliteConnection.CreateFile(_path)
-        Execute(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "schema.sql")))
-        Assert.True(Gateway.TryConnect(_path, ""))
+        ConnectDatabase(_path)
         ' Message boxes answer OK and confirmations answer with their first button, as a user would.
         AddHandler _answerer.Tick, Sub()
                                        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -34,53 +30,16 @@ Public Class RecordBrowserTests
         _answerer.Start()
     End Sub
 
-    Private Shared ReadOnly Property Gateway As App.Data2.DatabaseGateway
-        Get
-            Return CType(AppStartup.Database, App.Data2.DatabaseGateway)
-        End Get
-    End Property
-
     Public Sub Dispose() Implements IDisposable.Dispose
         _answerer.Stop()
         For Each form As Form In _forms
             form.Dispose()
         Next
-        Gateway.GetOleDbConnection().Close()
-        IO.File.Delete(_path)
+        CloseDatabase(_path)
     End Sub
-
-    Private Sub Execute(sql As String, ParamArray values() As Object)
-        Using connection As New SqliteConnection("Data Source=" & _path)
-            connection.Open()
-            Using command As New SqliteCommand(sql, connection)
-                For i As Integer = 0 To values.Length - 1
-                    command.Parameters.AddWithValue("@p" & i, values(i))
-                Next
-                command.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    Private Function Scalar(sql As String) As Object
-        Using connection As New SqliteConnection("Data Source=" & _path)
-            connection.Open()
-            Using command As New SqliteCommand(sql, connection)
-                Return command.ExecuteScalar()
-            End Using
-        End Using
-    End Function
 
     Private Sub AddRecord(code As String, theme As String)
-        Execute("insert into CheckAd (ADCode, Type, Price, ContentFreq, OpenTime, Period, Status, Comment, items) values (@p0, @p1, '12', '3', '2026-12', '30', '启用', '备注', 1.5)", code, theme)
-    End Sub
-
-    Private Shared Sub Pump(done As Func(Of Boolean))
-        Dim until As Date = Date.Now.AddSeconds(10)
-        Do Until done() OrElse Date.Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Assert.True(done())
+        Execute(_path, "insert into CheckAd (ADCode, Type, Price, ContentFreq, OpenTime, Period, Status, Comment, items) values (@p0, @p1, '12', '3', '2026-12', '30', '启用', '备注', 1.5)", code, theme)
     End Sub
 
     Private Function Shown(Of T As Form)(form As T) As T
@@ -90,14 +49,9 @@ Public Class RecordBrowserTests
         Return form
     End Function
 
-    ''' <summary>Raises a control's own key and mouse events, as typing and clicking do.</summary>
-    Private Shared Sub Raise(control As Control, method As String, args As EventArgs)
-        GetType(Control).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, New Object() {args})
-    End Sub
-
     Private Function OpenBrowser() As RecordBrowser.MainForm
         Dim browser As RecordBrowser.MainForm = Shown(New RecordBrowser.MainForm())
-        Pump(Function() Not browser.BackgroundWorker1.IsBusy AndAlso Not browser.Button1.Visible)
+        Assert.True(PumpUntil(Function() Not browser.BackgroundWorker1.IsBusy AndAlso Not browser.Button1.Visible))
         Return browser
     End Function
 
@@ -116,18 +70,18 @@ Public Class RecordBrowserTests
 
         browser.Label2.Text = "2002"
         Raise(browser.Label2, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
-        Pump(Function() Not browser.BackgroundWorker3.IsBusy AndAlso browser.lvwDanju.Items.Count = 1)
+        Assert.True(PumpUntil(Function() Not browser.BackgroundWorker3.IsBusy AndAlso browser.lvwDanju.Items.Count = 1))
         Assert.Equal("B2002", browser.lvwDanju.Items(0).Text)
 
         browser.lvwDanju.Items(0).Selected = True
         Raise(browser.lvwDanju, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-        Pump(Function() Not browser.BackgroundWorker5.IsBusy AndAlso GridCodes(browser).Length = 1)
+        Assert.True(PumpUntil(Function() Not browser.BackgroundWorker5.IsBusy AndAlso GridCodes(browser).Length = 1))
         Assert.Equal({"B2002"}, GridCodes(browser))
 
         ' Enter on a blank box lists every code again.
         browser.Label2.Text = ""
         Raise(browser.Label2, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
-        Pump(Function() Not browser.BackgroundWorker4.IsBusy AndAlso browser.lvwDanju.Items.Count = 2)
+        Assert.True(PumpUntil(Function() Not browser.BackgroundWorker4.IsBusy AndAlso browser.lvwDanju.Items.Count = 2))
     End Sub
 
     <Fact>
@@ -143,16 +97,16 @@ Public Class RecordBrowserTests
         Next
         dialog.MyTextBox9.Text = "2.5"
         dialog.Button2.PerformClick()
-        Pump(Function() Not browser.BackgroundWorker2.IsBusy AndAlso GridCodes(browser).Length = 1)
+        Assert.True(PumpUntil(Function() Not browser.BackgroundWorker2.IsBusy AndAlso GridCodes(browser).Length = 1))
         Assert.Equal({"B3003"}, GridCodes(browser))
-        Assert.Equal(2.5, CDbl(Scalar("select items from CheckAd where ADCode = 'B3003'")))
+        Assert.Equal(2.5, CDbl(Scalar(_path, "select items from CheckAd where ADCode = 'B3003'")))
 
         ' The same six key fields again are a duplicate; a blank third field is refused first.
         dialog.Button2.PerformClick()
         dialog.MyTextBox3.Text = ""
         dialog.MyTextBox1.Text = "B4004"
         dialog.Button2.PerformClick()
-        Assert.Equal(1L, CLng(Scalar("select count(*) from CheckAd")))
+        Assert.Equal(1L, CLng(Scalar(_path, "select count(*) from CheckAd")))
         Assert.Equal(3, _answered.Count)
     End Sub
 
@@ -162,7 +116,7 @@ Public Class RecordBrowserTests
         Dim browser As RecordBrowser.MainForm = OpenBrowser()
         Dim record As SessionDefaults = Tokens.DataAccess15.ReadRecordWithArgs("B1001", "卡", "12", "3", "2026-12", "30")
         Dim dialog As fh.DetailsForm = Shown(New fh.DetailsForm(browser, record, 0))
-        Pump(Function() dialog.Button2.Enabled)
+        Assert.True(PumpUntil(Function() dialog.Button2.Enabled))
         Assert.Equal("卡", dialog.MyTextBox2.Text)
         Assert.Equal({"2026-12"}, dialog.MyTextBox5.Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToArray())
         dialog.MyTextBox2.Text = "新卡"
@@ -171,8 +125,8 @@ Public Class RecordBrowserTests
         ' after the record and the browser row are changed.
         Dim failure As Exception = Assert.ThrowsAny(Of Exception)(Sub() dialog.Button2.PerformClick())
         Assert.Contains("AccessDataGateway.SaveProfile", failure.StackTrace)
-        Assert.Equal("新卡", CStr(Scalar("select Type from CheckAd where ADCode = 'B1001'")))
-        Assert.Equal(20.0, CDbl(Scalar("select AdPrice from CheckAd where ADCode = 'B1001'")))
+        Assert.Equal("新卡", CStr(Scalar(_path, "select Type from CheckAd where ADCode = 'B1001'")))
+        Assert.Equal(20.0, CDbl(Scalar(_path, "select AdPrice from CheckAd where ADCode = 'B1001'")))
         Assert.Equal("新卡", CStr(browser.Dashboard1.DataGridView1.Rows(0).Cells(9).Value))
     End Sub
 
@@ -186,13 +140,13 @@ Public Class RecordBrowserTests
         Dim failure As Exception = Assert.ThrowsAny(Of Exception)(Sub() dialog.Button2.PerformClick())
         Assert.Contains("AccessDataGateway.LoadRecordFromFields", failure.StackTrace)
         Assert.Single(_answered)
-        Assert.Equal(1L, CLng(Scalar("select count(*) from CheckAd")))
+        Assert.Equal(1L, CLng(Scalar(_path, "select count(*) from CheckAd")))
         Assert.Single(GridCodes(browser))
     End Sub
 
     <Fact>
     Public Sub SearchBoxOpensTheLookupListWithTheMatchesForATypedCode()
-        Execute("insert into Advertisement (ADCode, AdContent, AdPrice) values ('B100', '甲', '3'), ('B200', '乙', '4'), ('B1001', '丙', '5')")
+        Execute(_path, "insert into Advertisement (ADCode, AdContent, AdPrice) values ('B100', '甲', '3'), ('B200', '乙', '4'), ('B1001', '丙', '5')")
         Dim listed As String() = Nothing
         Dim watcher As New Timer With {.Interval = 50}
         AddHandler watcher.Tick, Sub()
@@ -219,10 +173,10 @@ Public Class RecordBrowserTests
         Dim dialog As New Estimator.EstimateForm(item)
         ' The stock lookup's SQL is hidden, so its worker fails and the stock shown is the one
         ' already held.
-        GetType(Estimator.EstimateForm).GetField("drr", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(dialog, New bm.WorkerResult With {.Amount1 = 5})
+        StockRow.SetValue(dialog, New bm.WorkerResult With {.Amount1 = 5})
         AppStartup.SelectedRow = New bg.GridRow()
         Shown(dialog)
-        Pump(Function() dialog.Button1.Enabled)
+        Assert.True(PumpUntil(Function() dialog.Button1.Enabled))
         Assert.Equal("5", dialog.Label17.Text)
         Assert.Equal("2.5", dialog.MyTextBox1.Text)
 

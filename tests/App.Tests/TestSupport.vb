@@ -15,7 +15,8 @@ Friend Module TestSupport
     ' The program's My.Forms, which this project's own My namespace hides.
     Private ReadOnly DefaultInstance As PropertyInfo = GetType(App3.BSForm).Assembly.GetType("My.MyProject+MyForms").GetProperty("BSForm")
     Private ReadOnly Forms As Object = GetType(App3.BSForm).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-    Private ReadOnly StockRow As FieldInfo = GetType(Estimator.EstimateForm).GetField("drr", BindingFlags.Instance Or BindingFlags.NonPublic)
+    ' The stock row the price × quantity dialog (Estimator.EstimateForm) checks a quantity against.
+    Friend ReadOnly StockRow As FieldInfo = GetType(Estimator.EstimateForm).GetField("drr", BindingFlags.Instance Or BindingFlags.NonPublic)
 
     Friend ReadOnly Property Gateway As App.Data2.DatabaseGateway
         Get

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports App
 Imports App.Ui
 Imports Mono.Data.Sqlite
@@ -13,29 +12,9 @@ Public Class ToolsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Dim connection = CType(AppStartup.Database, App.Data2.DatabaseGateway).GetOleDbConnection()
+        Dim connection = Gateway.GetOleDbConnection()
         If connection IsNot Nothing Then connection.Close()
         Directory.Delete(_folder, True)
-    End Sub
-
-    ''' <summary>
-    ''' A database made from the program's schema, holding the given advertisement codes.
-    ''' </summary>
-    Private Shared Sub MakeDatabase(database As String, ParamArray codes As String())
-        SqliteConnection.CreateFile(database)
-        Using connection As New SqliteConnection("Data Source=" & database)
-            connection.Open()
-            Using command As New SqliteCommand(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "schema.sql")), connection)
-                command.ExecuteNonQuery()
-            End Using
-            For Each code As String In codes
-                Using command As New SqliteCommand("insert into Advertisement (ADCode, AdContent) values (@code, @content)", connection)
-                    command.Parameters.AddWithValue("@code", code)
-                    command.Parameters.AddWithValue("@content", New String("x"c, 2000))
-                    command.ExecuteNonQuery()
-                End Using
-            Next
-        End Using
     End Sub
 
     Private Shared Function Codes(file As String) As List(Of String)
@@ -86,7 +65,7 @@ Public Class ToolsTests
     End Function
 
     Private Shared Sub MouseClick(button As Control)
-        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Raise(button, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
     End Sub
 
     <Fact>
@@ -121,13 +100,11 @@ Public Class ToolsTests
     Public Sub CompactionWritesTheRowsToTheNewFileAndRefusesATargetThatExists()
         Dim source As String = Path.Combine(_folder, "live.mdb")
         Dim target As String = Path.Combine(_folder, "tmp.MDB")
-        MakeDatabase(source, "B1", "B2", "B3", "B4")
-        Using connection As New SqliteConnection("Data Source=" & source)
-            connection.Open()
-            Using command As New SqliteCommand("delete from Advertisement where ADCode in ('B2', 'B3')", connection)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
+        MakeDatabase(source)
+        For Each code As String In {"B1", "B2", "B3", "B4"}
+            Execute(source, "insert into Advertisement (ADCode, AdContent) values (@p0, @p1)", code, New String("x"c, 2000))
+        Next
+        Execute(source, "delete from Advertisement where ADCode in ('B2', 'B3')")
         Dim repair As New WC_DatabaseRepair.WC_DatabaseRepair()
 
         Assert.True(repair.CompactJetDatabase(source, target, ""))
@@ -187,7 +164,7 @@ Public Class ToolsTests
             panel.FocusSearch()
             panel.SearchText = "牛奶"
             Dim enter As New KeyPressEventArgs(ChrW(Keys.Enter))
-            GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(panel.MyTextBox1, New Object() {enter})
+            Raise(panel.MyTextBox1, "OnKeyPress", enter)
             MouseClick(panel.PngButton1)
             Assert.Equal({"牛奶", "牛奶"}, searched)
             Assert.True(enter.Handled)
