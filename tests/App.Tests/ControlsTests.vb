@@ -87,13 +87,7 @@ Public Class ControlsTests
             form.Show()
             view.Visible = True
             Dim first As Byte() = Snapshot(view.ProgressIndicator1)
-            Dim turned As Boolean = False
-            Dim watch As Stopwatch = Stopwatch.StartNew()
-            Do Until turned OrElse watch.ElapsedMilliseconds > 2000
-                Application.DoEvents()
-                Threading.Thread.Sleep(20)
-                turned = Not first.SequenceEqual(Snapshot(view.ProgressIndicator1))
-            Loop
+            Dim turned As Boolean = PumpUntil(Function() Not first.SequenceEqual(Snapshot(view.ProgressIndicator1)), 2)
             Assert.True(turned)
         End Using
     End Sub
