@@ -23,12 +23,16 @@ Friend Class StartupDialog
             MoveForm()
         End If
     End Sub
+    Private dragOffset As Size
     Private Sub MoveForm()
-        ReleaseCapture()
-        ' WM_NCLBUTTONDOWN (&HA1) with HTCAPTION (2) makes Windows treat the press as a title-bar
-        ' drag, which moves this borderless form. The capture is released first so the system can
-        ' take over the mouse.
-        SendMessage(Me.Handle, &HA1, 2, 0)
+        ' user32's title-bar drag is not there under Mono, so the borderless form follows the
+        ' mouse in managed code while the left button stays down on the header.
+        dragOffset = New Size(Control.MousePosition.X - Me.Left, Control.MousePosition.Y - Me.Top)
+    End Sub
+    Private Sub Panel1_MouseMove(sender As Object, e As MouseEventArgs) Handles Panel1.MouseMove
+        If e.Button = Windows.Forms.MouseButtons.Left AndAlso Me.WindowState <> FormWindowState.Maximized Then
+            Me.Location = Control.MousePosition - dragOffset
+        End If
     End Sub
     Private Sub StartupDialog_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.CommandLink1.Focus()
