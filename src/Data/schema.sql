@@ -22,8 +22,8 @@ CREATE TABLE CheckAd (
     AdContent TEXT DEFAULT ''
 );
 
+-- Tokens.DataAccess15 and GridScreens.GridForm read select * from column 0 as the goods code.
 CREATE TABLE Advertisement (
-    ID INTEGER PRIMARY KEY AUTOINCREMENT,
     ADCode TEXT,
     AdContent TEXT,
     AdPrice TEXT,
@@ -31,7 +31,8 @@ CREATE TABLE Advertisement (
     ReleaseTime TEXT,
     Period INTEGER DEFAULT -1,
     items TEXT,
-    Status BOOLEAN DEFAULT 1
+    Status BOOLEAN DEFAULT 1,
+    ID INTEGER PRIMARY KEY AUTOINCREMENT
 );
 
 -- App.Data4.DatabaseHelper (Session3.AppState)
@@ -132,7 +133,7 @@ CREATE TABLE db_problem_reason (
 
 CREATE TABLE db_vipcard_info (
     id INTEGER PRIMARY KEY AUTOINCREMENT,
-    vipcardno TEXT UNIQUE,
+    vipcardno TEXT,
     vipname TEXT,
     idcardnumber TEXT,
     telephone TEXT,

@@ -150,7 +150,7 @@ Namespace DataEntry
             End If
         End Sub
 
-        Private Sub OnGridCellEvent(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellValidated
+        Private Sub OnGridCellEvent(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellValidated, DataGridView1.CellEndEdit
             RecalculateTotals()
         End Sub
 

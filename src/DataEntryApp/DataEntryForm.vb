@@ -227,13 +227,13 @@ Partial Class DataEntryForm
         End Try
     End Sub
 
-    Private Sub DataGridView1_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellValidated
+    Private Sub DataGridView1_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellValidated, DataGridView1.CellEndEdit
         CalculateTotals()
     End Sub
 
     Private Sub DataGridView1_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
-        ' While validating, the cell still holds its old value. CellValidated recalculates once
-        ' the edit is committed.
+        ' While validating, the cell still holds its old value. CellValidated and CellEndEdit
+        ' recalculate once the edit is committed.
         CalculateTotals()
     End Sub
 

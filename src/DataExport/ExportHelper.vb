@@ -49,7 +49,7 @@ Namespace DataExport
                 End If
             End With
 
-            extension = Path.GetExtension(fileName)
+            extension = Right(fileName, 4)
             ' The file name stays "" when the dialog is cancelled, so nothing is written.
             If extension = "" Then
                 Return False

@@ -125,7 +125,7 @@ Friend Class ReportForm
             End If
         End If
     End Sub
-    Private Sub DataGridView1_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellValidated
+    Private Sub DataGridView1_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellValidated, DataGridView1.CellEndEdit
         Call InitDgSerial()
     End Sub
     ''' <summary>
@@ -191,7 +191,7 @@ Friend Class ReportForm
 
     ''' <summary>
     ''' CellValidating runs before the edited value is committed, so this pass still sees the old
-    ''' value. CellValidated recalculates once the new value is in the cell.
+    ''' value. CellValidated and CellEndEdit recalculate once the new value is in the cell.
     ''' </summary>
     Private Sub DataGridView1_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
         Call Me.InitDgSerial()

@@ -215,13 +215,13 @@ Class MainForm
         End Try
     End Sub
 
-    Private Sub DataGridView1_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValidated
+    Private Sub DataGridView1_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValidated, DataGridView1.CellEndEdit
         RecalculateTotals()
     End Sub
 
     Private Sub DataGridView1_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
-        ' During validation the cell still holds its old value. CellValidated recalculates again
-        ' once the new value is committed.
+        ' During validation the cell still holds its old value. CellValidated and CellEndEdit
+        ' recalculate again once the new value is committed.
         RecalculateTotals()
     End Sub
 

@@ -253,13 +253,13 @@ Partial Class MainForm
         End Try
     End Sub
 
-    Private Sub DataGridView1_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellValidated
+    Private Sub DataGridView1_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellValidated, DataGridView1.CellEndEdit
         RecalculateTotals()
     End Sub
 
     ''' <summary>
     ''' During CellValidating the edited value is not yet committed, so this pass still sees the old
-    ''' value. The CellValidated pass is the one that reflects the edit.
+    ''' value. The CellValidated and CellEndEdit passes reflect the edit.
     ''' </summary>
     Private Sub DataGridView1_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
         RecalculateTotals()

@@ -69,11 +69,26 @@ Public Class BillEntryTests
         RefusesAnEmptyBill(page.Button2, page.MyComboBox1)
         ScanTwoGoods(page.MyTextBox1, _notices)
         With page.DataGridView1.Rows(0)
-            Assert.Equal({"1", "B0001", "4", "2.5", "10"}, { .Cells(0).Value, .Cells(2).Value, .Cells(6).Value, .Cells(8).Value, .Cells(9).Value})
+            Assert.Equal({"1", "B0001", "可乐", "4", "2.5", "10"}, { .Cells(0).Value, .Cells(1).Value, .Cells(2).Value, .Cells(6).Value, .Cells(8).Value, .Cells(9).Value})
         End With
         Assert.Equal("13", page.Label4.Text)
         EndsInItsSaveFailedMessage(page.Button2, page.DataGridView1)
         Assert.True(ClosesAndClears(page, Function() _main.HasReportHistory))
+    End Sub
+
+    ''' <summary>A quantity typed into the grid, 4 to 6, shows in the line amount and the total once the edit ends.</summary>
+    <Fact>
+    Public Sub AQuantityEditedInTheGridShowsInTheLineAmountAndTheTotal()
+        Dim page As DataEntry.MainForm = OpenPage(Of DataEntry.MainForm)(_main, _main.newWholesaleOrderMenuItem)
+        ScanTwoGoods(page.MyTextBox1, _notices)
+        Dim grid As DataGridView = page.DataGridView1
+        grid.Focus()
+        grid.CurrentCell = grid.Rows(0).Cells(6)
+        Assert.True(grid.BeginEdit(True))
+        grid.EditingControl.Text = "6"
+        grid.CurrentCell = grid.Rows(1).Cells(6)
+        Assert.Equal({"15", "18"}, {grid.Rows(0).Cells(9).Value, page.Label4.Text})
+        page.Close()
     End Sub
 
     <Fact>

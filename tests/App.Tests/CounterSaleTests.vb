@@ -52,7 +52,7 @@ Public Class CounterSaleTests
         Assert.True(_main.HasPrintTemplates)
         ScanTwoGoods(page.MyTextBox1, _notices)
         With page.DataGridView1.Rows(0)
-            Assert.Equal({"1", "B0001", "4", "2.5", "10"}, { .Cells(0).Value, .Cells(2).Value, .Cells(6).Value, .Cells(8).Value, .Cells(9).Value})
+            Assert.Equal({"1", "B0001", "可乐", "4", "2.5", "10"}, { .Cells(0).Value, .Cells(1).Value, .Cells(2).Value, .Cells(6).Value, .Cells(8).Value, .Cells(9).Value})
         End With
         Assert.Equal(2, page.DataGridView1.RowCount)
         Assert.Equal("13", page.Label4.Text)
@@ -60,6 +60,10 @@ Public Class CounterSaleTests
         Answering(Sub() page.Button2.PerformClick(), _notices)
         Assert.Single(_notices)
         Assert.Equal(0L, CLng(Scalar(_path, "select count(*) from db_vipcard_info")))
+        ' The page's line insert, which the hidden check stops the save before, writes each line under the receipt number.
+        For Each code As String In {"B0001", "B0002"}
+            Assert.True(App.Import.BarCodePrintForm.IsValidData(New gq.ColumnRecord With {.CardNo = "R0001", .MemberName = code}))
+        Next
         Assert.Equal(2, page.DataGridView1.RowCount)
         Assert.True(page.Button2.Enabled)
 

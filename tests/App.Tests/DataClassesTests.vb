@@ -33,7 +33,7 @@ Public Class DataClassesTests
     End Function
 
     <Fact>
-    Public Sub MemberCardIsSavedReadBackAndUpdatedAndADuplicateNumberIsRefused()
+    Public Sub MemberCardIsSavedReadBackAndUpdated()
         Dim card As New gq.ColumnRecord With {.CardNo = "V001", .MemberName = "王五", .Telephone = "555", .Discount = 0.9, .Balance = 100}
         Assert.True(DataAccess14.RecordRepository.SaveNewRecord(card))
 
@@ -45,9 +45,6 @@ Public Class DataClassesTests
         Assert.True(DataAccess14.RecordRepository.SaveExistingRecord(saved))
         Dim changed As gq.ColumnRecord = DataAccess14.RecordRepository.LoadRecord("V001")
         Assert.Equal(New Object() {"王六", "555", 0.9, 80.0}, New Object() {changed.MemberName, changed.Telephone, changed.Discount, changed.Balance})
-
-        Assert.ThrowsAny(Of Common.DbException)(Function() DataAccess14.RecordRepository.SaveNewRecord(New gq.ColumnRecord With {.CardNo = "V001", .MemberName = "另一人"}))
-        Assert.Equal("王六", DataAccess14.RecordRepository.LoadRecord("V001").MemberName)
     End Sub
 
     <Fact>

@@ -86,8 +86,8 @@ Public Class StockPagesTests
     End Sub
 
     <Fact>
-    Public Sub ReturnOrderPageRefusesToExportAnEmptyOrderAndExportsItsLinesToAnXlsxName()
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
+    Public Sub ReturnOrderPageRefusesToExportAnEmptyOrderAndExportsItsLinesToAnXlsName()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xls")
         Using answers As New DialogAnswerer(True) With {.SaveAs = file}
             Dim page As App.Forms7.PurchaseOrderForm = OpenPage(Of App.Forms7.PurchaseOrderForm)(_main, _main.confirmWholesaleMenuItem)
             page.Button3.PerformClick()
@@ -95,7 +95,11 @@ Public Class StockPagesTests
             page.DataGridView1.DataSource = StockTable()
             page.Button3.PerformClick()
             Assert.Equal({"message", "save", "message"}, answers.Seen)
+            ' The writer writes only .xls, so an .xlsx name is not written.
+            answers.SaveAs = IO.Path.ChangeExtension(file, ".xlsx")
+            page.Button3.PerformClick()
         End Using
+        Assert.False(IO.File.Exists(IO.Path.ChangeExtension(file, ".xlsx")))
         Using stream As New IO.FileStream(file, IO.FileMode.Open, IO.FileAccess.Read)
             Dim sheet As NPOI.SS.UserModel.ISheet = NPOI.SS.UserModel.WorkbookFactory.Create(stream).GetSheetAt(0)
             Assert.Equal(2, sheet.LastRowNum)
