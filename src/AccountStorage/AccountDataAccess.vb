@@ -40,7 +40,7 @@ Namespace AccountStorage
                 dt = myDataSet.Tables(CStr(SQL2))
                 Return dt
             Catch ex As Exception
-                Return dt
+                Throw
             End Try
         End Function
 
@@ -58,7 +58,7 @@ Namespace AccountStorage
             Dim SQL As String
             Dim hasrows As Boolean = False
             Connection = App.AppStartup.dty.GetMySqlConnection()
-            SQL = Resources2.ResourceStrings.ahak(18452) & CStr(dt) & Resources2.ResourceStrings.ahak(7784)
+            SQL = Resources2.ResourceStrings.ahak(18452) & MySqlHelper.EscapeString(CStr(dt)) & Resources2.ResourceStrings.ahak(7784)
             mycommand = New MySqlCommand(SQL, Connection)
             myreader = mycommand.ExecuteReader
             hasrows = myreader.Read
@@ -87,7 +87,7 @@ Namespace AccountStorage
             Dim SQL As String
             Dim b As Boolean = False
             Connection = App.AppStartup.dty.GetMySqlConnection()
-            SQL = Resources2.ResourceStrings.ahak(18512) & CStr(nCurID) & Resources2.ResourceStrings.ahak(7784)
+            SQL = Resources2.ResourceStrings.ahak(18512) & MySqlHelper.EscapeString(CStr(nCurID)) & Resources2.ResourceStrings.ahak(7784)
             mycommand = New MySqlCommand(SQL, Connection)
             myreader = mycommand.ExecuteReader
             b = myreader.Read
@@ -95,13 +95,16 @@ Namespace AccountStorage
                 myreader.Close()
                 Return ret
             End If
-            ret.XuHao = CInt(myreader.GetValue(0))
-            ret.ZhuCeRiQi = CStr(myreader.GetValue(1))
-            ret.DaoQiRiQi = CStr(myreader.GetValue(2))
-            ret.ZhangHao = CStr(myreader.GetValue(3))
-            ret.MiMa = CStr(myreader.GetValue(4))
-            ret.YouXiang = CStr(myreader.GetValue(5))
-            myreader.Close()
+            Try
+                ret.XuHao = CInt(myreader.GetValue(0))
+                ret.ZhuCeRiQi = CStr(myreader.GetValue(1))
+                ret.DaoQiRiQi = CStr(myreader.GetValue(2))
+                ret.ZhangHao = CStr(myreader.GetValue(3))
+                ret.MiMa = CStr(myreader.GetValue(4))
+                ret.YouXiang = CStr(myreader.GetValue(5))
+            Finally
+                myreader.Close()
+            End Try
             Return ret
         End Function
 
@@ -175,7 +178,7 @@ Namespace AccountStorage
         ''*************************************************
         Public Shared Function DeleteAccountRecord(ByVal w As Object) As Boolean
             Dim SQL As String
-            SQL = Resources2.ResourceStrings.ahak(18924) & CStr(w) & Resources2.ResourceStrings.ahak(7784)
+            SQL = Resources2.ResourceStrings.ahak(18924) & MySqlHelper.EscapeString(CStr(w)) & Resources2.ResourceStrings.ahak(7784)
             Dim Connection As MySqlConnection
             Connection = App.AppStartup.dty.GetMySqlConnection()
             Dim mycommand As MySqlCommand
@@ -227,7 +230,7 @@ Namespace AccountStorage
             Dim MyReader As MySqlDataReader
             Dim s As String
             Dim hasrows As Boolean = False
-            s = Resources2.ResourceStrings.ahak(19038) & CStr(strW) & Resources2.ResourceStrings.ahak(7784)
+            s = Resources2.ResourceStrings.ahak(19038) & MySqlHelper.EscapeString(CStr(strW)) & Resources2.ResourceStrings.ahak(7784)
             Mycommand = New MySqlCommand(s, CType(Connection1, MySqlConnection))
             MyReader = Mycommand.ExecuteReader
             hasrows = MyReader.Read
@@ -350,7 +353,7 @@ Namespace AccountStorage
                     strSet = strSet & aw.AccountCredentials.fio(i) & Resources2.ResourceStrings.ahak(14986) & aw.AccountCredentials.fio(i)
                 End If
             Next
-            Dim SQL As String = Resources2.ResourceStrings.ahak(19176) & strSet & Resources2.ResourceStrings.ahak(15036) & CStr(strKey) & Resources2.ResourceStrings.ahak(7784)
+            Dim SQL As String = Resources2.ResourceStrings.ahak(19176) & strSet & Resources2.ResourceStrings.ahak(15036) & MySqlHelper.EscapeString(CStr(strKey)) & Resources2.ResourceStrings.ahak(7784)
             Dim parameters As MySqlParameter() = New MySqlParameter(Length - 1) {}
             For i As Integer = 1 To Length
                 If aw.AccountCredentials.fiq(i) = Resources2.ResourceStrings.ahak(14950) Then
@@ -390,7 +393,7 @@ Namespace AccountStorage
         Public Shared Function CheckAccountExists(ByVal strw As Object, ByVal Connection1 As Object) As Boolean
             Dim s As String
             Dim Mycommand As MySqlCommand
-            s = Resources2.ResourceStrings.ahak(19214) & CStr(strw) & Resources2.ResourceStrings.ahak(7784)
+            s = Resources2.ResourceStrings.ahak(19214) & MySqlHelper.EscapeString(CStr(strw)) & Resources2.ResourceStrings.ahak(7784)
             Mycommand = New MySqlCommand(s, CType(Connection1, MySqlConnection))
             If Mycommand.ExecuteNonQuery > 0 Then
                 Return True
