@@ -219,6 +219,7 @@ Friend Module AppStartup
         Else
             value = DirectCast(ConvertToString(GetRegistryValue(appKey, hh.ResourceStrings.GetString(7706))), String)
         End If
+        appKey.Close()
         Return value
     End Function
 
@@ -243,6 +244,7 @@ Friend Module AppStartup
         Else
             SetRegistryValue(appKey, hh.ResourceStrings.GetString(7706), value)
         End If
+        appKey.Close()
     End Sub
 
     ''' <summary>
@@ -269,6 +271,7 @@ Friend Module AppStartup
         Else
             value = DirectCast(ConvertToString(GetRegistryValue(appKey, hh.ResourceStrings.GetString(7730))), String)
         End If
+        appKey.Close()
         Return value
     End Function
 
@@ -292,6 +295,7 @@ Friend Module AppStartup
         Else
             SetRegistryValue(appKey, hh.ResourceStrings.GetString(7730), value)
         End If
+        appKey.Close()
     End Sub
 
     ''' <summary>
@@ -316,6 +320,7 @@ Friend Module AppStartup
         Else
             value = DirectCast(ConvertToString(GetRegistryValue(appKey, hh.ResourceStrings.GetString(7766))), String)
         End If
+        appKey.Close()
         Return value
     End Function
 
@@ -339,6 +344,7 @@ Friend Module AppStartup
         Else
             SetRegistryValue(appKey, hh.ResourceStrings.GetString(7766), value)
         End If
+        appKey.Close()
     End Sub
 
     ''' <summary>
@@ -474,6 +480,7 @@ Friend Module AppStartup
         Else
             value = DirectCast(ConvertToString(GetRegistryValue(appKey, hh.ResourceStrings.GetString(7802))), String)
         End If
+        appKey.Close()
         Return value
     End Function
 
@@ -497,6 +504,7 @@ Friend Module AppStartup
         Else
             SetRegistryValue(appKey, hh.ResourceStrings.GetString(7802), value)
         End If
+        appKey.Close()
     End Sub
 
     ''' <summary>
