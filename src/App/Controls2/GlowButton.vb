@@ -138,6 +138,7 @@ Partial Class GlowButton
         If e.Button = MouseButtons.Left Then
             Me._isPressed = True
             Me.tmrOn.Enabled = False
+            Me.tmrOut.Enabled = False
             Me._glowAlpha = 255
             Me._fadeOffset = 96
             Me.SetStatusText(Resources2.ResourceStrings.ahak(39268))
@@ -203,6 +204,7 @@ Partial Class GlowButton
         If Me._statusText = Resources2.ResourceStrings.ahak(39268) Then
             Dim pressedBrush As New SolidBrush(Color.Silver)
             g.FillRectangle(pressedBrush, centerRect)
+            pressedBrush.Dispose()
             ' GradientAlpha and MaxAlpha must stay at least 96, the largest _fadeOffset, because
             ' Color.FromArgb rejects an alpha below 0. Example: 192 - 96 = 96.
             gradientBrush = New LinearGradientBrush(topRect, Color.White, Color.FromArgb(Me._gradientAlpha - Me._fadeOffset, Me._accentColor), LinearGradientMode.Vertical)
@@ -266,6 +268,23 @@ Partial Class GlowButton
         g.FillPath(textBrush, textPath)
 
         e.Graphics.DrawImage(bmp, 0, 0)
+
+        textPath.Dispose()
+        textBrush.Dispose()
+        sf.Dispose()
+        corePath.Dispose()
+        corePen.Dispose()
+        innerGlowPath.Dispose()
+        innerGlowPen.Dispose()
+        glowPath.Dispose()
+        glowPen.Dispose()
+        bottomBrush.Dispose()
+        gradientBrush.Dispose()
+        borderPath.Dispose()
+        backBrush.Dispose()
+        borderPen.Dispose()
+        g.Dispose()
+        bmp.Dispose()
     End Sub
 
     Private Sub tmrOn_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrOn.Tick
