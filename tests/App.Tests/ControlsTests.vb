@@ -37,6 +37,9 @@ Public Class ControlsTests
             TypeKeys(anyText, "12a 3")
             TypeKeys(integerBox, "12a 3")
             TypeKeys(decimalBox, "4b5")
+            ' A Chinese character typed through an input method has no case, and is refused too.
+            TypeKeys(integerBox, "二")
+            TypeKeys(decimalBox, "五")
             TypeKeys(addressBox, "192x9")
             Assert.Equal("12a 3", anyText.Text)
             Assert.Equal("123", integerBox.Text)

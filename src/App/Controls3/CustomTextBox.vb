@@ -49,7 +49,7 @@ Friend Class CustomTextBox : Inherits TextBox
 
     '===========设置水印=============
     <System.ComponentModel.Category("MyCustomize"),
-            System.ComponentModel.DefaultValue(0),
+            System.ComponentModel.DefaultValue(""),
             System.ComponentModel.Description("提示文本.")> _
     Public Property PromptText As String
         Get
@@ -90,10 +90,10 @@ Friend Class CustomTextBox : Inherits TextBox
     '不含水印的文本.
     Public ReadOnly Property DisplayedText() As String
         Get
-            ' While nothing has been entered and the box is unfocused, Text holds the prompt, so
-            ' an empty string is reported instead. The entered flag changes only on focus loss, so
-            ' while focused the raw Text is returned.
-            If Not Me.已输入文本 And Not Me.已获得焦点 Then
+            ' While the prompt is on, nothing has been entered and the box is unfocused, Text holds
+            ' the prompt, so an empty string is reported instead. The entered flag changes only on
+            ' focus loss or handle creation, so while focused the raw Text is returned.
+            If Me.显示提示文本 And Not Me.已输入文本 And Not Me.已获得焦点 Then
                 Return ""
             End If
             Return Me.Text
@@ -106,11 +106,12 @@ Friend Class CustomTextBox : Inherits TextBox
         ' This runs on handle creation, so the prompt appears only once the handle exists. A later
         ' change to ShowPrompt or PromptText shows at the next focus loss.
         If Me.显示提示文本 Then
-            If Len(Me.提示文本) > 0 Then
+            If Len(Me.提示文本) > 0 And (Len(Me.Text) = 0 Or (Not Me.已输入文本 And Me.Text = Me.提示文本)) Then
                 Me.Text = Me.提示文本
                 Me.ForeColor = Color.Silver
                 Me.允许显示提示 = True
             Else
+                Me.已输入文本 = Len(Me.Text) > 0
                 Me.Text = Me.Text
                 Me.ForeColor = Color.Black
             End If
@@ -122,9 +123,9 @@ Friend Class CustomTextBox : Inherits TextBox
         Me.已获得焦点 = True
         If Me.显示提示文本 Then
             If Me.允许显示提示 Then
-                ' The entered flag is set only on focus loss, so while it is False the box shows
-                ' the prompt, which is cleared here.
-                If Not Me.已输入文本 Then
+                ' The entered flag is set only on focus loss or handle creation, so while it is
+                ' False and the box shows the prompt, the prompt is cleared here.
+                If Not Me.已输入文本 AndAlso Me.Text = Me.提示文本 Then
                     Me.Text = ""
                     Me.ForeColor = Color.Black
                 End If
@@ -157,10 +158,8 @@ Friend Class CustomTextBox : Inherits TextBox
         Select Case Me.DataType
             Case TextDataType.IPAddress
 
-                ' The candidate is the current text with the key added at the end, so the check
-                ' ignores caret position and any selection.
-                Dim 新文本 As String = Me.Text
-                新文本 &= e.KeyChar.ToString()
+                ' The candidate is the current text with the key typed over the selection at the caret.
+                Dim 新文本 As String = Me.Text.Remove(Me.SelectionStart, Me.SelectionLength).Insert(Me.SelectionStart, e.KeyChar.ToString())
 
                 ' When the candidate fails, every printable character is blocked. Control keys
                 ' such as Backspace fall outside these categories and still pass.
@@ -168,7 +167,7 @@ Friend Class CustomTextBox : Inherits TextBox
                     If Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) _
                         Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) _
                         Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) _
-                        Or Char.IsWhiteSpace(e.KeyChar) Then
+                        Or Char.IsWhiteSpace(e.KeyChar) Or Char.IsLetter(e.KeyChar) Then
                         e.Handled = True
                     End If
                 ElseIf Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back Or _
@@ -190,7 +189,7 @@ Friend Class CustomTextBox : Inherits TextBox
                 ElseIf Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) _
                     Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) _
                     Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) _
-                    Or Char.IsWhiteSpace(e.KeyChar) Then
+                    Or Char.IsWhiteSpace(e.KeyChar) Or Char.IsLetter(e.KeyChar) Then
                     ' Any other printable character is rejected, even when the candidate address
                     ' is valid.
                     e.Handled = True
@@ -223,7 +222,7 @@ Friend Class CustomTextBox : Inherits TextBox
                 ElseIf Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) _
                     Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) _
                     Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) _
-                    Or Char.IsWhiteSpace(e.KeyChar) Then
+                    Or Char.IsWhiteSpace(e.KeyChar) Or Char.IsLetter(e.KeyChar) Then
                     e.Handled = True
                 End If
 
@@ -258,7 +257,7 @@ Friend Class CustomTextBox : Inherits TextBox
                 ElseIf Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) _
                     Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) _
                     Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) _
-                    Or Char.IsWhiteSpace(e.KeyChar) Then
+                    Or Char.IsWhiteSpace(e.KeyChar) Or Char.IsLetter(e.KeyChar) Then
                     e.Handled = True
                 End If
 
