@@ -132,22 +132,26 @@ Partial Class ShadedButton
 		Dim y As Integer = CInt((Height - 11) / 2 + 1)
 		' Any style other than DropDown draws the cross.
 		Dim isDropDown As Boolean = _buttonStyle = ButtonStyle.DropDown
+		Dim brush As New SolidBrush(ForeColor)
 		If isDropDown Then
-			e.Graphics.FillRectangle(New SolidBrush(ForeColor), x, y, 11, 2)
+			e.Graphics.FillRectangle(brush, x, y, 11, 2)
 			path.AddPolygon(arrowPoints)
 			' The bar covers rows y and y+1, so starting the arrow at y+3 leaves a one-pixel gap.
 			transform.Translate(x, y + 3)
 			path.Transform(transform)
-			e.Graphics.FillPolygon(New SolidBrush(ForeColor), path.PathPoints)
+			e.Graphics.FillPolygon(brush, path.PathPoints)
 		Else
 			path.AddPolygon(crossPoints)
 			transform.Translate(x, y)
 			path.Transform(transform)
 			' The outline is drawn as well as the fill because the fill alone leaves off edge
 			' pixels.
-			e.Graphics.DrawPolygon(New Pen(ForeColor), path.PathPoints)
-			e.Graphics.FillPolygon(New SolidBrush(ForeColor), path.PathPoints)
+			Using pen As New Pen(ForeColor)
+				e.Graphics.DrawPolygon(pen, path.PathPoints)
+			End Using
+			e.Graphics.FillPolygon(brush, path.PathPoints)
 		End If
+		brush.Dispose()
 		path.Dispose()
 		transform.Dispose()
 	End Sub
