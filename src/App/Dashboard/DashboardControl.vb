@@ -166,8 +166,8 @@ Partial Class DashboardControl
     End Sub
 
     Private Sub OnLoadCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
-        ' Any exception here is swallowed. Labels and buttons may then be left half updated, and
-        ' PageState and the timer are skipped.
+        ' Any exception here is traced. Labels and buttons may then be left half updated and
+        ' PageState is skipped, but the timer is still re-enabled.
         Try
             Dim currentPageText As String = _currentPage.ToString
             Dim pageCountText As String = _pageCount.ToString
@@ -218,9 +218,11 @@ Partial Class DashboardControl
 
             ' Raised only after the buttons are set, so handlers see the final enabled state.
             RaiseEvent PageStateChanged()
-            ' The timer is re-enabled only when the whole update above succeeds.
+            ' The timer is re-enabled here, or in the Catch block when the update above fails.
             IntervalTimer.Enabled = True
         Catch ex As Exception
+            System.Diagnostics.Trace.TraceError(ex.ToString())
+            IntervalTimer.Enabled = True
         End Try
     End Sub
 
