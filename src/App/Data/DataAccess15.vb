@@ -14,7 +14,7 @@ Partial Friend Class DataAccess15
 
         connection = App.AppStartup.Gateway.GetOleDbConnection()
 
-        sql = Resources2.ResourceStrings.GetString(24670) & CStr(id) & Resources2.ResourceStrings.GetString(7784)
+        sql = Resources2.ResourceStrings.GetString(24670) & CStr(id).Replace("'", "''") & Resources2.ResourceStrings.GetString(7784)
 
         tableName = Resources2.ResourceStrings.GetString(13992)
 
@@ -66,7 +66,7 @@ Partial Friend Class DataAccess15
 
         connection = App.AppStartup.Gateway.GetOleDbConnection()
 
-        sql = Resources2.ResourceStrings.GetString(24802) & CStr(id) & Resources2.ResourceStrings.GetString(7784)
+        sql = Resources2.ResourceStrings.GetString(24802) & CStr(id).Replace("'", "''") & Resources2.ResourceStrings.GetString(7784)
 
         command = New System.Data.OleDb.OleDbCommand(sql, connection)
 
@@ -96,12 +96,13 @@ Partial Friend Class DataAccess15
 
         connection = App.AppStartup.Gateway.GetOleDbConnection()
 
-        sql = Resources2.ResourceStrings.GetString(24866) & CStr(id) & Resources2.ResourceStrings.GetString(7784)
+        sql = Resources2.ResourceStrings.GetString(24866) & CStr(id).Replace("'", "''") & Resources2.ResourceStrings.GetString(7784)
 
         command = New System.Data.OleDb.OleDbCommand(sql, connection)
 
         reader = command.ExecuteReader()
 
+        Try
         If reader.Read() Then
             record.Ticks = CLng(reader.GetValue(0))
             record.Label = CStr(reader.GetValue(1))
@@ -121,6 +122,9 @@ Partial Friend Class DataAccess15
             reader.Close()
             Return record
         End If
+        Finally
+            reader.Close()
+        End Try
 
     End Function
 
@@ -137,7 +141,7 @@ Partial Friend Class DataAccess15
 
         connection = App.AppStartup.Gateway.GetOleDbConnection()
 
-        sql = Resources2.ResourceStrings.GetString(25002) & CStr(id) & Resources2.ResourceStrings.GetString(7784)
+        sql = Resources2.ResourceStrings.GetString(25002) & CStr(id).Replace("'", "''") & Resources2.ResourceStrings.GetString(7784)
 
         command = New System.Data.OleDb.OleDbCommand(sql, connection)
 
@@ -172,7 +176,7 @@ Partial Friend Class DataAccess15
 
         connection = App.AppStartup.Gateway.GetOleDbConnection()
 
-        sql = Resources2.ResourceStrings.GetString(25094) & CStr(id) & Resources2.ResourceStrings.GetString(7784)
+        sql = Resources2.ResourceStrings.GetString(25094) & CStr(id).Replace("'", "''") & Resources2.ResourceStrings.GetString(7784)
 
         command = New System.Data.OleDb.OleDbCommand(sql, connection)
 
@@ -350,7 +354,7 @@ Partial Friend Class DataAccess15
 
         Dim command As System.Data.OleDb.OleDbCommand
 
-        sql = Resources2.ResourceStrings.GetString(25830) & CStr(id) & Resources2.ResourceStrings.GetString(7784)
+        sql = Resources2.ResourceStrings.GetString(25830) & CStr(id).Replace("'", "''") & Resources2.ResourceStrings.GetString(7784)
 
         connection = App.AppStartup.Gateway.GetOleDbConnection()
 
@@ -371,11 +375,12 @@ Partial Friend Class DataAccess15
 
         Dim command As System.Data.OleDb.OleDbCommand
 
-        sql = Resources2.ResourceStrings.GetString(25890) & CStr(id)
+        sql = Resources2.ResourceStrings.GetString(25890) & "?"
 
         connection = App.AppStartup.Gateway.GetOleDbConnection()
 
         command = New System.Data.OleDb.OleDbCommand(sql, connection)
+        command.Parameters.AddWithValue("?", id)
 
         If command.ExecuteNonQuery() > 0 Then
             Return True
