@@ -37,6 +37,7 @@ Namespace App.Data.OleDb
         End Sub
 
         Public Function TryOpen() As Boolean
+            If Connection IsNot Nothing Then DirectCast(Connection, System.Data.OleDb.OleDbConnection).Dispose()
             Connection = New System.Data.OleDb.OleDbConnection(CStr(_oleDbConnectionString))
             Dim result As Boolean
             Try
@@ -60,6 +61,7 @@ Namespace App.Data.OleDb
             ' source, password and string unchanged.
             Dim str As String = ""
             str = ResourceStrings.GetString(49078) & dataSource & ResourceStrings.GetString(49172) & password & ResourceStrings.GetString(7784)
+            If Connection IsNot Nothing Then DirectCast(Connection, System.Data.OleDb.OleDbConnection).Dispose()
             Connection = New System.Data.OleDb.OleDbConnection(str)
             Dim result As Boolean
             Try
