@@ -84,7 +84,7 @@ Namespace App.Data5
             Dim readerRead As Boolean
 
             connection = AppStartup.Database.GetOleDbConnection()
-            sql = ResourceStrings.GetString(64606) & CStr(searchKey) & ResourceStrings.GetString(23868)
+            sql = ResourceStrings.GetString(64606) & Replace(CStr(searchKey), "'", "''") & ResourceStrings.GetString(23868)
             command = New OleDb.OleDbCommand(sql, connection)
             reader = command.ExecuteReader
             rowIndex = 0
@@ -181,7 +181,7 @@ Namespace App.Data5
             Dim readerRead As Boolean
 
             connection = AppStartup.Database.GetOleDbConnection()
-            sql = ResourceStrings.GetString(65072) & CStr(key) & ResourceStrings.GetString(7784)
+            sql = ResourceStrings.GetString(65072) & Replace(CStr(key), "'", "''") & ResourceStrings.GetString(7784)
             command = New OleDb.OleDbCommand(sql, connection)
             reader = command.ExecuteReader
             readerRead = reader.Read
@@ -205,22 +205,22 @@ Namespace App.Data5
 
             record = New DataRecord
             connection = AppStartup.Database.GetOleDbConnection()
-            sql = ResourceStrings.GetString(65136) & CStr(key) & ResourceStrings.GetString(7784)
+            sql = ResourceStrings.GetString(65136) & Replace(CStr(key), "'", "''") & ResourceStrings.GetString(7784)
             command = New OleDb.OleDbCommand(sql, connection)
             reader = command.ExecuteReader
             readerRead = reader.Read
             If readerRead = True Then
-                record.Id = CLng(reader.GetValue(0))
-                record.EntryDate = CDate(reader.GetValue(1))
-                record.Code = CStr(reader.GetValue(2))
-                record.Name = CStr(reader.GetValue(3))
-                record.Category = CStr(reader.GetValue(4))
-                record.Description = CStr(reader.GetValue(5))
-                record.Quantity = CDbl(reader.GetValue(6))
-                record.Amount = CDbl(reader.GetValue(7))
-                record.Remark = CStr(reader.GetValue(8))
-                record.Status = CStr(reader.GetValue(9))
-                record.StatusDate = CDate(reader.GetValue(10))
+                If Not IsDBNull(reader.GetValue(0)) Then record.Id = CLng(reader.GetValue(0))
+                If Not IsDBNull(reader.GetValue(1)) Then record.EntryDate = CDate(reader.GetValue(1))
+                If Not IsDBNull(reader.GetValue(2)) Then record.Code = CStr(reader.GetValue(2))
+                If Not IsDBNull(reader.GetValue(3)) Then record.Name = CStr(reader.GetValue(3))
+                If Not IsDBNull(reader.GetValue(4)) Then record.Category = CStr(reader.GetValue(4))
+                If Not IsDBNull(reader.GetValue(5)) Then record.Description = CStr(reader.GetValue(5))
+                If Not IsDBNull(reader.GetValue(6)) Then record.Quantity = CDbl(reader.GetValue(6))
+                If Not IsDBNull(reader.GetValue(7)) Then record.Amount = CDbl(reader.GetValue(7))
+                If Not IsDBNull(reader.GetValue(8)) Then record.Remark = CStr(reader.GetValue(8))
+                If Not IsDBNull(reader.GetValue(9)) Then record.Status = CStr(reader.GetValue(9))
+                If Not IsDBNull(reader.GetValue(10)) Then record.StatusDate = CDate(reader.GetValue(10))
                 reader.Close()
                 result = record
             Else
@@ -273,7 +273,7 @@ Namespace App.Data5
             Dim hasParameters As Boolean
 
             UpdateRecord = False
-            sql = ResourceStrings.GetString(65524) & CType(record, DataRecord).Code & ResourceStrings.GetString(7784)
+            sql = ResourceStrings.GetString(65524) & Replace(CType(record, DataRecord).Code, "'", "''") & ResourceStrings.GetString(7784)
             parameters = New OleDb.OleDbParameter() {New OleDb.OleDbParameter(ResourceStrings.GetString(62678), OleDb.OleDbType.VarChar), New OleDb.OleDbParameter(ResourceStrings.GetString(24358), OleDb.OleDbType.VarChar), New OleDb.OleDbParameter(ResourceStrings.GetString(62692), OleDb.OleDbType.VarChar), New OleDb.OleDbParameter(ResourceStrings.GetString(62704), OleDb.OleDbType.VarChar), New OleDb.OleDbParameter(ResourceStrings.GetString(24370), OleDb.OleDbType.VarChar), New OleDb.OleDbParameter(ResourceStrings.GetString(62716), OleDb.OleDbType.Decimal), New OleDb.OleDbParameter(ResourceStrings.GetString(62728), OleDb.OleDbType.Decimal), New OleDb.OleDbParameter(ResourceStrings.GetString(24424), OleDb.OleDbType.VarChar), New OleDb.OleDbParameter(ResourceStrings.GetString(62740), OleDb.OleDbType.VarChar), New OleDb.OleDbParameter(ResourceStrings.GetString(62754), OleDb.OleDbType.VarChar)}
             connection = AppStartup.Database.GetOleDbConnection()
             command = New OleDb.OleDbCommand(sql, connection)
@@ -308,7 +308,7 @@ Namespace App.Data5
             Dim hasParameters As Boolean
 
             DeleteRecord = False
-            sql = ResourceStrings.GetString(65774) & CType(record, DataRecord).Code & ResourceStrings.GetString(7784)
+            sql = ResourceStrings.GetString(65774) & Replace(CType(record, DataRecord).Code, "'", "''") & ResourceStrings.GetString(7784)
             parameters = New OleDb.OleDbParameter() {New OleDb.OleDbParameter(ResourceStrings.GetString(62740), OleDb.OleDbType.VarChar), New OleDb.OleDbParameter(ResourceStrings.GetString(62754), OleDb.OleDbType.VarChar)}
             connection = AppStartup.Database.GetOleDbConnection()
             command = New OleDb.OleDbCommand(sql, connection)
@@ -333,7 +333,7 @@ Namespace App.Data5
             Dim command As OleDb.OleDbCommand
 
             RemoveRecordByKey = False
-            sql = ResourceStrings.GetString(65882) & CStr(key) & ResourceStrings.GetString(7784)
+            sql = ResourceStrings.GetString(65882) & Replace(CStr(key), "'", "''") & ResourceStrings.GetString(7784)
             connection = AppStartup.Database.GetOleDbConnection()
             command = New OleDb.OleDbCommand(sql, connection)
             If command.ExecuteNonQuery > 0 Then
