@@ -102,6 +102,7 @@ Friend Class StartupDialog
         End With
         panelbushc.Dispose()
         panelpenc.Dispose()
+        textbrush.Dispose()
     End Sub
     Private Sub PanelPaint_First(sender As Object, e As PaintEventArgs) Handles Panel1.Paint
         PanelPaint_Second(sender, e)
