@@ -68,7 +68,7 @@ Partial Friend Class EstimateForm
         Me.Label14.Text = defaults.Language
         Me.Label15.Text = defaults.Encoding
         Me.Label16.Text = defaults.Culture
-        MyTextBox1.Text = CStr(defaults.Opacity)
+        MyTextBox1.Text = defaults.Opacity.ToString(System.Globalization.CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -157,6 +157,7 @@ Partial Friend Class EstimateForm
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, _
     ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then Exit Sub
         Me.Label17.Text = CStr(DirectCast(drr, bm.WorkerResult).Amount1)
         Button1.Enabled = True
     End Sub

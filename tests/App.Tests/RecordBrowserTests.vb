@@ -171,13 +171,15 @@ Public Class RecordBrowserTests
     Public Sub EstimateDialogRefusesZeroAndAboveStockAndHandsBackTheTotal()
         Dim item As New SessionDefaults With {.Locale = "B100", .Currency = "件", .Opacity = 2.5}
         Dim dialog As New Estimator.EstimateForm(item)
-        ' The stock lookup's SQL is hidden, so its worker fails and the stock shown is the one
-        ' already held.
         StockRow.SetValue(dialog, New bm.WorkerResult With {.Amount1 = 5})
         AppStartup.SelectedRow = New bg.GridRow()
         Shown(dialog)
-        Assert.True(PumpUntil(Function() dialog.Button1.Enabled))
-        Assert.Equal("5", dialog.Label17.Text)
+        ' The stock lookup's SQL is hidden, so its worker fails, and the dialog keeps Button1 off
+        ' rather than reading a stock row that the failed load never gave. The row it would give
+        ' is the one held above.
+        Assert.True(PumpUntil(Function() Not dialog.BackgroundWorker1.IsBusy))
+        Assert.False(dialog.Button1.Enabled)
+        dialog.Button1.Enabled = True
         Assert.Equal("2.5", dialog.MyTextBox1.Text)
 
         dialog.MyTextBox2.Text = "0"

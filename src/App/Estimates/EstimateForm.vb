@@ -119,6 +119,9 @@ Friend Class EstimateForm
         dang = AccessDataGateway.LoadRecordFromFields(item.Locale, item.Currency, item.TimeZone, item.Language, item.Encoding, item.Culture)
     End Sub
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            Return
+        End If
         Label17.Text = dang.gyf
     End Sub
     Private Sub CloseOnMouseClick(sender As Object, e As MouseEventArgs)
