@@ -68,7 +68,7 @@ Partial Class CaptchaForm
         Me.MyTextBox3.Name = "MyTextBox3"
         Me.MyTextBox3.PasswordChar = Global.Microsoft.VisualBasic.ChrW(9679)
         Me.validator1.SetRegularExpression(Me.MyTextBox3, Global.Resources2.ResourceStrings.GetString(12686))
-        Me.validator1.SetRegularExpressionMessage(Me.MyTextBox3, "Label8")
+        Me.validator1.SetRegularExpressionMessage(Me.MyTextBox3, "密码格式不正确")
         Me.validator1.SetRequiredMessage(Me.MyTextBox3, Global.Resources2.ResourceStrings.GetString(12796))
         Me.MyTextBox3.PromptText = ""
         Me.MyTextBox3.CustomMenuEnabled = True
