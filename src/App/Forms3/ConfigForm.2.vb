@@ -143,6 +143,8 @@ Partial Friend Class ConfigForm
                 done.ShowDialog()
                 Me.DialogResult = DialogResult.OK
             Else
+                be.Amount1 = Val(MyTextBox7.Text)
+                DataAccess6.AccessDataGateway.SaveRecordAmount(be)
                 Dim updateFailed As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36242), Resources2.ResourceStrings.GetString(3964))
                 updateFailed.ShowDialog()
             End If
@@ -171,6 +173,8 @@ Partial Friend Class ConfigForm
                 done.ShowDialog()
                 Me.DialogResult = DialogResult.OK
             Else
+                be.Amount1 = Val(MyTextBox7.Text)
+                DataAccess6.AccessDataGateway.SaveRecordAmount(be)
                 Dim createFailed As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36242), Resources2.ResourceStrings.GetString(3964))
                 createFailed.ShowDialog()
             End If

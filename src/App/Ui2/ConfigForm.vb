@@ -100,7 +100,7 @@ Partial Friend Class ConfigForm
                                 If DataAccess6.AccessDataGateway.SaveRecordAmount(outgoing) Then
                                     Dim incoming As New bm.WorkerResult
                                     ' This runs only after the outgoing update has succeeded. Both
-                                    ' failure branches below only show a message.
+                                    ' failure branches below put the outgoing amount back first.
                                     incoming = DataAccess6.AccessDataGateway.LoadRecordFromFields(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text)
                                     ' A non-empty gya means an incoming record already exists, so
                                     ' it is updated; otherwise a new one is built.
@@ -116,6 +116,8 @@ Partial Friend Class ConfigForm
                                             ' only on full success.
                                             Me.DialogResult = Windows.Forms.DialogResult.OK
                                         Else
+                                            outgoing.Amount1 = Val(MyTextBox7.Text)
+                                            DataAccess6.AccessDataGateway.SaveRecordAmount(outgoing)
                                             Dim tip As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.ahak(34202), Resources2.ResourceStrings.ahak(3964))
                                             tip.ShowDialog()
                                         End If
@@ -145,6 +147,8 @@ Partial Friend Class ConfigForm
                                             tip.ShowDialog()
                                             Me.DialogResult = Windows.Forms.DialogResult.OK
                                         Else
+                                            outgoing.Amount1 = Val(MyTextBox7.Text)
+                                            DataAccess6.AccessDataGateway.SaveRecordAmount(outgoing)
                                             Dim tip As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.ahak(34202), Resources2.ResourceStrings.ahak(3964))
                                             tip.ShowDialog()
                                         End If
