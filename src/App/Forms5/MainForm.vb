@@ -86,6 +86,7 @@ Partial Friend Class MainForm
             If DatabaseHelper.HasMatchingRecord(MyComboBox1.Text.Trim) Then
                 Dim msg As New WelcomeDialog(ResourceStrings.ahak(60724) & MyComboBox1.Text.Trim & ResourceStrings.ahak(60734), ResourceStrings.ahak(3964))
                 msg.ShowDialog()
+                msg.Dispose()
             Else
                 Dim ds As New StartupRunner
                 ds.Payload = MyComboBox1.Text.Trim
@@ -99,15 +100,18 @@ Partial Friend Class MainForm
                     ' while the message is open.
                     Dim msg As New WelcomeDialog(ResourceStrings.ahak(57624), ResourceStrings.ahak(3964))
                     msg.ShowDialog()
+                    msg.Dispose()
                     MyComboBox1.Text = ""
                 Else
                     Dim msg As New WelcomeDialog(ResourceStrings.ahak(57638), ResourceStrings.ahak(3964))
                     msg.ShowDialog()
+                    msg.Dispose()
                 End If
             End If
         Else
             Dim msg As New WelcomeDialog(ResourceStrings.ahak(60748), ResourceStrings.ahak(3964))
             msg.ShowDialog()
+            msg.Dispose()
         End If
     End Sub
 
@@ -125,19 +129,24 @@ Partial Friend Class MainForm
                         End If
                         Dim msg As New WelcomeDialog(ResourceStrings.ahak(33532), ResourceStrings.ahak(3964))
                         msg.ShowDialog()
+                        msg.Dispose()
                         MyComboBox1.Text = ""
                     Else
                         Dim msg As New WelcomeDialog(ResourceStrings.ahak(33546), ResourceStrings.ahak(3964))
                         msg.ShowDialog()
+                        msg.Dispose()
                     End If
                 End If
+                confirm.Dispose()
             Else
                 Dim msg As New WelcomeDialog(ResourceStrings.ahak(60724) & MyComboBox1.Text.Trim & ResourceStrings.ahak(60788), ResourceStrings.ahak(3964))
                 msg.ShowDialog()
+                msg.Dispose()
             End If
         Else
             Dim msg As New WelcomeDialog(ResourceStrings.ahak(60802), ResourceStrings.ahak(3964))
             msg.ShowDialog()
+            msg.Dispose()
         End If
     End Sub
 
