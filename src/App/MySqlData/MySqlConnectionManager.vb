@@ -42,6 +42,11 @@ Partial Friend Class MySqlConnectionManager
     ''' Any exception from Open gives False. Connection still refers to the new, unopened object.
     ''' </summary>
     Public Function TryOpen() As Boolean
+        If Connection IsNot Nothing Then
+            If Connection.State = ConnectionState.Open Then
+                Connection.Close()
+            End If
+        End If
         Connection = New MySql.Data.MySqlClient.MySqlConnection(_connectionString)
         Try
             Connection.Open()

@@ -29,6 +29,11 @@ Partial Friend Class SqlConnectionManager
     ''' Any exception from Open gives False. Each call replaces Connection with a new object.
     ''' </summary>
     Public Function TryOpen() As Boolean
+        If Connection IsNot Nothing Then
+            If Connection.State = ConnectionState.Open Then
+                Connection.Close()
+            End If
+        End If
         Connection = New System.Data.SqlClient.SqlConnection(_connectionString)
         Try
             Connection.Open()
