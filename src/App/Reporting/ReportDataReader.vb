@@ -67,7 +67,7 @@ Namespace App.Reporting
             Dim vi As Long
 
             conn = AppStartup.dtz.GetOleDbConnection()
-            sql1 = Resources2.ResourceStrings.ahak(26132) & CStr(filter) & Resources2.ResourceStrings.ahak(23868)
+            sql1 = Resources2.ResourceStrings.ahak(26132) & Replace(CStr(filter), "'", "''") & Resources2.ResourceStrings.ahak(23868)
             cmd1 = New OleDb.OleDbCommand(sql1, conn)
             dr1 = cmd1.ExecuteReader()
             vi = 0
@@ -128,7 +128,7 @@ Namespace App.Reporting
             Dim dr As OleDb.OleDbDataReader
 
             conn = AppStartup.dtz.GetOleDbConnection()
-            k = Resources2.ResourceStrings.ahak(26372) & CStr(key) & Resources2.ResourceStrings.ahak(7784)
+            k = Resources2.ResourceStrings.ahak(26372) & Replace(CStr(key), "'", "''") & Resources2.ResourceStrings.ahak(7784)
             cmd = New OleDb.OleDbCommand(k, conn)
             dr = cmd.ExecuteReader()
             If dr.Read() Then
@@ -149,7 +149,7 @@ Namespace App.Reporting
 
             one = New SessionInfo
             conn = AppStartup.dtz.GetOleDbConnection()
-            k = Resources2.ResourceStrings.ahak(26436) & CStr(key) & Resources2.ResourceStrings.ahak(7784)
+            k = Resources2.ResourceStrings.ahak(26436) & Replace(CStr(key), "'", "''") & Resources2.ResourceStrings.ahak(7784)
             da = New OleDb.OleDbCommand(k, conn)
             DR = da.ExecuteReader()
             If DR.Read() Then
@@ -202,7 +202,7 @@ Namespace App.Reporting
             Dim cmd1 As OleDb.OleDbCommand
             Dim myparam As OleDb.OleDbParameter()
 
-            sql = Resources2.ResourceStrings.ahak(26762) & CType(model, SessionInfo).Label & Resources2.ResourceStrings.ahak(7784)
+            sql = Resources2.ResourceStrings.ahak(26762) & Replace(CType(model, SessionInfo).Label, "'", "''") & Resources2.ResourceStrings.ahak(7784)
             myparam = New OleDb.OleDbParameter() {
                 New OleDb.OleDbParameter(Resources2.ResourceStrings.ahak(24358), OleDb.OleDbType.VarChar),
                 New OleDb.OleDbParameter(Resources2.ResourceStrings.ahak(24370), OleDb.OleDbType.VarChar),
@@ -229,7 +229,7 @@ Namespace App.Reporting
             Dim con As OleDb.OleDbConnection
             Dim cmd1 As OleDb.OleDbCommand
 
-            sql = Resources2.ResourceStrings.ahak(26940) & CStr(key) & Resources2.ResourceStrings.ahak(7784)
+            sql = Resources2.ResourceStrings.ahak(26940) & Replace(CStr(key), "'", "''") & Resources2.ResourceStrings.ahak(7784)
             con = AppStartup.dtz.GetOleDbConnection()
             cmd1 = New OleDb.OleDbCommand(sql, con)
             CommandHasRows = cmd1.ExecuteNonQuery > 0
