@@ -34,6 +34,7 @@ Friend Class MainForm
                     Dim tz1 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 1, False)
                     ' ShowDialog blocks, so this box closes only after the grid window is closed.
                     tz1.ShowDialog()
+                    tz1.Dispose()
                     Me.Close()
                 End If
             Else
@@ -46,6 +47,7 @@ Friend Class MainForm
                         Global.App.AppStartup.SelectedRow = New Global.bg.GridRow()
                         Dim tz2 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 2, False)
                         tz2.ShowDialog()
+                        tz2.Dispose()
                         Me.Close()
                     End If
                 Else
@@ -54,6 +56,7 @@ Friend Class MainForm
                         Global.App.AppStartup.SelectedRow = New Global.bg.GridRow()
                         Dim tz3 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 3, False)
                         tz3.ShowDialog()
+                        tz3.Dispose()
                         Me.Close()
                     End If
                 End If
@@ -76,6 +79,7 @@ Friend Class MainForm
                     Global.App.AppStartup.SelectedRow = New Global.bg.GridRow()
                     Dim tz1 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 1, False)
                     tz1.ShowDialog()
+                    tz1.Dispose()
                     Me.Close()
                 End If
             Else
@@ -85,6 +89,7 @@ Friend Class MainForm
                         Global.App.AppStartup.SelectedRow = New Global.bg.GridRow()
                         Dim tz2 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 2, False)
                         tz2.ShowDialog()
+                        tz2.Dispose()
                         Me.Close()
                     End If
                 Else
@@ -92,6 +97,7 @@ Friend Class MainForm
                         Global.App.AppStartup.SelectedRow = New Global.bg.GridRow()
                         Dim tz3 As New Global.GridScreens.GridForm(MyTextBox1.Text.Trim(), 3, False)
                         tz3.ShowDialog()
+                        tz3.Dispose()
                         Me.Close()
                     End If
                 End If

@@ -40,6 +40,7 @@ Partial Class PasswordForm
                                 Global.App.AppStartup.SelectedRow = New Global.bg.GridRow
                                 Dim 数字查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 1)
                                 数字查询.ShowDialog()
+                                数字查询.Dispose()
                                 ' ShowDialog blocks, so this dialog closes only after the results
                                 ' window is closed.
                                 Me.Close()
@@ -55,6 +56,7 @@ Partial Class PasswordForm
                                         Global.App.AppStartup.SelectedRow = New Global.bg.GridRow
                                         Dim 字母查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 2)
                                         字母查询.ShowDialog()
+                                        字母查询.Dispose()
                                         Me.Close()
                                 End Select
                             Case Else
@@ -64,6 +66,7 @@ Partial Class PasswordForm
                                         Global.App.AppStartup.SelectedRow = New Global.bg.GridRow
                                         Dim 其他查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 3)
                                         其他查询.ShowDialog()
+                                        其他查询.Dispose()
                                         Me.Close()
                                 End Select
                         End Select
@@ -93,6 +96,7 @@ Partial Class PasswordForm
                                 Global.App.AppStartup.SelectedRow = New Global.bg.GridRow
                                 Dim 数字查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 1)
                                 数字查询.ShowDialog()
+                                数字查询.Dispose()
                                 Me.Close()
                         End Select
                     Case Else
@@ -103,6 +107,7 @@ Partial Class PasswordForm
                                         Global.App.AppStartup.SelectedRow = New Global.bg.GridRow
                                         Dim 字母查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 2)
                                         字母查询.ShowDialog()
+                                        字母查询.Dispose()
                                         Me.Close()
                                 End Select
                             Case Else
@@ -111,6 +116,7 @@ Partial Class PasswordForm
                                         Global.App.AppStartup.SelectedRow = New Global.bg.GridRow
                                         Dim 其他查询 As New Global.GridScreens.GridForm(Me.MyTextBox1.Text.Trim, 3)
                                         其他查询.ShowDialog()
+                                        其他查询.Dispose()
                                         Me.Close()
                                 End Select
                         End Select
