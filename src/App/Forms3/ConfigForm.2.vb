@@ -90,7 +90,7 @@ Partial Friend Class ConfigForm
 
         ' The confirmation text is built from TextBox1, TextBox17, TextBox6, TextBox18 and
         ' ComboBox4, joined with resource separators.
-        Dim nn As New App.Dialogs.StartupDialog(CStr(String.Concat(New String() {
+        Using nn As New App.Dialogs.StartupDialog(CStr(String.Concat(New String() {
                             MyTextBox1.Text,
                             Resources2.ResourceStrings.GetString(7790),
                             MyTextBox17.Text,
@@ -179,6 +179,7 @@ Partial Friend Class ConfigForm
                 createFailed.ShowDialog()
             End If
         End If
+        End Using
 
     End Sub
 

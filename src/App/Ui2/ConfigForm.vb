@@ -80,7 +80,7 @@ Partial Friend Class ConfigForm
                         ' Zero or a negative amount is refused here, so the incoming balance never
                         ' goes down.
                         If Val(MyTextBox18.Text) > 0 Then
-                            Dim confirm As New App.Dialogs.StartupDialog(MyTextBox1.Text & Resources2.ResourceStrings.ahak(7790) & MyTextBox17.Text & Resources2.ResourceStrings.ahak(7790) & MyTextBox6.Text & Resources2.ResourceStrings.ahak(34174) & MyTextBox18.Text & Resources2.ResourceStrings.ahak(7790) & MyComboBox4.Text, Resources2.ResourceStrings.ahak(12258))
+                            Using confirm As New App.Dialogs.StartupDialog(MyTextBox1.Text & Resources2.ResourceStrings.ahak(7790) & MyTextBox17.Text & Resources2.ResourceStrings.ahak(7790) & MyTextBox6.Text & Resources2.ResourceStrings.ahak(34174) & MyTextBox18.Text & Resources2.ResourceStrings.ahak(7790) & MyComboBox4.Text, Resources2.ResourceStrings.ahak(12258))
                             ' Any result other than OK ends the handler silently: nothing has been
                             ' written yet and no message is shown.
                             If confirm.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -158,6 +158,7 @@ Partial Friend Class ConfigForm
                                     tip.ShowDialog()
                                 End If
                             End If
+                            End Using
                         Else
                             Dim tip As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.ahak(34216), Resources2.ResourceStrings.ahak(3964))
                             tip.ShowDialog()
