@@ -89,10 +89,17 @@ Partial Class CaptchaForm
                 grap.DrawString(chars(c).ToString, fon, br, 3 + (c * 12), 3)
             End If
         Next
+        grap.Dispose()
+        fon.Dispose()
+        br.Dispose()
+        brr.Dispose()
 
         Dim stm As New MemoryStream()
         pic.Save(stm, ImageFormat.Jpeg)
+        stm.Dispose()
+        Dim oldImage As Image = pictureBox2.Image
         pictureBox2.Image = pic
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
     End Sub
     Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles pictureBox2.Click

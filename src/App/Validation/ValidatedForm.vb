@@ -67,9 +67,16 @@ Partial Friend Class ValidatedForm
                 g.DrawString(Info(i).ToString(), drawFont, brushBlack, 3 + i * 12, 3)
             End If
         Next
+        g.Dispose()
+        drawFont.Dispose()
+        brushRed.Dispose()
+        brushBlack.Dispose()
         Dim ms As New System.IO.MemoryStream
         bmp.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
+        ms.Dispose()
+        Dim oldImage As Image = Me.pictureBox2.Image
         Me.pictureBox2.Image = bmp
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
     Private Sub 生成验证码(ByVal sende As Object, ByVal e As System.EventArgs) Handles pictureBox2.Click
         _captchaText = GetRandomCode(4)
