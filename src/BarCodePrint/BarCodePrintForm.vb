@@ -129,6 +129,11 @@ Partial Class BarCodePrintForm
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            Me.MyProgress1.Visible = False
+            MessageBox.Show(e.Error.Message)
+            Exit Sub
+        End If
         ' A table with fewer than nine columns throws here. The remaining widths are skipped, and
         ' the progress view is still hidden below.
         Try
@@ -257,9 +262,9 @@ Partial Class BarCodePrintForm
                             ' Location. A line that starts above the cutoff is drawn unshifted in
                             ' either branch.
                             If PrintLayout.Items(k).LineStart.Y <= topY + 40 Then
-                                e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.Black), PrintLayout.Items(k).LineStart, PrintLayout.Items(k).LineEnd)
+                                e.Graphics.DrawLine(pen, PrintLayout.Items(k).LineStart, PrintLayout.Items(k).LineEnd)
                             Else
-                                e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.Black), New System.Drawing.Point(PrintLayout.Items(k).LineStart.X, CInt(PrintLayout.Items(k).LineStart.Y + rowsOffset)), New System.Drawing.Point(PrintLayout.Items(k).LineEnd.X, CInt(PrintLayout.Items(k).LineEnd.Y + rowsOffset)))
+                                e.Graphics.DrawLine(pen, New System.Drawing.Point(PrintLayout.Items(k).LineStart.X, CInt(PrintLayout.Items(k).LineStart.Y + rowsOffset)), New System.Drawing.Point(PrintLayout.Items(k).LineEnd.X, CInt(PrintLayout.Items(k).LineEnd.Y + rowsOffset)))
                             End If
                         Case ""
                             e.Graphics.DrawString(PrintLayout.Items(k).Text, PrintLayout.Items(k).Font, brush, New System.Drawing.Rectangle(PrintLayout.Items(k).Location, PrintLayout.Items(k).Size), fmt)
@@ -289,9 +294,9 @@ Partial Class BarCodePrintForm
                     Select Case PrintLayout.Items(k).Kind
                         Case ""
                             If PrintLayout.Items(k).LineStart.Y <= topY + 40 Then
-                                e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.Black), PrintLayout.Items(k).LineStart, PrintLayout.Items(k).LineEnd)
+                                e.Graphics.DrawLine(pen, PrintLayout.Items(k).LineStart, PrintLayout.Items(k).LineEnd)
                             Else
-                                e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.Black), New System.Drawing.Point(PrintLayout.Items(k).LineStart.X, CInt(PrintLayout.Items(k).LineStart.Y + rowsOffset)), New System.Drawing.Point(PrintLayout.Items(k).LineEnd.X, CInt(PrintLayout.Items(k).LineEnd.Y + rowsOffset)))
+                                e.Graphics.DrawLine(pen, New System.Drawing.Point(PrintLayout.Items(k).LineStart.X, CInt(PrintLayout.Items(k).LineStart.Y + rowsOffset)), New System.Drawing.Point(PrintLayout.Items(k).LineEnd.X, CInt(PrintLayout.Items(k).LineEnd.Y + rowsOffset)))
                             End If
                         Case ""
                             e.Graphics.DrawString(PrintLayout.Items(k).Text, PrintLayout.Items(k).Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(PrintLayout.Items(k).Location.X, CInt(PrintLayout.Items(k).Location.Y + rowsOffset)), PrintLayout.Items(k).Size), fmt)
@@ -330,6 +335,9 @@ Partial Class BarCodePrintForm
                 e.Graphics.DrawString(CStr(rows(j).BirthMonth), column4.Font, brush, New System.Drawing.Rectangle(New System.Drawing.Point(column4.Location.X, column4.Location.Y + 30 + (j - 1) * 20), column4.Size), fmt)
             Next
         End If
+        fmt.Dispose()
+        brush.Dispose()
+        pen.Dispose()
 
     End Sub
 

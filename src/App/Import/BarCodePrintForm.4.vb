@@ -56,6 +56,7 @@ Partial Friend Class BarCodePrintForm
     Private Sub DrawReportPage(ByRef e As PrintPageEventArgs)
         Dim 排列方式 As System.Drawing.StringFormat
         Dim 画刷 As System.Drawing.SolidBrush
+        Dim 画笔 As System.Drawing.Pen
         Dim 名称列 As AppStartup.ControlInfo = Nothing
         Dim 编码列 As AppStartup.ControlInfo = Nothing
         Dim 数量列 As AppStartup.ControlInfo = Nothing
@@ -65,6 +66,7 @@ Partial Friend Class BarCodePrintForm
 
         排列方式 = New System.Drawing.StringFormat
         画刷 = New System.Drawing.SolidBrush(GetBlackColor())
+        画笔 = New System.Drawing.Pen(GetBlackColor())
         SetStringAlignment(排列方式, System.Drawing.StringAlignment.Center)
         SetStringLineAlignment(排列方式, System.Drawing.StringAlignment.Center)
         ' 表头Y is the Y of the last column header found. If headers sit at different heights, the
@@ -77,6 +79,9 @@ Partial Friend Class BarCodePrintForm
         ' Layout items are read from index 1. With an upper bound of 0 or less, the page is left
         ' blank.
         If Not 控件上界 > 0 Then
+            排列方式.Dispose()
+            画刷.Dispose()
+            画笔.Dispose()
             Exit Sub
         End If
         数据集 = New TimestampTracker
@@ -127,10 +132,8 @@ Partial Friend Class BarCodePrintForm
                         ' check repeats in both branches. A line starting in the header band is
                         ' drawn as saved, and its end point is not moved either.
                         If .LineStart.Y <= 表头Y + 40 Then
-                            Dim 画笔 As New System.Drawing.Pen(GetBlackColor())
                             DrawLineOnGraphics(GetPrintGraphics(e), 画笔, .LineStart, .LineEnd)
                         Else
-                            Dim 画笔 As New System.Drawing.Pen(GetBlackColor())
                             DrawLineOnGraphics(GetPrintGraphics(e), 画笔, New System.Drawing.Point(.LineStart.X, CInt(.LineStart.Y + 行偏移)), New System.Drawing.Point(.LineEnd.X, CInt(.LineEnd.Y + 行偏移)))
                         End If
                     ElseIf CompareStrings(种类, Resources2.ResourceStrings.GetString(74308), False) = 0 Then
@@ -165,11 +168,9 @@ Partial Friend Class BarCodePrintForm
                     Dim 类型 As String = .Kind
                     If CompareStrings(类型, Resources2.ResourceStrings.GetString(74300), False) = 0 Then
                         If .LineStart.Y <= 表头Y + 40 Then
-                            Dim 线笔 As New System.Drawing.Pen(GetBlackColor())
-                            DrawLineOnGraphics(GetPrintGraphics(e), 线笔, .LineStart, .LineEnd)
+                            DrawLineOnGraphics(GetPrintGraphics(e), 画笔, .LineStart, .LineEnd)
                         Else
-                            Dim 线笔 As New System.Drawing.Pen(GetBlackColor())
-                            DrawLineOnGraphics(GetPrintGraphics(e), 线笔, New System.Drawing.Point(.LineStart.X, CInt(.LineStart.Y + 行偏移)), New System.Drawing.Point(.LineEnd.X, CInt(.LineEnd.Y + 行偏移)))
+                            DrawLineOnGraphics(GetPrintGraphics(e), 画笔, New System.Drawing.Point(.LineStart.X, CInt(.LineStart.Y + 行偏移)), New System.Drawing.Point(.LineEnd.X, CInt(.LineEnd.Y + 行偏移)))
                         End If
                     ElseIf CompareStrings(类型, Resources2.ResourceStrings.GetString(74308), False) = 0 Then
                         DrawTextOnGraphics(GetPrintGraphics(e), .Text, .Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(New System.Drawing.Point(.Location.X, CInt(.Location.Y + 行偏移)), .Size)), 排列方式)
@@ -209,6 +210,9 @@ Partial Friend Class BarCodePrintForm
             DrawTextOnGraphics(GetPrintGraphics(e), ToStringValue(明细(行).PhoneNo), 数量列.Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(New System.Drawing.Point(数量列.Location.X, 数量列.Location.Y + 30 + (行 - 1) * 20), 数量列.Size)), 排列方式)
             DrawTextOnGraphics(GetPrintGraphics(e), ToStringValue(明细(行).BirthMonth), 金额列.Font, 画刷, ToRectangleF(New System.Drawing.Rectangle(New System.Drawing.Point(金额列.Location.X, 金额列.Location.Y + 30 + (行 - 1) * 20), 金额列.Size)), 排列方式)
         Next
+        排列方式.Dispose()
+        画刷.Dispose()
+        画笔.Dispose()
     End Sub
 End Class
 End Namespace
