@@ -71,41 +71,50 @@ Friend Class CalendarDayView
     End Sub
     Private Sub Panel2_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Panel2.Paint
         Try
-            Dim titleSize As SizeF = e.Graphics.MeasureString(GetDay(), New Font("华文细黑", 18, FontStyle.Bold))
-            ' This centres the month name horizontally: with width 223 and text width 60, x =
-            ' 81.5.
-            Dim titleX As Single = Me.Panel2.Width / 2 - titleSize.Width / 2
-            Dim titleY As Single = 5
-            Dim DateStrFormat As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
-            Dim titleRect As New RectangleF(titleX, titleY, titleSize.Width, titleSize.Height)
-            Using textBrush As New SolidBrush(Color.Black)
-                e.Graphics.DrawString(GetDay(), New Font("华文细黑", 18, FontStyle.Bold), textBrush, titleRect, DateStrFormat)
+            Using titleFont As New Font("华文细黑", 18, FontStyle.Bold)
+                Dim titleSize As SizeF = e.Graphics.MeasureString(GetDay(), titleFont)
+                ' This centres the month name horizontally: with width 223 and text width 60, x =
+                ' 81.5.
+                Dim titleX As Single = Me.Panel2.Width / 2 - titleSize.Width / 2
+                Dim titleY As Single = 5
+                Using DateStrFormat As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+                    Dim titleRect As New RectangleF(titleX, titleY, titleSize.Width, titleSize.Height)
+                    Using textBrush As New SolidBrush(Color.Black)
+                        e.Graphics.DrawString(GetDay(), titleFont, textBrush, titleRect, DateStrFormat)
+                    End Using
+                End Using
             End Using
         Catch ex As Exception
         End Try
         ' Each text has its own Try, so a failure drawing one text skips only that text.
         Try
-            Dim titleSize As SizeF = e.Graphics.MeasureString(Now.Day.ToString, New Font("华文细黑", 40, FontStyle.Bold))
-            Dim titleX As Single = Me.Width / 2 - titleSize.Width / 2
-            ' This centres the day number vertically in Panel2: with height 147 and text height
-            ' 60, y = 43.5.
-            Dim titleY As Single = Me.Panel2.Height / 2 - titleSize.Height / 2
-            Dim DateStrFormat As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
-            Dim titleRect As New RectangleF(titleX, titleY, titleSize.Width, titleSize.Height)
-            Using textBrush As New SolidBrush(Color.Black)
-                e.Graphics.DrawString(Now.Day.ToString, New Font("华文细黑", 40, FontStyle.Bold), textBrush, titleRect, DateStrFormat)
+            Using titleFont As New Font("华文细黑", 40, FontStyle.Bold)
+                Dim titleSize As SizeF = e.Graphics.MeasureString(Now.Day.ToString, titleFont)
+                Dim titleX As Single = Me.Width / 2 - titleSize.Width / 2
+                ' This centres the day number vertically in Panel2: with height 147 and text height
+                ' 60, y = 43.5.
+                Dim titleY As Single = Me.Panel2.Height / 2 - titleSize.Height / 2
+                Using DateStrFormat As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+                    Dim titleRect As New RectangleF(titleX, titleY, titleSize.Width, titleSize.Height)
+                    Using textBrush As New SolidBrush(Color.Black)
+                        e.Graphics.DrawString(Now.Day.ToString, titleFont, textBrush, titleRect, DateStrFormat)
+                    End Using
+                End Using
             End Using
         Catch ex As Exception
         End Try
         Try
-            Dim titleSize As SizeF = e.Graphics.MeasureString(Now.DayOfWeek.ToString, New Font("华文细黑", 15, FontStyle.Bold))
-            Dim titleX As Single = Me.Width / 2 - titleSize.Width / 2
-            ' The weekday sits 10 px above the bottom of Panel2.
-            Dim titleY As Single = Me.Panel2.Height - titleSize.Height - 10
-            Dim DateStrFormat As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
-            Dim titleRect As New RectangleF(titleX, titleY, titleSize.Width, titleSize.Height)
-            Using textBrush As New SolidBrush(Color.Black)
-                e.Graphics.DrawString(Now.DayOfWeek.ToString, New Font("华文细黑", 15, FontStyle.Bold), textBrush, titleRect, DateStrFormat)
+            Using titleFont As New Font("华文细黑", 15, FontStyle.Bold)
+                Dim titleSize As SizeF = e.Graphics.MeasureString(Now.DayOfWeek.ToString, titleFont)
+                Dim titleX As Single = Me.Width / 2 - titleSize.Width / 2
+                ' The weekday sits 10 px above the bottom of Panel2.
+                Dim titleY As Single = Me.Panel2.Height - titleSize.Height - 10
+                Using DateStrFormat As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+                    Dim titleRect As New RectangleF(titleX, titleY, titleSize.Width, titleSize.Height)
+                    Using textBrush As New SolidBrush(Color.Black)
+                        e.Graphics.DrawString(Now.DayOfWeek.ToString, titleFont, textBrush, titleRect, DateStrFormat)
+                    End Using
+                End Using
             End Using
         Catch ex As Exception
         End Try
