@@ -27,6 +27,7 @@ Partial Friend Class OleDbRecordLoader
         ' ExecuteReader needs the shared connection to be open already. The reader is closed in
         ' both branches so the connection can run the next command.
         reader = command.ExecuteReader()
+        Try
         index = 0
         hasRows = reader.HasRows
         If (hasRows) Then
@@ -48,6 +49,9 @@ Partial Friend Class OleDbRecordLoader
             reader.Close()
             result = False
         End If
+        Finally
+            reader.Close()
+        End Try
         Return result
     End Function
 
@@ -70,6 +74,7 @@ Partial Friend Class OleDbRecordLoader
         sql = Resources2.ResourceStrings.GetString(70412) + Format(CType(startPicker, DateTimePicker).Value, Resources2.ResourceStrings.GetString(3860)) + Resources2.ResourceStrings.GetString(23744) + Format(CType(endPicker, DateTimePicker).Value, Resources2.ResourceStrings.GetString(3860)) + Resources2.ResourceStrings.GetString(19632)
         command = New OleDb.OleDbCommand(sql, connection)
         reader = command.ExecuteReader()
+        Try
         index = 0
         hasRows = reader.HasRows
         If (hasRows) Then
@@ -89,6 +94,9 @@ Partial Friend Class OleDbRecordLoader
             reader.Close()
             result = False
         End If
+        Finally
+            reader.Close()
+        End Try
         Return result
     End Function
 
@@ -176,6 +184,7 @@ Partial Friend Class OleDbRecordLoader
         sql = Resources2.ResourceStrings.GetString(70794) & Replace(CStr(key), "'", "''") & Resources2.ResourceStrings.GetString(7784)
         command = New OleDb.OleDbCommand(sql, connection)
         reader = command.ExecuteReader()
+        Try
         hasRow = reader.Read()
         If (hasRow) Then
             record.Offset = CLng(reader.GetValue(0))
@@ -196,6 +205,9 @@ Partial Friend Class OleDbRecordLoader
             reader.Close()
             result = record
         End If
+        Finally
+            reader.Close()
+        End Try
         Return result
     End Function
 
