@@ -36,10 +36,10 @@ Class SearchComboBox
     Private Sub SearchComboBox_GotFocus(sender As System.Object, e As System.EventArgs) Handles Me.GotFocus
 
         If Me._IsShowTips Then
-            ' The hint is cleared only if the last LostFocus recorded no user text. Otherwise a
-            ' typed value would be wiped on focus.
+            ' The hint is cleared only if the last LostFocus recorded no user text and the box
+            ' still shows the hint. Otherwise a typed or assigned value would be wiped on focus.
             If Me.hintReady Then
-                If Not Me.hasUserText Then
+                If Not Me.hasUserText AndAlso Me.Text = Me.private_Tips Then
                     Me.Text = ""
                     Me.ForeColor = Color.Black
                 End If
@@ -72,11 +72,12 @@ Class SearchComboBox
         ' Turning ShowHint on after the handle exists does not redraw the hint. It first appears
         ' on the next LostFocus.
         If Me._IsShowTips Then
-            If Len(Me.private_Tips) > 0 Then
+            If Len(Me.private_Tips) > 0 And (Len(Me.Text) = 0 Or Me.Text = Me.private_Tips) Then
                 Me.Text = Me.private_Tips
                 Me.ForeColor = Color.Silver
                 Me.hintReady = True
             Else
+                Me.hasUserText = Len(Me.Text) > 0
                 Me.Text = Me.Text
                 Me.ForeColor = Color.Black
             End If
@@ -154,7 +155,7 @@ Class SearchComboBox
 
     <System.ComponentModel.Description("提示文本.") _
    , System.ComponentModel.Category("MyCustomize") _
-   , System.ComponentModel.DefaultValue(0)> _
+   , System.ComponentModel.DefaultValue("")> _
     Public Property HintText() As String
         Get
             Return Me.private_Tips
@@ -291,13 +292,13 @@ Class SearchComboBox
 
             Case TextDataType.IpAddress 'IP地址
 
-                Dim proposedText As String = Me.Text & e.KeyChar
+                Dim proposedText As String = Me.Text.Remove(Me.SelectionStart, Me.SelectionLength).Insert(Me.SelectionStart, e.KeyChar.ToString())
 
                 If Not ValidateIPAddress(proposedText) Then
 
                     ' Control characters such as backspace belong to none of these classes, so
                     ' they pass even when the proposed text fails validation.
-                    If Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) Or Char.IsWhiteSpace(e.KeyChar) Then
+                    If Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) Or Char.IsWhiteSpace(e.KeyChar) Or Char.IsLetter(e.KeyChar) Then
                         e.Handled = True
                     End If
 
@@ -319,7 +320,7 @@ Class SearchComboBox
 
                 Else
 
-                    If Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) Or Char.IsWhiteSpace(e.KeyChar) Then
+                    If Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) Or Char.IsWhiteSpace(e.KeyChar) Or Char.IsLetter(e.KeyChar) Then
                         e.Handled = True
                     End If
                 End If
@@ -349,7 +350,7 @@ Class SearchComboBox
 
                 Else
 
-                    If Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) Or Char.IsWhiteSpace(e.KeyChar) Then
+                    If Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) Or Char.IsWhiteSpace(e.KeyChar) Or Char.IsLetter(e.KeyChar) Then
                         e.Handled = True
                     End If
                 End If
@@ -381,7 +382,7 @@ Class SearchComboBox
 
                 Else
 
-                    If Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) Or Char.IsWhiteSpace(e.KeyChar) Then
+                    If Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) Or Char.IsWhiteSpace(e.KeyChar) Or Char.IsLetter(e.KeyChar) Then
                         e.Handled = True
                     End If
                 End If
