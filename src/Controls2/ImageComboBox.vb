@@ -51,6 +51,7 @@ Friend Class ImageComboBox
     Private Sub MeasureItemMainthod(sender As Object, e As MeasureItemEventArgs)
 
         Dim ac As Graphics = Me.CreateGraphics
+        ac.Dispose()
 
     End Sub
 
