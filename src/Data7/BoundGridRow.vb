@@ -143,7 +143,7 @@ Class BoundGridRow
 ''' <remarks></remarks>
 Friend Function IsOverIcon(ByVal e As DataGridViewCellMouseEventArgs) As Boolean
 
-    If -1 > e.ColumnIndex Then
+    If 0 > e.ColumnIndex Then
         Return False
     End If
 
