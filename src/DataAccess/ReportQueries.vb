@@ -46,9 +46,9 @@ Friend Class ReportQueries
             _dt = _ods.Tables(CStr(tableName))
             Return _dt
         Catch ex As Exception
-            ' Any exception is swallowed here. The caller gets the empty DataTable created above,
-            ' with no columns, so a failed query looks like an empty result.
-            Return _dt
+            ' Any exception is passed on to the caller, so a failed query is not mistaken for an
+            ' empty result.
+            Throw
         End Try
     End Function
     ''' <summary>
@@ -97,6 +97,7 @@ Friend Class ReportQueries
         cmd = New MySqlCommand(sql, _conn)
         cmd.Parameters.AddWithValue("?id", CStr(userid))
         drReader = cmd.ExecuteReader()
+        Try
         If drReader.Read() Then
             ' CInt and CStr throw InvalidCastException on DBNull, so all six selected columns must
             ' be non-null for a matched row.
@@ -112,6 +113,9 @@ Friend Class ReportQueries
             drReader.Close()
             Return _ry
         End If
+        Finally
+            drReader.Close()
+        End Try
     End Function
     ''' <summary>
     ''' 修改登陆员工信息
