@@ -88,7 +88,7 @@ Friend Class OleDbHelper
 
         connection = App.AppStartup.dtz.GetOleDbConnection()
 
-        sql = Resources2.ResourceStrings.ahak(61760) & key & Resources2.ResourceStrings.ahak(23868)
+        sql = Resources2.ResourceStrings.ahak(61760) & QuoteText(key) & Resources2.ResourceStrings.ahak(23868)
         command = New OleDbCommand(sql, connection)
         reader = command.ExecuteReader
         index = 0
@@ -163,7 +163,7 @@ Friend Class OleDbHelper
 
         connection = App.AppStartup.dtz.GetOleDbConnection()
 
-        sql = Resources2.ResourceStrings.ahak(62058) & key & Resources2.ResourceStrings.ahak(7784)
+        sql = Resources2.ResourceStrings.ahak(62058) & QuoteText(key) & Resources2.ResourceStrings.ahak(7784)
         command = New OleDbCommand(sql, connection)
         reader = command.ExecuteReader
         found = reader.Read
@@ -188,10 +188,11 @@ Friend Class OleDbHelper
 
         connection = App.AppStartup.dtz.GetOleDbConnection()
 
-        sql = Resources2.ResourceStrings.ahak(62122) & key & Resources2.ResourceStrings.ahak(7784)
+        sql = Resources2.ResourceStrings.ahak(62122) & QuoteText(key) & Resources2.ResourceStrings.ahak(7784)
         command = New OleDbCommand(sql, connection)
         reader = command.ExecuteReader
 
+        Try
         If reader.Read Then
 
             record.Sequence = reader.GetValue(0)
@@ -211,8 +212,9 @@ Friend Class OleDbHelper
             Return record
 
         End If
-
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
 
         Return record
     End Function
@@ -290,7 +292,7 @@ Friend Class OleDbHelper
         Dim command As OleDbCommand
         Dim hasParameters As Boolean
 
-        sql = Resources2.ResourceStrings.ahak(62768) & DirectCast(record, UsageTracking.UsageRecord).Prefix & Resources2.ResourceStrings.ahak(7784)
+        sql = Resources2.ResourceStrings.ahak(62768) & QuoteText(DirectCast(record, UsageTracking.UsageRecord).Prefix) & Resources2.ResourceStrings.ahak(7784)
 
         parameters = {New OleDbParameter(Resources2.ResourceStrings.ahak(62678), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(24358), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(62692), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(62704), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(24370), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(62716), OleDbType.Decimal), New OleDbParameter(Resources2.ResourceStrings.ahak(62728), OleDbType.Decimal), New OleDbParameter(Resources2.ResourceStrings.ahak(24424), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(62740), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(62754), OleDbType.VarChar)}
 
@@ -322,7 +324,7 @@ Friend Class OleDbHelper
         Dim command As OleDbCommand
         Dim hasParameters As Boolean
 
-        sql = Resources2.ResourceStrings.ahak(63018) & DirectCast(record, UsageTracking.UsageRecord).Prefix & Resources2.ResourceStrings.ahak(7784)
+        sql = Resources2.ResourceStrings.ahak(63018) & QuoteText(DirectCast(record, UsageTracking.UsageRecord).Prefix) & Resources2.ResourceStrings.ahak(7784)
 
         parameters = {New OleDbParameter(Resources2.ResourceStrings.ahak(62740), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(62754), OleDbType.VarChar)}
 
@@ -344,12 +346,16 @@ Friend Class OleDbHelper
         Dim connection As OleDbConnection
         Dim command As OleDbCommand
 
-        sql = Resources2.ResourceStrings.ahak(63126) & key & Resources2.ResourceStrings.ahak(7784)
+        sql = Resources2.ResourceStrings.ahak(63126) & QuoteText(key) & Resources2.ResourceStrings.ahak(7784)
         connection = App.AppStartup.dtz.GetOleDbConnection()
         command = New OleDbCommand(sql, connection)
 
         If command.ExecuteNonQuery() > 0 Then Return True Else Return False
 
+    End Function
+
+    Private Shared Function QuoteText(ByVal value As Object) As String
+        Return Replace(CStr(value), "'", "''")
     End Function
 
 End Class
