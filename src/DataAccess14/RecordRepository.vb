@@ -16,6 +16,7 @@ Class RecordRepository
         Dim cmd As OleDbCommand = New OleDbCommand(sql, ocn)
 
         Dim reader As OleDbDataReader = cmd.ExecuteReader
+        Try
 
         Dim i As Long = 0
         If reader.HasRows Then
@@ -39,6 +40,9 @@ Class RecordRepository
             reader.Close()
             result = False
         End If
+        Finally
+            reader.Close()
+        End Try
 
         Return result
     End Function
