@@ -12,7 +12,7 @@ Partial Class MySqlHelper
 
         xiaofei = au.UserRecord.ffj.Length - 1
         ' If ffj has a single entry, the list stays empty and the SELECT is invalid. FillDataTable
-        ' then returns an empty table.
+        ' then throws.
         For index = 1 To xiaofei
             If index = xiaofei Then
                 strSQl = strSQl & au.UserRecord.ffj(index)
@@ -22,7 +22,7 @@ Partial Class MySqlHelper
         Next
 
         ' Same date bounds as GetTableBetweenDates, but on `memberconsume`.`ConsumerDateTime`.
-        str = "Select " & strSQl & " from memberconsume Where`ConsumerDateTime`>='" & Format(CType(startTime, DateTimePicker).Value, "yyyy-MM-dd") & " 00:00:00" & "' and`ConsumerDateTime`<='" & Format(CType(EndTime, DateTimePicker).Value, "yyyy-MM-dd") & "'"
+        str = "Select " & strSQl & " from memberconsume Where`ConsumerDateTime`>='" & Format(CType(startTime, DateTimePicker).Value, "yyyy-MM-dd") & " 00:00:00" & "' and`ConsumerDateTime`<'" & Format(CType(EndTime, DateTimePicker).Value.AddDays(1), "yyyy-MM-dd") & " 00:00:00" & "'"
         tablename = "`vipxiaofei`"
         Dim dt As DataTable = FillDataTable(str, tablename, cNection)
 
@@ -79,6 +79,7 @@ Partial Class MySqlHelper
         cmd.Parameters.AddWithValue("@name", jianceleixin)
         Dim reader As MySql.Data.MySqlClient.MySqlDataReader
         reader = cmd.ExecuteReader
+        Try
         If reader.Read Then
             For n = 0 To xiaofei
                 ' This throws if a property name is not found or if a column value such as DBNull
@@ -89,6 +90,9 @@ Partial Class MySqlHelper
         Else
             reader.Close()
         End If
+        Finally
+            reader.Close()
+        End Try
         Return info
 
     End Function

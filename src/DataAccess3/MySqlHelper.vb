@@ -80,6 +80,7 @@ Partial Class MySqlHelper
         cmd.Parameters.AddWithValue("@name", name)
         Dim reader As MySql.Data.MySqlClient.MySqlDataReader
         reader = cmd.ExecuteReader
+        Try
         If reader.Read Then
             ' Columns are taken by position 0 to 3, so this depends on the table's column order.
             xiaofei.XuHao = reader.GetValue(0)
@@ -90,6 +91,9 @@ Partial Class MySqlHelper
         Else
             reader.Close()
         End If
+        Finally
+            reader.Close()
+        End Try
         Return xiaofei
     End Function
 
