@@ -3,13 +3,13 @@ Partial Class MySqlHelper
 #Region "Select函数"
     ''' <summary>
     ''' Only the date part of each picker is used. The start gets " 00:00:00" appended, and the end
-    ''' bound is the bare "yyyy-MM-dd" text.
+    ''' bound is the "yyyy-MM-dd" text of the day after the end date, compared with "<".
     ''' </summary>
     Public Shared Function GetTableBetweenDates(ByVal startTime As Object, ByVal EndTime As Object) As System.Data.DataTable
         Dim sqlconnection As MySql.Data.MySqlClient.MySqlConnection = CType(App.AppStartup.dty, App.Data2.DatabaseGateway).GetMySqlConnection()
 
         ' Both arguments must be DateTimePicker controls, or the casts throw InvalidCastException.
-        Dim str As String = "Select*from `xiaofei`Where`DateTime`>='" & Format(CType(startTime, DateTimePicker).Value, "yyyy-MM-dd") & " 00:00:00" & "' and`DateTime`<='" & Format(CType(EndTime, DateTimePicker).Value, "yyyy-MM-dd") & "'"
+        Dim str As String = "Select*from `xiaofei`Where`DateTime`>='" & Format(CType(startTime, DateTimePicker).Value, "yyyy-MM-dd") & " 00:00:00" & "' and`DateTime`<'" & Format(CType(EndTime, DateTimePicker).Value.Date.AddDays(1), "yyyy-MM-dd") & "'"
 
         Dim tablename As String
         ' This only names the table inside the DataSet. The query itself reads `xiaofei`.
@@ -33,11 +33,10 @@ Partial Class MySqlHelper
             sqldataadapter.SelectCommand = cmd
             ' Fill opens a closed connection itself and closes it again afterwards.
             sqldataadapter.Fill(sqlDataset, CStr(zifu))
-            ' Any error in the query or the fill is swallowed, and the caller gets the empty table
-            ' created above.
+            ' Any error in the query or the fill is passed on to the caller.
             sqldatatable = sqlDataset.Tables(CStr(zifu))
         Catch ex As Exception
-
+            Throw
         End Try
         Return sqldatatable
     End Function
