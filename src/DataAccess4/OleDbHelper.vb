@@ -14,6 +14,7 @@ Friend Class OleDbHelper
         Strsql = Resources2.ResourceStrings.ahak(23558)
         Command = New OleDb.OleDbCommand(Strsql, Conn)
         DataReader = Command.ExecuteReader()
+        Try
         Cont = 0
         HasRows = DataReader.HasRows
 
@@ -33,6 +34,9 @@ Friend Class OleDbHelper
             DataReader.Close()
             ReadStringColumns = False
         End If
+        Finally
+            DataReader.Close()
+        End Try
 
     End Function
 
@@ -51,6 +55,7 @@ Friend Class OleDbHelper
         Strsql = Resources2.ResourceStrings.ahak(23632) & Format(CType(arg_StartDate, DateTimePicker).Value, Resources2.ResourceStrings.ahak(3860)) & Resources2.ResourceStrings.ahak(23744) & Format(CType(arg_EndDate, DateTimePicker).Value, Resources2.ResourceStrings.ahak(3860)) & Resources2.ResourceStrings.ahak(19632)
         Command = New OleDb.OleDbCommand(Strsql, Conn)
         DataReader = Command.ExecuteReader()
+        Try
         Cont = 0
         HasRows = DataReader.HasRows
 
@@ -70,6 +75,9 @@ Friend Class OleDbHelper
             DataReader.Close()
             QueryByDateRange = False
         End If
+        Finally
+            DataReader.Close()
+        End Try
 
     End Function
 
@@ -84,9 +92,10 @@ Friend Class OleDbHelper
         Dim Cont As Long
 
         Conn = App.AppStartup.dtz.GetOleDbConnection()
-        Strsql = Resources2.ResourceStrings.ahak(23762) & CStr(arg_Acctname) & Resources2.ResourceStrings.ahak(23868)
+        Strsql = Resources2.ResourceStrings.ahak(23762) & Replace(CStr(arg_Acctname), "'", "''") & Resources2.ResourceStrings.ahak(23868)
         Command = New OleDb.OleDbCommand(Strsql, Conn)
         DataReader = Command.ExecuteReader()
+        Try
         Cont = 0
         HasRows = DataReader.HasRows
 
@@ -106,6 +115,9 @@ Friend Class OleDbHelper
             DataReader.Close()
             QueryByKey = False
         End If
+        Finally
+            DataReader.Close()
+        End Try
 
     End Function
 
@@ -160,7 +172,7 @@ Friend Class OleDbHelper
         Dim HasRows As Boolean
 
         Conn = App.AppStartup.dtz.GetOleDbConnection()
-        Strsql = Resources2.ResourceStrings.ahak(24010) & CStr(arg_Acctname) & Resources2.ResourceStrings.ahak(7784)
+        Strsql = Resources2.ResourceStrings.ahak(24010) & Replace(CStr(arg_Acctname), "'", "''") & Resources2.ResourceStrings.ahak(7784)
         Command = New OleDb.OleDbCommand(Strsql, Conn)
         DataReader = Command.ExecuteReader()
         HasRows = DataReader.Read()
@@ -186,11 +198,12 @@ Friend Class OleDbHelper
 
         NewYear = New Records.SessionRecord
         Conn = App.AppStartup.dtz.GetOleDbConnection()
-        Strsql = Resources2.ResourceStrings.ahak(24074) & CStr(arg_Acctname) & Resources2.ResourceStrings.ahak(7784)
+        Strsql = Resources2.ResourceStrings.ahak(24074) & Replace(CStr(arg_Acctname), "'", "''") & Resources2.ResourceStrings.ahak(7784)
         Command = New OleDb.OleDbCommand(Strsql, Conn)
         DataReader = Command.ExecuteReader()
         HasRows = DataReader.Read()
 
+        Try
         If HasRows = True Then
             NewYear.Sequence = CLng(DataReader.GetValue(0))
             NewYear.Label = CStr(DataReader.GetValue(1))
@@ -205,6 +218,9 @@ Friend Class OleDbHelper
             DataReader.Close()
             ReadRecord = NewYear
         End If
+        Finally
+            DataReader.Close()
+        End Try
 
     End Function
 
@@ -242,7 +258,7 @@ Friend Class OleDbHelper
         Dim Conn As OleDb.OleDbConnection
         Dim Command As OleDb.OleDbCommand
 
-        Strsql = Resources2.ResourceStrings.ahak(24434) & CStr(CType(arg_Setup, Records.SessionRecord).Label) & Resources2.ResourceStrings.ahak(7784)
+        Strsql = Resources2.ResourceStrings.ahak(24434) & Replace(CStr(CType(arg_Setup, Records.SessionRecord).Label), "'", "''") & Resources2.ResourceStrings.ahak(7784)
         PMS = New OleDb.OleDbParameter() {New OleDb.OleDbParameter(Resources2.ResourceStrings.ahak(24358), OleDb.OleDbType.VarChar), New OleDb.OleDbParameter(Resources2.ResourceStrings.ahak(24370), OleDb.OleDbType.VarChar), New OleDb.OleDbParameter(Resources2.ResourceStrings.ahak(24382), OleDb.OleDbType.Decimal), New OleDb.OleDbParameter(Resources2.ResourceStrings.ahak(24394), OleDb.OleDbType.Decimal), New OleDb.OleDbParameter(Resources2.ResourceStrings.ahak(24410), OleDb.OleDbType.VarChar), New OleDb.OleDbParameter(Resources2.ResourceStrings.ahak(24424), OleDb.OleDbType.VarChar)}
         Conn = App.AppStartup.dtz.GetOleDbConnection()
         Command = New OleDb.OleDbCommand(Strsql, Conn)
@@ -268,7 +284,7 @@ Friend Class OleDbHelper
         Dim Conn As OleDb.OleDbConnection
         Dim Command As OleDb.OleDbCommand
 
-        Strsql = Resources2.ResourceStrings.ahak(24612) & CStr(arg_Acctname) & Resources2.ResourceStrings.ahak(7784)
+        Strsql = Resources2.ResourceStrings.ahak(24612) & Replace(CStr(arg_Acctname), "'", "''") & Resources2.ResourceStrings.ahak(7784)
         Conn = App.AppStartup.dtz.GetOleDbConnection()
         Command = New OleDb.OleDbCommand(Strsql, Conn)
 
