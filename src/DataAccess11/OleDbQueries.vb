@@ -75,6 +75,7 @@ Friend Class OleDbQueries
         sql = "select * from elite where sign='" & Replace(CStr(sign), "'", "''") & "'"
         command = New OleDbCommand(sql, conn)
         reader = command.ExecuteReader
+        Try
         found = reader.Read
         If found Then
             record.Ticks = CLng(reader.GetValue(0))
@@ -90,7 +91,9 @@ Friend Class OleDbQueries
             record.Scale = CDbl(reader.GetValue(10))
             record.Footer = CStr(reader.GetValue(11))
         End If
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
         Return record
 
     End Function

@@ -94,6 +94,7 @@ Friend Class OleDbRecordGateway
 
             hDataReader = hSqlCommand.ExecuteReader
 
+            Try
             If hDataReader.Read Then
                 hValue.Ticks = CLng(hDataReader.GetValue(0))
                 hValue.Label = CStr(hDataReader.GetValue(1))
@@ -111,6 +112,9 @@ Friend Class OleDbRecordGateway
             Else
                 hDataReader.Close()
             End If
+            Finally
+                hDataReader.Close()
+            End Try
 
         Loop While 0
         ReadEntity = hValue
