@@ -265,6 +265,7 @@ Namespace DataAccess6
                                         ResourceStrings.GetString(7784)
             Dim command As New OleDbCommand(selectSCode, connect)
             Dim reader As OleDbDataReader = command.ExecuteReader()
+            Try
             If reader.Read() Then
                 result.Id = CLng(reader.GetValue(0))
                 result.Key1 = CStr(reader.GetValue(1))
@@ -286,6 +287,9 @@ Namespace DataAccess6
             Else
                 reader.Close()
             End If
+            Finally
+                reader.Close()
+            End Try
             Return result
         End Function
 
