@@ -18,6 +18,7 @@ Friend Class DatabaseHelper
         sql = Resources2.ResourceStrings.ahak(59372)
         cmd = New System.Data.OleDb.OleDbCommand(sql, conn)
         dr = cmd.ExecuteReader()
+        Try
         i = 0
         If dr.HasRows = True Then
             While dr.Read()
@@ -37,6 +38,9 @@ Friend Class DatabaseHelper
             dr.Close()
             result = False
         End If
+        Finally
+            dr.Close()
+        End Try
 
         Return result
     End Function
@@ -104,15 +108,19 @@ Friend Class DatabaseHelper
         Dim dr As System.Data.OleDb.OleDbDataReader
         record = New App.Session2.SessionState
         conn = CType(App.AppStartup.dtz.GetOleDbConnection(), System.Data.OleDb.OleDbConnection)
-        sql = Resources2.ResourceStrings.ahak(59550) & Replace(DirectCast(key, String), "'", "''")
+        sql = Resources2.ResourceStrings.ahak(59550) & "?"
         cmd = New System.Data.OleDb.OleDbCommand(sql, conn)
+        cmd.Parameters.AddWithValue("?", DirectCast(key, String))
         dr = cmd.ExecuteReader
+        Try
         ' Only the first row is read. With no match, the record comes back as newly constructed.
         If dr.Read() Then
             record.Counter = CLng(dr.GetValue(0))
             record.Label = CStr(dr.GetValue(1))
         End If
-        dr.Close()
+        Finally
+            dr.Close()
+        End Try
         Return record
     End Function
 

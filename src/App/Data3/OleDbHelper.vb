@@ -57,9 +57,11 @@ Namespace App.Data3
         Public Shared Function LoadProductRecord(ByVal key As Object) As State.SessionState
             Dim record As New State.SessionState
             Dim connection As OleDbConnection = App.AppStartup.dtz.GetOleDbConnection()
-            Dim sql As String = Resources2.ResourceStrings.ahak(59104) & Replace(CStr(key), "'", "''")
+            Dim sql As String = Resources2.ResourceStrings.ahak(59104) & "?"
             Dim command As New OleDbCommand(sql, connection)
+            command.Parameters.AddWithValue("?", CStr(key))
             Dim reader As OleDbDataReader = command.ExecuteReader
+            Try
             Dim found As Boolean = reader.Read
             If found Then
                 ' CLng and CStr throw on a database null.
@@ -71,6 +73,9 @@ Namespace App.Data3
                 reader.Close()
                 Return record
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 #End Region
     End Class
