@@ -157,6 +157,10 @@ Namespace DataEntry
         Private Sub OnGridCellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
             ' While validating, the edited cell still holds its previous value, so totals computed
             ' here leave out the pending edit.
+            If (e.ColumnIndex = 6 OrElse e.ColumnIndex = 8) AndAlso Me.DataGridView1.IsCurrentCellInEditMode AndAlso Not IsNumeric(e.FormattedValue) Then
+                e.Cancel = True
+                Return
+            End If
             RecalculateTotals()
         End Sub
 

@@ -76,7 +76,10 @@ Public Class BillEntryTests
         Assert.True(ClosesAndClears(page, Function() _main.HasReportHistory))
     End Sub
 
-    ''' <summary>A quantity typed into the grid, 4 to 6, shows in the line amount and the total once the edit ends.</summary>
+    ''' <summary>
+    ''' A quantity typed into the grid, 4 to 6, shows in the line amount and the total once the edit
+    ''' ends. Text that is no number is refused, and the total stays.
+    ''' </summary>
     <Fact>
     Public Sub AQuantityEditedInTheGridShowsInTheLineAmountAndTheTotal()
         Dim page As DataEntry.MainForm = OpenPage(Of DataEntry.MainForm)(_main, _main.newWholesaleOrderMenuItem)
@@ -88,6 +91,11 @@ Public Class BillEntryTests
         grid.EditingControl.Text = "6"
         grid.CurrentCell = grid.Rows(1).Cells(6)
         Assert.Equal({"15", "18"}, {grid.Rows(0).Cells(9).Value, page.Label4.Text})
+        Assert.True(grid.BeginEdit(True))
+        grid.EditingControl.Text = "abc"
+        Assert.False(grid.EndEdit())
+        grid.CancelEdit()
+        Assert.Equal("18", page.Label4.Text)
         page.Close()
     End Sub
 
@@ -107,6 +115,10 @@ Public Class BillEntryTests
         Dim page As Reporting.ReportForm = OpenPage(Of Reporting.ReportForm)(_main, _main.productGainMenuItem)
         Assert.Single(Save(page.Button2))
         TotalsTwoLinesAndEndsInItsSaveFailedMessage(page.MyTextBox1, {page.Label7, page.Label8, page.Label10}, page.Button2, page.DataGridView1)
+        ' A deleted line leaves the totals, which the save stores, to the line that is left.
+        page.DataGridView1.CurrentCell = page.DataGridView1.Rows(0).Cells(1)
+        Answering(Sub() page.删除ToolStripMenuItem.PerformClick(), _notices)
+        Assert.Equal({"1", "1", "3"}, {page.Label7.Text, page.Label8.Text, page.Label10.Text})
         Assert.True(ClosesAndClears(page, Function() _main.HasMaintenance))
     End Sub
 
