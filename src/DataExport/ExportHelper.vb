@@ -131,10 +131,10 @@ Namespace DataExport
             Dim endRow As Long
 
             dt = DirectCast(e, DataTable)
-            ' The "/" here is floating-point and CLng rounds the result. For example, 120001 rows
-            ' gives 120000 / 60000 = 2, so there are pages 0 to 2, and the last page holds only
+            ' The "\" here is integer division, so the result is truncated. For example, 120001 rows
+            ' gives 120000 \ 60000 = 2, so there are pages 0 to 2, and the last page holds only
             ' row 120000.
-            pageCount = CLng((dt.Rows.Count - 1) / 60000)
+            pageCount = CLng((dt.Rows.Count - 1) \ 60000)
             rowCount = dt.Rows.Count
 
             For page As Long = 0 To pageCount
@@ -224,11 +224,10 @@ Namespace DataExport
 
             success = False
             filePath = CStr(fileName)
-            extension = Path.GetExtension(CStr(fileName))
+            extension = LCase(Path.GetExtension(CStr(fileName)))
 
             Try
-                ' The comparison is case-sensitive, so ".XLS" or ".XLSX" falls through to the "not
-                ' an Excel file" branch.
+                ' The extension is lower-cased first, so ".XLS" or ".XLSX" is also accepted.
                 If extension = ".xlsx" Then
                     Try
                         Dim workbook As XSSFWorkbook
@@ -354,8 +353,9 @@ Namespace DataExport
             Next
 
             ' When the grid allows adding rows, Rows.Count includes the new-row placeholder, which
-            ' becomes a row of empty strings.
+            ' is skipped.
             For i As Integer = 0 To grid.Rows.Count - 1
+                If grid.Rows(i).IsNewRow Then Continue For
                 dToR = newTable.NewRow()
                 For t2 As Integer = 0 To grid.Columns.Count - 1
                     ' All values are stored as strings. Convert.ToString turns an empty cell into
