@@ -31,7 +31,7 @@ Namespace DataGridBinding
             Dim isGrid As Boolean
             ' Each check runs on its own, so when a source matches more than one loader, the last
             ' match replaces ColumnNames and Rows.
-            isListSource = TypeOf dataSource Is IListSource
+            isListSource = TypeOf dataSource Is DataSet OrElse TypeOf dataSource Is DataTable
             If isListSource Then
                 LoadFromDataSet()
             End If
@@ -48,7 +48,12 @@ Namespace DataGridBinding
         Private Sub LoadFromDataSet()
             ColumnNames = New ArrayList
             Rows = New ArrayList
-            Dim table As DataTable = DirectCast(dataSource, DataSet).Tables(DirectCast(memberPath, String))
+            Dim table As DataTable
+            If TypeOf dataSource Is DataTable Then
+                table = DirectCast(dataSource, DataTable)
+            Else
+                table = DirectCast(dataSource, DataSet).Tables(DirectCast(memberPath, String))
+            End If
             For Each column As DataColumn In table.Columns
                 DirectCast(ColumnNames, ArrayList).Add(column.ColumnName)
             Next
@@ -95,6 +100,7 @@ Namespace DataGridBinding
             ' Columns follow the first item's type, and every item's values are read by those
             ' property names on its own type.
             Dim properties As PropertyInfo() = list(0).GetType().GetProperties()
+            properties = Array.FindAll(properties, Function(p As PropertyInfo) p.GetIndexParameters().Length = 0)
             For Each prop As PropertyInfo In properties
                 DirectCast(ColumnNames, ArrayList).Add(prop.Name)
             Next
