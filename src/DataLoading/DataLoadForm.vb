@@ -16,6 +16,7 @@ Namespace DataLoading
                 Dim DtRow As New App.Settings.SessionDefaults
                 Dim Index As Integer = -1
                 ' CurrentCell is Nothing on an empty grid.
+                If DataGridView1.CurrentCell Is Nothing Then Return
                 Index = DataGridView1.CurrentCell.RowIndex
                 DtRow = Me.获取当前行的值(Index)
                 ' A row with an empty first cell opens no estimate form.
