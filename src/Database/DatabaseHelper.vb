@@ -39,10 +39,12 @@ Friend Class DatabaseHelper
     sp = mycommand2.Parameters.Add(ResourceStrings.ahak(47178), SqlDbType.NVarChar, 260)
     sp.Direction = ParameterDirection.Input
     sp.Value = value
+    Dim logSaved As Boolean = True
     Try
       Dim r As Integer = mycommand2.ExecuteNonQuery()
     Catch ex As Exception
       Dim errmsg As String = ex.Message
+      logSaved = False
     End Try
 
     Dim str_cmd As String = Convert.ToString(Convert.ToString(ResourceStrings.ahak(47208)) & code & ResourceStrings.ahak(47244)) & code & ResourceStrings.ahak(47256)
@@ -56,7 +58,7 @@ Friend Class DatabaseHelper
       Return False
     End Try
     myconnection.Close()
-    Return True
+    Return logSaved
   End Function
 
   Public Shared Function TryRunCommand(ByVal value As Object) As Boolean
