@@ -38,6 +38,9 @@ Friend Class RepairForm
                 Catch ex As Exception
                     Dim backupError As New WelcomeDialog("", "提示")
                     backupError.ShowDialog()
+                    Me.CrystalButton1.Enabled = True
+                    Me.CrystalButton1.Text = "开始查询"
+                    AppStartup.Database.TryConnect(mdbPath, password)
                     Exit Sub
                 End Try
                 Me.CrystalButton1.Text = "压缩数据库开始..."
@@ -100,6 +103,7 @@ Friend Class RepairForm
                 Else
                     failDialog = New WelcomeDialog("", "提示")
                     failDialog.ShowDialog()
+                    Exit Sub
                 End If
             End If
         Catch ex As Exception
