@@ -88,6 +88,7 @@ Friend Class EstimateForm
         If Val(MyTextBox1.Text) <= 0 Then
             Dim quantitydialog As New App.Ui.WelcomeDialog("", "")
             quantitydialog.ShowDialog()
+            quantitydialog.Dispose()
             MyTextBox1.Focus()
             MyTextBox1.SelectionStart = 0
             MyTextBox1.SelectionLength = Len(MyTextBox1.Text)
@@ -96,6 +97,7 @@ Friend Class EstimateForm
         If Val(MyTextBox2.Text) <= 0 Then
             Dim ratedialog As New App.Ui.WelcomeDialog("", "")
             ratedialog.ShowDialog()
+            ratedialog.Dispose()
             MyTextBox2.Focus()
             MyTextBox2.SelectionStart = 0
             MyTextBox2.SelectionLength = Len(MyTextBox2.Text)
@@ -121,6 +123,10 @@ Friend Class EstimateForm
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            Label17.Text = e.Error.Message
+            Exit Sub
+        End If
         Label17.Text = CStr(CType(getrow, bm.WorkerResult).Amount)
     End Sub
 End Class
