@@ -19,7 +19,7 @@ Class MainForm
         End While
 
         ' When checked, the live database is moved to the dated backup path before the user picks
-        ' a file; otherwise it is deleted with no copy kept.
+        ' a file; otherwise it is deleted, with a copy kept only until the chosen file is in place.
         If CheckBox2.Checked Then
             ' Nothing is moved or deleted unless this connection attempt succeeds; otherwise only
             ' the dialog below is shown.
@@ -34,6 +34,9 @@ Class MainForm
                 Catch ex As Exception
                     Dim failDialog As New WelcomeDialog(ResourceStrings.GetString(37246), ResourceStrings.GetString(3964))
                     failDialog.ShowDialog()
+                    CrystalButton1.Enabled = True
+                    CrystalButton1.Text = "获取"
+                    AppStartup.Database.TryConnect(dataPath, password)
                     Exit Sub
                 End Try
                 CrystalButton1.Text = ResourceStrings.GetString(37974)
@@ -70,6 +73,10 @@ Class MainForm
                         Dim okDialog As New WelcomeDialog(ResourceStrings.GetString(38028), ResourceStrings.GetString(3964))
                         okDialog.ShowDialog()
                     Catch ex As Exception
+                        Try
+                            AppStartup.MoveFile(backupPath, dataPath)
+                        Catch restoreEx As Exception
+                        End Try
                         Me.Focus()
                         Dim errorDialog As New WelcomeDialog(ResourceStrings.GetString(38042), ResourceStrings.GetString(3964))
                         errorDialog.ShowDialog()
@@ -98,6 +105,7 @@ Class MainForm
                 If openDialog.ShowDialog() = DialogResult.OK Then
                     ' A failed delete here is ignored with no retry, unlike the backup branch.
                     Try
+                        System.IO.File.Copy(dataPath, backupPath)
                         Kill(dataPath)
                     Catch ex As Exception
                     End Try
@@ -107,10 +115,22 @@ Class MainForm
                         Dim okDialog As New WelcomeDialog(ResourceStrings.GetString(38028), ResourceStrings.GetString(3964))
                         okDialog.ShowDialog()
                     Catch ex As Exception
+                        Try
+                            If Not System.IO.File.Exists(dataPath) AndAlso System.IO.File.Exists(backupPath) Then
+                                AppStartup.MoveFile(backupPath, dataPath)
+                            End If
+                        Catch restoreEx As Exception
+                        End Try
                         Me.Focus()
                         Dim errorDialog As New WelcomeDialog(ResourceStrings.GetString(38042), ResourceStrings.GetString(3964))
                         errorDialog.ShowDialog()
                     End Try
+                    If System.IO.File.Exists(dataPath) AndAlso System.IO.File.Exists(backupPath) Then
+                        Try
+                            Kill(backupPath)
+                        Catch ex As Exception
+                        End Try
+                    End If
                 End If
                 CrystalButton1.Enabled = True
                 CrystalButton1.Text = "获取"
