@@ -96,6 +96,7 @@ Friend Class GridCell
         ret.Column = CType(OwningColumn, DataGridViewColumn)
         ret.CellValue = CellValue
         ret.Flagged = IsFlagged
+        ret.Index = ColumnIndex
         ret.Text = CStr(TextOverride)
         ret.Height = PreferredHeight
 
@@ -139,6 +140,7 @@ Friend Class LabelCell
         ret.Column = Column
         ret.CellValue = CellValue
         ret.Flagged = Flagged
+        ret.Index = Index
         ' Stores the computed caption, so Column and Value must be set before cloning.
         ret.Text = Text
         ret.Height = Height
