@@ -21,10 +21,11 @@ Partial Class MainForm
     ''' MouseClick is raised only by the mouse, so keyboard activation never reaches this handler.
     ''' </summary>
     Private Sub CrystalButton1_MouseClick(sender As Object, e As MouseEventArgs) Handles CrystalButton1.MouseClick
-        Dim st As New StartupDialog(ResourceStrings.ahak(37484), ResourceStrings.ahak(12258))
-        If st.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        Using st As New StartupDialog(ResourceStrings.ahak(37484), ResourceStrings.ahak(12258))
+            If st.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-        End If
+            End If
+        End Using
     End Sub
 
     Private Sub Frm系统单据模板设置_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
