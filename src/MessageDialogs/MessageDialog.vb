@@ -186,7 +186,9 @@ Namespace MessageDialogs
             SetLocation(btn, location)
             SetAnchor(btn, AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right)
             SetButtonTextAlign(btn, ContentAlignment.MiddleCenter)
-            SetControlFont(btn, New Font(Resources2.ResourceStrings.ahak(7364), 9, FontStyle.Regular))
+            Dim btnFont As New Font(Resources2.ResourceStrings.ahak(7364), 9, FontStyle.Regular)
+            SetControlFont(btn, btnFont)
+            AddHandler btn.Disposed, Sub(s, ev) btnFont.Dispose()
             SetFlatStyle(btn, FlatStyle.Flat)
             SetVisible(btn, True)
             RefreshControl(btn)
@@ -352,6 +354,10 @@ Namespace MessageDialogs
                 Case MessageBoxIcon.Asterisk
                     SetPictureImage(iconPicture, IconToBitmap(GetAsteriskIcon()))
             End Select
+            Dim iconImage As Image = DirectCast(iconPicture, PictureBox).Image
+            If iconImage IsNot Nothing Then
+                AddHandler DirectCast(iconPicture, PictureBox).Disposed, Sub(s, ev) iconImage.Dispose()
+            End If
 
             LayoutButtons(buttons)
 
@@ -437,10 +443,18 @@ Namespace MessageDialogs
             End Select
 
             RefreshControl(GetDialogFormInstance())
-            ShowFormDialog(GetDialogFormInstance())
+            resultValue = DialogResult.None
+            Dim closedResult As DialogResult = ShowFormDialog(GetDialogFormInstance())
+            If GetDialogFormInstance() IsNot Nothing Then
+                DisposeComponent(GetDialogFormInstance())
+                SetDialogFormInstance(Nothing)
+            End If
+            If resultValue = DialogResult.None Then
+                resultValue = closedResult
+            End If
 
-            ' resultValue is written only in BtnClick and is not cleared at the start of a call,
-            ' so this returns the last click recorded.
+            ' resultValue is written in BtnClick and cleared before the dialog is shown; a dialog
+            ' closed without a button returns the result of ShowFormDialog.
             Return resultValue
         End Function
 
@@ -526,6 +540,7 @@ Namespace MessageDialogs
             SetTextRenderingHint(textGraphics, TextRenderingHint.ClearTypeGridFit)
             DrawText(textGraphics, ToStringValue(titleText), dialogFont, sBrush, pPointF)
 
+            DisposeBrush(sBrush)
             DisposeBrush(pBrush)
             DisposePen(pPen)
         End Sub
