@@ -34,8 +34,9 @@ Friend Class PrinterSetupForm
         Global.LegacyIni.IniFileApi.WriteIni(Application.StartupPath & Global.Resources2.ResourceStrings.GetString(3710), Global.Resources2.ResourceStrings.GetString(7566), Global.Resources2.ResourceStrings.GetString(7674), MyComboBox1.Text)
         ' Reload after the writes so Settings matches the file.
         Global.App.AppStartup.LoadSettings()
-        Dim dialog As New Global.App.Ui.WelcomeDialog(Global.Resources2.ResourceStrings.GetString(61386), Global.Resources2.ResourceStrings.GetString(3964))
-        dialog.ShowDialog()
+        Using dialog As New Global.App.Ui.WelcomeDialog(Global.Resources2.ResourceStrings.GetString(61386), Global.Resources2.ResourceStrings.GetString(3964))
+            dialog.ShowDialog()
+        End Using
     End Sub
 
     Private Sub LoadPrinters()
