@@ -132,10 +132,10 @@ Friend Class ImageButton
     Private Sub MenuButton_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles MyBase.MouseDown, Panel2.MouseDown, Label1.MouseDown
         ' A press shows the focused image. The pressed image is only used while Draggable is set.
         BackgroundImage = _focusedImage
-        ' e is relative to whichever control got the press, so this stores that control's top-left
-        ' corner in screen coordinates, and IsCursorInside measures from it.
-        DragString.X = System.Windows.Forms.Cursor.Position.X - e.X
-        DragString.Y = System.Windows.Forms.Cursor.Position.Y - e.Y
+        ' This stores the button's own top-left corner in screen coordinates, whichever part was
+        ' pressed, since e is relative to the sender. IsCursorInside measures from it.
+        DragString.X = PointToScreen(Point.Empty).X
+        DragString.Y = PointToScreen(Point.Empty).Y
     End Sub
 
     Private Sub MenuButton_MouseEnter(sender As Object, e As EventArgs) Handles MyBase.MouseEnter, Panel2.MouseEnter, Label1.MouseEnter

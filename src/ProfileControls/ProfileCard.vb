@@ -152,10 +152,10 @@ Partial Class ProfileCard
     Private Sub ProfileCard_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, Label1.MouseDown, Panel2.MouseDown
         ' DisabledImage serves as the pressed background while the button is held down.
         Me.BackgroundImage = DisabledImage
-        ' Stores the screen position of the pressed control's top-left corner, since e is relative
-        ' to the sender. For example, cursor (300,200) with e (10,20) gives moveP (290,180).
-        moveP.X = System.Windows.Forms.Cursor.Position.X - e.X
-        moveP.Y = System.Windows.Forms.Cursor.Position.Y - e.Y
+        ' Stores the screen position of the card's top-left corner, whichever part was pressed,
+        ' since e is relative to the sender.
+        moveP.X = Me.PointToScreen(Point.Empty).X
+        moveP.Y = Me.PointToScreen(Point.Empty).Y
     End Sub
 
     Private Sub ProfileCard_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter, Label1.MouseEnter, Panel2.MouseEnter
