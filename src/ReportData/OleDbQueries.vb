@@ -24,7 +24,7 @@ Friend Class OleDbQueries
         Dim 表 As DataTable
 
         连接库 = App.AppStartup.Database.GetOleDbConnection()
-        查询语句 = Resources2.ResourceStrings.GetString(72080) & CStr(e) & Resources2.ResourceStrings.GetString(7784)
+        查询语句 = Resources2.ResourceStrings.GetString(72080) & Replace(CStr(e), "'", "''") & Resources2.ResourceStrings.GetString(7784)
         表语句 = Resources2.ResourceStrings.GetString(13992)   '表语句
 
         表 = FillDataTable(查询语句, 表语句, 连接库)
@@ -66,7 +66,7 @@ Friend Class OleDbQueries
         Dim 判断 As Boolean
 
         连接库 = App.AppStartup.Database.GetOleDbConnection()
-        查询语句 = Resources2.ResourceStrings.GetString(72206) & CStr(e) & Resources2.ResourceStrings.GetString(7784)
+        查询语句 = Resources2.ResourceStrings.GetString(72206) & Replace(CStr(e), "'", "''") & Resources2.ResourceStrings.GetString(7784)
         查询命令 = New OleDb.OleDbCommand(查询语句, 连接库)
         读取 = 查询命令.ExecuteReader()
         判断 = 读取.Read()
@@ -90,7 +90,7 @@ Friend Class OleDbQueries
         Dim 获取 As String
 
         连接库 = App.AppStartup.Database.GetOleDbConnection()
-        语句 = Resources2.ResourceStrings.GetString(72270) & CStr(e) & Resources2.ResourceStrings.GetString(7784)
+        语句 = Resources2.ResourceStrings.GetString(72270) & Replace(CStr(e), "'", "''") & Resources2.ResourceStrings.GetString(7784)
         查询命令 = New OleDb.OleDbCommand(语句, 连接库)
         读取 = 查询命令.ExecuteReader()
         判断 = 读取.Read()
@@ -122,7 +122,7 @@ Friend Class OleDbQueries
         Dim 获取 As String
 
         连接库 = App.AppStartup.Database.GetOleDbConnection()
-        语句 = Resources2.ResourceStrings.GetString(72362) & CStr(e) & Resources2.ResourceStrings.GetString(7784)
+        语句 = Resources2.ResourceStrings.GetString(72362) & Replace(CStr(e), "'", "''") & Resources2.ResourceStrings.GetString(7784)
         查询命令 = New OleDb.OleDbCommand(语句, 连接库)
         读取 = 查询命令.ExecuteReader()
         判断 = 读取.Read()
@@ -156,9 +156,10 @@ Friend Class OleDbQueries
 
         记录 = New App.Runtime.StartupSequence
         连接库 = App.AppStartup.Database.GetOleDbConnection()
-        语句 = Resources2.ResourceStrings.GetString(72454) & CStr(e) & Resources2.ResourceStrings.GetString(7784)
+        语句 = Resources2.ResourceStrings.GetString(72454) & Replace(CStr(e), "'", "''") & Resources2.ResourceStrings.GetString(7784)
         查询命令 = New OleDb.OleDbCommand(语句, 连接库)
         读取 = 查询命令.ExecuteReader()
+        Try
         判断 = 读取.Read()
         If 判断 = True Then
             记录.Id = CLng(读取.GetValue(0))
@@ -180,6 +181,9 @@ Friend Class OleDbQueries
             读取.Close()
             Return 记录
         End If
+        Finally
+            读取.Close()
+        End Try
     End Function
     '7
     '导入数据
@@ -335,7 +339,7 @@ Friend Class OleDbQueries
         Dim 数据库 As OleDb.OleDbConnection
         Dim SQL命令 As OleDb.OleDbCommand
 
-        语句 = Resources2.ResourceStrings.GetString(73244) & CStr(e) & Resources2.ResourceStrings.GetString(7784)
+        语句 = Resources2.ResourceStrings.GetString(73244) & Replace(CStr(e), "'", "''") & Resources2.ResourceStrings.GetString(7784)
         数据库 = App.AppStartup.Database.GetOleDbConnection()
         SQL命令 = New OleDb.OleDbCommand(语句, 数据库)
 
