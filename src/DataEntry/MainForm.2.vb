@@ -222,6 +222,7 @@ Namespace DataEntry
                     confirmed = confirmDialog.ShowDialog() = DialogResult.OK
                     If confirmed Then
                         Me.DataGridView1.Rows.RemoveAt(rowIndex)
+                        RecalculateTotals()
                     End If
                 End If
             Catch ex As Exception

@@ -63,6 +63,7 @@ Partial Class MainForm
                     Exit Sub
                 End If
                 Dim iCount As Long = 0
+                Dim weightSum As Double = 0
                 ' The row count was checked above to be non-zero, so n is at least 0 and the loop
                 ' runs at least once.
                 Dim n As Integer = DataGridView1.RowCount - 1
@@ -75,10 +76,9 @@ Partial Class MainForm
                     row.Code = header.Title
                     Dim defaults As New App.Settings.SessionDefaults
                     defaults = Tokens.DataAccess15.ReadRecordWithArgs(row.Title, row.Prefix, row.Suffix, row.Notes, row.Category, row.Unit)
-                    ' The running weight is turned back into a Long after every line, so fractions
-                    ' are not carried from one line to the next. Two lines of 1.4 can total 2 here,
-                    ' where a single rounding of 2.8 would give 3.
-                    TotalWeight = CLng(TotalWeight + row.Scale)
+                    ' The weight is summed exactly and rounded once after the loop, half away from
+                    ' zero, so two lines of 1.4 total 3.
+                    weightSum += row.Scale
                     TotalAmount += row.Price
                     TotalCost += defaults.Opacity * row.Scale
                     ' Line cost is the unit value from defaults.Opacity times the line's Scale, and
@@ -94,6 +94,7 @@ Partial Class MainForm
                         iCount += 1
                     End If
                 Next
+                TotalWeight = CLng(Math.Round(weightSum, MidpointRounding.AwayFromZero))
                 ' If any line was counted as failed, the header is never passed to IsRuleSatisfied.
                 ' The form is not reset, so the entered lines stay on screen.
                 If iCount > 0 Then

@@ -192,18 +192,20 @@ Partial Class DataEntryForm
     End Function
 
     Private Sub CalculateTotals()
+        Dim qtyTotal As Double = 0
         addTotalmoney = 0
         addMaxDiscount = 0
         Label7.Text = DataGridView1.RowCount.ToString
         For i As Integer = 0 To DataGridView1.RowCount - 1
-            ' CLng rounds the running sum at each step, so fractional quantities drift: 1.5 and
-            ' 1.5 give 2, then 4. Val turns blank or non-numeric cells into 0.
-            addTotalmoney = CLng(addTotalmoney + Val(DataGridView1.Rows(i).Cells(5).Value))
+            ' The quantities are summed exactly and rounded once after the loop, half away from
+            ' zero: 1.5 and 1.5 give 3. Val turns blank or non-numeric cells into 0.
+            qtyTotal += Val(DataGridView1.Rows(i).Cells(5).Value)
             ' The subtotal is quantity times price at two decimals, e.g. 3 × 2.5 gives "7.50". The
             ' amount sums these rounded values, so it matches the shown subtotals.
             DataGridView1.Rows(i).Cells(8).Value = Format(Val(DataGridView1.Rows(i).Cells(5).Value) * Val(DataGridView1.Rows(i).Cells(7).Value), "0.00")
             addMaxDiscount += Val(DataGridView1.Rows(i).Cells(8).Value)
         Next
+        addTotalmoney = CLng(Math.Round(qtyTotal, MidpointRounding.AwayFromZero))
         Label8.Text = addTotalmoney.ToString
         Label10.Text = Format(addMaxDiscount, "0.00")
     End Sub

@@ -162,6 +162,7 @@ Friend Class ReportForm
                 result = taskForm.ShowDialog() = DialogResult.OK
                 If result Then
                     Me.DataGridView1.Rows.RemoveAt(index)
+                    Call InitDgSerial()
                 End If
             End If
         Catch ex As Exception
@@ -172,19 +173,19 @@ Friend Class ReportForm
 
     Private Sub InitDgSerial()
         Dim Rowindex As Integer
+        Dim qtyTotal As Double = 0
         Me.m_pCurrentRowNum = 0
         Me.m_pExactCurrentRowNum = 0
         Me.Label7.Text = Me.DataGridView1.RowCount.ToString()
         For Rowindex = 0 To Me.DataGridView1.RowCount - 1
-            ' CLng rounds the running total after every row, not just at the end, and uses
-            ' banker's rounding. Quantities 1.5 and 1.5 give CLng(1.5)=2, then CLng(3.5)=4, while
-            ' the exact sum is 3.
-            Me.m_pCurrentRowNum = CLng(Me.m_pCurrentRowNum + Val(Me.DataGridView1.Rows(Rowindex).Cells(5).Value))
+            ' The quantity total is summed exactly here and rounded only once, after the loop.
+            qtyTotal += Val(Me.DataGridView1.Rows(Rowindex).Cells(5).Value)
             Me.DataGridView1.Rows(Rowindex).Cells(8).Value = Format(Val(Me.DataGridView1.Rows(Rowindex).Cells(5).Value) * Val(Me.DataGridView1.Rows(Rowindex).Cells(7).Value), hh.ResourceStrings.GetString(34616))
             ' The amount total adds back the formatted text of column 8. Each line therefore
             ' counts as displayed, not as its unrounded quantity times price.
             Me.m_pExactCurrentRowNum += Val(Me.DataGridView1.Rows(Rowindex).Cells(8).Value)
         Next
+        Me.m_pCurrentRowNum = CLng(Math.Round(qtyTotal, MidpointRounding.AwayFromZero))
         Me.Label8.Text = Me.m_pCurrentRowNum.ToString()
         Me.Label10.Text = Format(Me.m_pExactCurrentRowNum, hh.ResourceStrings.GetString(34616))
     End Sub

@@ -182,6 +182,7 @@ Class MainForm
     End Function
 
     Private Sub RecalculateTotals()
+        Dim qtyTotal As Double = 0
         Me.totalQuantity = 0
         Me.totalAmount = 0
         Me.Label7.Text = Me.DataGridView1.RowCount.ToString
@@ -189,10 +190,12 @@ Class MainForm
             ' Column 8 is column 5 times column 7, formatted by a resource string. For example, 3
             ' × 2.5 gives 7.5. The amount total sums the formatted column 8 values, so it matches
             ' what is shown. Val turns blank or non-numeric cells into 0.
-            Me.totalQuantity = CLng(Me.totalQuantity + Val(Me.DataGridView1.Rows(i).Cells(5).Value))
+            qtyTotal += Val(Me.DataGridView1.Rows(i).Cells(5).Value)
             Me.DataGridView1.Rows(i).Cells(8).Value = Format(Val(Me.DataGridView1.Rows(i).Cells(5).Value) * Val(Me.DataGridView1.Rows(i).Cells(7).Value), ResourceStrings.GetString(34616))
             Me.totalAmount += Val(Me.DataGridView1.Rows(i).Cells(8).Value)
         Next
+        ' The quantity total is summed exactly and rounded only once, half away from zero.
+        Me.totalQuantity = CLng(Math.Round(qtyTotal, MidpointRounding.AwayFromZero))
         Me.Label8.Text = Me.totalQuantity.ToString
         Me.Label10.Text = Format(Me.totalAmount, ResourceStrings.GetString(34616))
     End Sub
@@ -209,6 +212,7 @@ Class MainForm
                 Dim dlg As New App.Dialogs.StartupDialog(ResourceStrings.GetString(34628) & code, ResourceStrings.GetString(12258))
                 If dlg.ShowDialog() = DialogResult.OK Then
                     Me.DataGridView1.Rows.RemoveAt(rowIndex)
+                    RecalculateTotals()
                 End If
             End If
         Catch ex As Exception

@@ -218,17 +218,19 @@ Partial Class MainForm
     ''' </summary>
     Private Sub RecalculateTotals()
         Dim lastRow, i As Integer
+        Dim qtyTotal As Double = 0
         totalQuantity = 0
         totalAmount = 0
         Label7.Text = DataGridView1.RowCount.ToString
         lastRow = DataGridView1.RowCount - 1
         For i = 0 To lastRow
-            ' totalQuantity is a Long, so each Double from Val is rounded as it is added: a lone
-            ' quantity of 2.5 gives 2. Blank or non-numeric cells count as 0.
-            totalQuantity += Val(DataGridView1.Rows.Item(i).Cells.Item(5).Value)
+            ' The quantities are summed exactly and rounded once after the loop, half away from
+            ' zero: a lone quantity of 2.5 gives 3. Blank or non-numeric cells count as 0.
+            qtyTotal += Val(DataGridView1.Rows.Item(i).Cells.Item(5).Value)
             DataGridView1.Rows.Item(i).Cells.Item(8).Value = Format(Val(DataGridView1.Rows.Item(i).Cells.Item(5).Value) * Val(DataGridView1.Rows.Item(i).Cells.Item(7).Value), ResourceStrings.ahak(34616))
             totalAmount += Val(DataGridView1.Rows.Item(i).Cells.Item(8).Value)
         Next
+        totalQuantity = CLng(Math.Round(qtyTotal, MidpointRounding.AwayFromZero))
         Label8.Text = totalQuantity.ToString
         Label10.Text = Format(totalAmount, ResourceStrings.ahak(34616))
     End Sub
@@ -247,6 +249,7 @@ Partial Class MainForm
                 confirm = New StartupDialog(ResourceStrings.ahak(34628) & itemName, ResourceStrings.ahak(12258))
                 If confirm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     DataGridView1.Rows.RemoveAt(rowIndex)
+                    RecalculateTotals()
                 End If
             End If
         Catch ex As Exception
