@@ -15,6 +15,7 @@ Namespace CustomerData
             Dim sql As String = ResourceStrings.GetString(51712)
             Dim command As New OleDbCommand(sql, connection)
             Dim reader As OleDbDataReader = command.ExecuteReader()
+            Try
             Dim index As Long = 0
             Dim hasRows As Boolean = reader.HasRows
             ' With no rows the array passed in is left untouched and False is returned.
@@ -33,6 +34,9 @@ Namespace CustomerData
                 reader.Close()
                 Return False
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function LoadFilteredKeys(ByRef keys As String(), ByVal filter As Object) As Boolean
@@ -103,6 +107,7 @@ Namespace CustomerData
             Dim sql As String = ResourceStrings.GetString(52118) & SqlText(key) & ResourceStrings.GetString(7784)
             Dim command As New OleDbCommand(sql, connection)
             Dim reader As OleDbDataReader = command.ExecuteReader()
+            Try
             If reader.Read() Then
                 ' Columns are read by position 0 to 9, so the query text must return them in this
                 ' order. CStr, CInt and CDate throw on a DBNull column.
@@ -122,6 +127,9 @@ Namespace CustomerData
                 reader.Close()
                 Return record
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function InsertCustomer(ByVal customer As Object) As Boolean

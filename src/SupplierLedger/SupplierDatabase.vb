@@ -20,6 +20,7 @@ Namespace SupplierLedger
             Dim sql As String = ResourceStrings.ahak(50006)
             Dim command As New OleDbCommand(sql, conn)
             Dim reader As OleDbDataReader = command.ExecuteReader()
+            Try
             Dim count As Long = 0
             If reader.HasRows Then
                 While reader.Read()
@@ -37,6 +38,9 @@ Namespace SupplierLedger
                 ' With no rows the caller's array is left as it was.
                 Return False
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function QueryByDateRange(startPicker As Object, endPicker As Object) As DataTable
@@ -62,7 +66,7 @@ Namespace SupplierLedger
                 table = data.Tables(CStr(tableName))
                 Return table
             Catch ex As Exception
-                Return table
+                Throw
             End Try
         End Function
 
@@ -88,6 +92,7 @@ Namespace SupplierLedger
             Dim sql As String = ResourceStrings.ahak(50322) & EscapeText(code) & ResourceStrings.ahak(7784)
             Dim command As New OleDbCommand(sql, conn)
             Dim reader As OleDbDataReader = command.ExecuteReader()
+            Try
             Dim hasRows As Boolean = reader.Read()
             ' Columns are read by position 0 to 9, so the select text must return them in this
             ' order.
@@ -108,6 +113,9 @@ Namespace SupplierLedger
                 reader.Close()
                 Return info
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function InsertSupplier(record As Object) As Boolean
