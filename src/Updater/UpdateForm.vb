@@ -141,8 +141,11 @@ Namespace Updater
                         End Try
                         创建目录(str_文件)
                         fs = File.Create(str_文件, 数据.Length - 1)
-                        fs.Write(数据, 0, 数据.Length)
-                        fs.Close()
+                        Try
+                            fs.Write(数据, 0, 数据.Length)
+                        Finally
+                            fs.Close()
+                        End Try
                         Label1.Text = "更新包下载完成"
                         Timer2.Enabled = True
                         Timer2.Interval = 1000
@@ -179,20 +182,24 @@ Namespace Updater
             my_ = New MySqlCommand(str_sql, en_通知)
             my_.Parameters.AddWithValue("@yyname", str_商品名)
             my_.Parameters.AddWithValue("@yyfilename", str_内容)
-            my_dr = my_.ExecuteReader
+            Try
+                my_dr = my_.ExecuteReader
+                Try
+                    If my_dr.Read() Then
+                        内容.Total = CLng(my_dr.GetValue(0))
+                        内容.Name = CStr(my_dr.GetValue(1))
+                        内容.Offset = CLng(my_dr.GetValue(2))
+                        内容.Prefix = CStr(my_dr.GetValue(3))
+                        内容.Suffix = CType(my_dr.GetValue(4), Byte())
+                        内容.Description = CStr(my_dr.GetValue(5))
+                    End If
+                Finally
+                    my_dr.Close()
+                End Try
+            Finally
+                my_.Dispose()
+            End Try
 
-            If my_dr.Read() Then
-                内容.Total = CLng(my_dr.GetValue(0))
-                内容.Name = CStr(my_dr.GetValue(1))
-                内容.Offset = CLng(my_dr.GetValue(2))
-                内容.Prefix = CStr(my_dr.GetValue(3))
-                内容.Suffix = CType(my_dr.GetValue(4), Byte())
-                内容.Description = CStr(my_dr.GetValue(5))
-                my_dr.Close()
-                Return 内容
-            End If
-
-            my_dr.Close()
             Return 内容
         End Function
 
@@ -246,6 +253,10 @@ Namespace Updater
             Try
                 Shell(Application.StartupPath & "\" & "更新文件".ToString() & "包.exe", vbNormalFocus, False)
             Catch ex As Exception
+                Dim msg_失败 As New WelcomeDialog("启动更新包失败", "提醒")
+                Me.Focus()
+                msg_失败.ShowDialog()
+                Exit Sub
             End Try
 
             End
@@ -264,6 +275,7 @@ Namespace Updater
         End Sub
 
         Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
+            bool_网络 = False
             If zt_接口.IsProviderOpen() Then
                 bool_网络 = True
                 Try
