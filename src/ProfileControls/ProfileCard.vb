@@ -20,7 +20,10 @@ Partial Class ProfileCard
         Set(ByVal value As Image)
             _NormalImage = value
             Me.Refresh()
-            Me.BackgroundImage = _NormalImage
+            ' NormalImage is shown only while Selected is False.
+            If Not _Selected Then
+                Me.BackgroundImage = _NormalImage
+            End If
         End Set
     End Property
 

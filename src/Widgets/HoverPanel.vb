@@ -23,8 +23,10 @@ Partial Class HoverPanel
         Set(ByVal value As System.Drawing.Image)
             _BaseImage = value
             Me.Refresh()
-            ' This shows BaseImage even while IsActive is True.
-            Me.BackgroundImage = _BaseImage
+            ' BaseImage is shown only while IsActive is False.
+            If Not _IsActive Then
+                Me.BackgroundImage = _BaseImage
+            End If
         End Set
     End Property
     '选中状态
