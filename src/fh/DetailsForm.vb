@@ -198,6 +198,11 @@ Friend Class DetailsForm
     ''' Runs on the UI thread, so the dropdowns can be touched here.
     ''' </summary>
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            Dim tip As WelcomeDialog = New WelcomeDialog(e.Error.Message, hh.ResourceStrings.GetString(3964))
+            tip.ShowDialog()
+            Return
+        End If
         MyTextBox4.Items.Clear()
         If bunad Then
             ' Index 0 is never shown. If a flag stays False, that dropdown is left empty.
@@ -287,10 +292,10 @@ Friend Class DetailsForm
         Me.MyTextBox6.Text = record.Language
         Me.MyTextBox7.Text = record.Encoding
         Me.MyTextBox8.Text = record.Culture
-        Me.MyTextBox9.Text = record.Opacity.ToString
-        Me.MyTextBox10.Text = record.Scale.ToString
-        Me.MyTextBox11.Text = record.Volume.ToString
-        Me.MyTextBox12.Text = record.Brightness.ToString
+        Me.MyTextBox9.Text = record.Opacity.ToString(System.Globalization.CultureInfo.InvariantCulture)
+        Me.MyTextBox10.Text = record.Scale.ToString(System.Globalization.CultureInfo.InvariantCulture)
+        Me.MyTextBox11.Text = record.Volume.ToString(System.Globalization.CultureInfo.InvariantCulture)
+        Me.MyTextBox12.Text = record.Brightness.ToString(System.Globalization.CultureInfo.InvariantCulture)
         Me.MyTextBox13.Text = record.Remark
         Me.MyTextBox14.Text = record.Token
     End Sub
