@@ -15,8 +15,8 @@ Partial Class BSForm
     Friend WithEvents helpMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents toolbarButton1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
-    Friend WithEvents imageButton1 As dz.ImageButton
-    Friend WithEvents imageButton2 As dz.ImageButton
+    Friend WithEvents imageButton1 As ImageButtons.ImageButton
+    Friend WithEvents imageButton2 As ImageButtons.ImageButton
     Friend WithEvents statusLabel2 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents statusWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents autoTimer As System.Windows.Forms.Timer

@@ -3,8 +3,8 @@ Namespace App3
         Inherits System.Windows.Forms.Form
 
         Friend WithEvents upgradeMenuItem As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents imageButton3 As dz.ImageButton
-        Friend WithEvents imageButton4 As dz.ImageButton
+        Friend WithEvents imageButton3 As ImageButtons.ImageButton
+        Friend WithEvents imageButton4 As ImageButtons.ImageButton
         Friend WithEvents toolbarSeparator1 As System.Windows.Forms.ToolStripSeparator
         Friend WithEvents toolbarButton2 As System.Windows.Forms.ToolStripButton
         Friend WithEvents toolbarSeparator2 As System.Windows.Forms.ToolStripSeparator

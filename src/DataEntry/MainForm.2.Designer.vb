@@ -27,7 +27,7 @@ Partial Class MainForm
         Me.清空ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-        Me.PngButton1 = New dz.ImageButton
+        Me.PngButton1 = New ImageButtons.ImageButton
         Me.MtSplitter1 = New LayoutHosts.Splitter3D
         Me.Splitter3 = New System.Windows.Forms.Splitter
         Me.Panel3 = New System.Windows.Forms.Panel

@@ -280,7 +280,7 @@ Partial Class MainForm
     End Sub
 
     Friend Shared Sub AssignImageButton1(ByVal target As Object, ByVal value As Object)
-        CType(target, MainForm).PngButton1 = CType(value, dz.ImageButton)
+        CType(target, MainForm).PngButton1 = CType(value, ImageButtons.ImageButton)
     End Sub
 
     Friend Shared Sub AssignThemedSplitter1(ByVal target As Object, ByVal value As Object)

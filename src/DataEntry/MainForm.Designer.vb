@@ -37,7 +37,7 @@ Partial Friend Class MainForm
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents Splitter2 As System.Windows.Forms.Splitter
     Friend WithEvents panel2 As System.Windows.Forms.Panel
-    Friend WithEvents pngButton1 As dz.ImageButton
+    Friend WithEvents pngButton1 As ImageButtons.ImageButton
     Friend WithEvents MyComboBox1 As ComboWidgets.SearchComboBox
     Friend WithEvents label15 As System.Windows.Forms.Label
     Friend WithEvents myTextBox5 As App.Controls3.CustomTextBox

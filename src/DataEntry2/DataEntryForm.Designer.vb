@@ -33,11 +33,11 @@ Partial Class DataEntryForm
         Me.MyTextBox6 = New SearchComboBox()
         Me.MyTextBox5 = New SearchComboBox()
         Me.MyTextBox4 = New SearchComboBox()
-        Me.PngButton5 = New dz.ImageButton()
-        Me.PngButton4 = New dz.ImageButton()
-        Me.PngButton3 = New dz.ImageButton()
-        Me.PngButton2 = New dz.ImageButton()
-        Me.PngButton1 = New dz.ImageButton()
+        Me.PngButton5 = New ImageButtons.ImageButton()
+        Me.PngButton4 = New ImageButtons.ImageButton()
+        Me.PngButton3 = New ImageButtons.ImageButton()
+        Me.PngButton2 = New ImageButtons.ImageButton()
+        Me.PngButton1 = New ImageButtons.ImageButton()
         Me.MyTextBox13 = New CustomTextBox()
         Me.Label14 = New System.Windows.Forms.Label()
         Me.MyTextBox14 = New SearchComboBox()
@@ -573,12 +573,12 @@ Partial Class DataEntryForm
     Friend WithEvents MyTextBox6 As SearchComboBox
     Friend WithEvents MyTextBox5 As SearchComboBox
     Friend WithEvents MyTextBox4 As SearchComboBox
-    Friend WithEvents PngButton5 As dz.ImageButton
+    Friend WithEvents PngButton5 As ImageButtons.ImageButton
     Friend WithEvents HintToolTip As System.Windows.Forms.ToolTip
-    Friend WithEvents PngButton4 As dz.ImageButton
-    Friend WithEvents PngButton3 As dz.ImageButton
-    Friend WithEvents PngButton2 As dz.ImageButton
-    Friend WithEvents PngButton1 As dz.ImageButton
+    Friend WithEvents PngButton4 As ImageButtons.ImageButton
+    Friend WithEvents PngButton3 As ImageButtons.ImageButton
+    Friend WithEvents PngButton2 As ImageButtons.ImageButton
+    Friend WithEvents PngButton1 As ImageButtons.ImageButton
     Friend WithEvents MyTextBox13 As CustomTextBox
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents MyTextBox14 As SearchComboBox

@@ -1,4 +1,4 @@
-Namespace dz
+Namespace ImageButtons
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ImageButton
     Inherits System.Windows.Forms.UserControl

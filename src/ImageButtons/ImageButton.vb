@@ -1,4 +1,4 @@
-Namespace dz
+Namespace ImageButtons
 
 Friend Class ImageButton
 

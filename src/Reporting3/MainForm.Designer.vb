@@ -41,7 +41,7 @@ Partial Class MainForm
         Me.MyTextBox3 = New Global.App.Controls3.CustomTextBox()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.MyComboBox1 = New Global.ComboWidgets.SearchComboBox()
-        Me.PngButton1 = New Global.dz.ImageButton()
+        Me.PngButton1 = New Global.ImageButtons.ImageButton()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.MyTextBox2 = New Global.App.Controls3.CustomTextBox()
         Me.Label1 = New System.Windows.Forms.Label()
@@ -501,7 +501,7 @@ Partial Class MainForm
     Friend WithEvents MyTextBox3 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents MyComboBox1 As Global.ComboWidgets.SearchComboBox
-    Friend WithEvents PngButton1 As Global.dz.ImageButton
+    Friend WithEvents PngButton1 As Global.ImageButtons.ImageButton
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents MyTextBox2 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label

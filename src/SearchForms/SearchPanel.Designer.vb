@@ -28,7 +28,7 @@ Partial Class SearchPanel
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.MyTextBox1 = New Global.App.Controls3.CustomTextBox()
         Me.Panel1 = New System.Windows.Forms.Panel()
-        Me.PngButton1 = New Global.dz.ImageButton()
+        Me.PngButton1 = New Global.ImageButtons.ImageButton()
         Me.HelpTip = New System.Windows.Forms.ToolTip(Me.components)
         Me.Panel3.SuspendLayout()
         Me.Panel1.SuspendLayout()
@@ -119,7 +119,7 @@ Partial Class SearchPanel
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents MyTextBox1 As Global.App.Controls3.CustomTextBox
-    Friend WithEvents PngButton1 As Global.dz.ImageButton
+    Friend WithEvents PngButton1 As Global.ImageButtons.ImageButton
     Friend WithEvents HelpTip As System.Windows.Forms.ToolTip
 End Class
 End Namespace

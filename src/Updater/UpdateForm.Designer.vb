@@ -35,7 +35,7 @@ Namespace Updater
             Me.MyPanel4 = New App.Ui.Panels.DoubleBufferedPanel()
             Me.ProgressBar1 = New System.Windows.Forms.ProgressBar()
             Me.Label1 = New System.Windows.Forms.Label()
-            Me.PngButton1 = New dz.ImageButton()
+            Me.PngButton1 = New ImageButtons.ImageButton()
             Me.MyPanel2 = New App.Ui.Panels.DoubleBufferedPanel()
             Me.CommandLink1 = New eg.CommandLinkButton()
             Me.BackgroundWorker3 = New System.ComponentModel.BackgroundWorker()
@@ -180,7 +180,7 @@ Namespace Updater
         Friend WithEvents MyPanel4 As App.Ui.Panels.DoubleBufferedPanel
         Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
         Friend WithEvents Label1 As System.Windows.Forms.Label
-        Friend WithEvents PngButton1 As dz.ImageButton
+        Friend WithEvents PngButton1 As ImageButtons.ImageButton
         Friend WithEvents CommandLink1 As eg.CommandLinkButton
         Friend WithEvents BackgroundWorker3 As System.ComponentModel.BackgroundWorker
     End Class

@@ -25,11 +25,11 @@ Partial Class DetailsForm
         Me.Panel11 = New System.Windows.Forms.Panel()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-        Me.PngButton5 = New Global.dz.ImageButton()
-        Me.PngButton4 = New Global.dz.ImageButton()
-        Me.PngButton3 = New Global.dz.ImageButton()
-        Me.PngButton2 = New Global.dz.ImageButton()
-        Me.PngButton1 = New Global.dz.ImageButton()
+        Me.PngButton5 = New Global.ImageButtons.ImageButton()
+        Me.PngButton4 = New Global.ImageButtons.ImageButton()
+        Me.PngButton3 = New Global.ImageButtons.ImageButton()
+        Me.PngButton2 = New Global.ImageButtons.ImageButton()
+        Me.PngButton1 = New Global.ImageButtons.ImageButton()
         Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker()
         Me.BackgroundWorker2 = New System.ComponentModel.BackgroundWorker()
         Me.BackgroundWorker3 = New System.ComponentModel.BackgroundWorker()
@@ -563,11 +563,11 @@ Partial Class DetailsForm
     Friend WithEvents MyTextBox6 As Global.ComboWidgets.SearchComboBox
     Friend WithEvents MyTextBox5 As Global.ComboWidgets.SearchComboBox
     Friend WithEvents MyTextBox4 As Global.ComboWidgets.SearchComboBox
-    Friend WithEvents PngButton5 As Global.dz.ImageButton
-    Friend WithEvents PngButton4 As Global.dz.ImageButton
-    Friend WithEvents PngButton3 As Global.dz.ImageButton
-    Friend WithEvents PngButton2 As Global.dz.ImageButton
-    Friend WithEvents PngButton1 As Global.dz.ImageButton
+    Friend WithEvents PngButton5 As Global.ImageButtons.ImageButton
+    Friend WithEvents PngButton4 As Global.ImageButtons.ImageButton
+    Friend WithEvents PngButton3 As Global.ImageButtons.ImageButton
+    Friend WithEvents PngButton2 As Global.ImageButtons.ImageButton
+    Friend WithEvents PngButton1 As Global.ImageButtons.ImageButton
     Friend WithEvents MyTextBox13 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents MyTextBox14 As Global.ComboWidgets.SearchComboBox

@@ -31,7 +31,7 @@ Partial Friend Class MainForm
         Me.MyTextBox3 = New App.Controls3.CustomTextBox()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.MyComboBox1 = New ComboWidgets.SearchComboBox()
-        Me.PngButton1 = New dz.ImageButton()
+        Me.PngButton1 = New ImageButtons.ImageButton()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.MyTextBox2 = New App.Controls3.CustomTextBox()
         Me.Label1 = New System.Windows.Forms.Label()
@@ -505,7 +505,7 @@ Partial Friend Class MainForm
     Friend WithEvents MyTextBox2 As App.Controls3.CustomTextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents PngButton1 As dz.ImageButton
+    Friend WithEvents PngButton1 As ImageButtons.ImageButton
     Friend WithEvents MyComboBox1 As ComboWidgets.SearchComboBox
     Friend WithEvents MyTextBox3 As App.Controls3.CustomTextBox
     Friend WithEvents Label3 As System.Windows.Forms.Label

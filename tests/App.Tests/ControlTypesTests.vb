@@ -77,7 +77,7 @@ Public Class ControlTypesTests
     <Fact>
     Public Sub ImageButtonClickOnItsChildrenReachesTheFormsHandlers()
         Using form As New Form()
-            Dim button As New dz.ImageButton()
+            Dim button As New ImageButtons.ImageButton()
             form.Controls.Add(button)
             Dim clicks As Integer = 0
             Dim mouseClicks As New List(Of Point)

@@ -70,7 +70,7 @@ Partial Class ConfigForm
         Me.Label7 = New System.Windows.Forms.Label()
         Me.Splitter1 = New System.Windows.Forms.Splitter()
         Me.Splitter2 = New System.Windows.Forms.Splitter()
-        Me.PngButton1 = New Global.dz.ImageButton()
+        Me.PngButton1 = New Global.ImageButtons.ImageButton()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.Panel3.SuspendLayout()

@@ -469,7 +469,7 @@ Partial Friend Class ConfigForm
     End Sub
 
     Friend Shared Sub AssignPngButton1(o As Object, b As Object)
-        CType(o, ConfigForm).PngButton1 = CType(b, dz.ImageButton)
+        CType(o, ConfigForm).PngButton1 = CType(b, ImageButtons.ImageButton)
     End Sub
 
     Friend Shared Sub AssignPanel2(o As Object, b As Object)

@@ -80,7 +80,7 @@ Partial Class ConfigForm
     Friend WithEvents Label26 As System.Windows.Forms.Label
     Friend WithEvents Label25 As System.Windows.Forms.Label
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
-    Friend WithEvents PngButton1 As dz.ImageButton
+    Friend WithEvents PngButton1 As ImageButtons.ImageButton
 
     Private _loadingState As Object
     Private _itemsBuffer As Object

@@ -6,7 +6,7 @@ Partial Friend Class ConfigForm
     Private Sub InitializeComponent()
         Me._resource = New System.ComponentModel.Container()
         Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker()
-        Me.PngButton1 = New Global.dz.ImageButton()
+        Me.PngButton1 = New Global.ImageButtons.ImageButton()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.Splitter2 = New System.Windows.Forms.Splitter()
         Me.Panel2 = New System.Windows.Forms.Panel()

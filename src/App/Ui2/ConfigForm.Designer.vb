@@ -56,7 +56,7 @@ Partial Friend Class ConfigForm
     Friend WithEvents MyTextBox6 As Global.App.Controls3.CustomTextBox
     Friend WithEvents MyTextBox5 As Global.App.Controls3.CustomTextBox
     Friend WithEvents Label7 As System.Windows.Forms.Label
-    Friend WithEvents PngButton1 As Global.dz.ImageButton
+    Friend WithEvents PngButton1 As Global.ImageButtons.ImageButton
     Private _cachedSource As Object
     Private _cachedTarget As Object
     Private _hasCachedSource As Boolean

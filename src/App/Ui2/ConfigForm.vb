@@ -223,7 +223,7 @@ Partial Friend Class ConfigForm
     End Sub
 
     Friend Shared Sub SetPngButton1(ByVal e As Object, ByVal o As Object)
-        CType(e, ConfigForm).PngButton1 = CType(o, dz.ImageButton)
+        CType(e, ConfigForm).PngButton1 = CType(o, ImageButtons.ImageButton)
     End Sub
 
     Friend Shared Sub SetButton1(ByVal e As Object, ByVal o As Object)
@@ -551,15 +551,15 @@ Partial Friend Class ConfigForm
     ''' at the cast.
     ''' </summary>
     Friend Shared Sub LoadPictureImage(ByVal e As Object, ByVal o As Object)
-        CType(e, dz.ImageButton).FocusedImage = (CType(o, Image))
+        CType(e, ImageButtons.ImageButton).FocusedImage = (CType(o, Image))
     End Sub
 
     Friend Shared Sub SetPictureCaption(ByVal e As Object, ByVal o As Object)
-        CType(e, dz.ImageButton).Caption = (CType(o, String))
+        CType(e, ImageButtons.ImageButton).Caption = (CType(o, String))
     End Sub
 
     Friend Shared Sub LoadPictureBitmap(ByVal e As Object, ByVal o As Object)
-        CType(e, dz.ImageButton).HoverImage = (CType(o, Image))
+        CType(e, ImageButtons.ImageButton).HoverImage = (CType(o, Image))
     End Sub
 
 End Class

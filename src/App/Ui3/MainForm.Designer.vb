@@ -35,11 +35,11 @@ Partial Class MainForm
         Me.MyTextBox6 = New ComboWidgets.SearchComboBox()
         Me.MyTextBox5 = New ComboWidgets.SearchComboBox()
         Me.MyTextBox4 = New ComboWidgets.SearchComboBox()
-        Me.PngButton5 = New dz.ImageButton()
-        Me.PngButton4 = New dz.ImageButton()
-        Me.PngButton3 = New dz.ImageButton()
-        Me.PngButton2 = New dz.ImageButton()
-        Me.PngButton1 = New dz.ImageButton()
+        Me.PngButton5 = New ImageButtons.ImageButton()
+        Me.PngButton4 = New ImageButtons.ImageButton()
+        Me.PngButton3 = New ImageButtons.ImageButton()
+        Me.PngButton2 = New ImageButtons.ImageButton()
+        Me.PngButton1 = New ImageButtons.ImageButton()
         Me.MyTextBox13 = New App.Controls3.CustomTextBox()
         Me.Label14 = New System.Windows.Forms.Label()
         Me.MyTextBox14 = New ComboWidgets.SearchComboBox()
@@ -577,11 +577,11 @@ Partial Class MainForm
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents Button2 As System.Windows.Forms.Button
-    Friend WithEvents PngButton1 As dz.ImageButton
-    Friend WithEvents PngButton5 As dz.ImageButton
-    Friend WithEvents PngButton4 As dz.ImageButton
-    Friend WithEvents PngButton3 As dz.ImageButton
-    Friend WithEvents PngButton2 As dz.ImageButton
+    Friend WithEvents PngButton1 As ImageButtons.ImageButton
+    Friend WithEvents PngButton5 As ImageButtons.ImageButton
+    Friend WithEvents PngButton4 As ImageButtons.ImageButton
+    Friend WithEvents PngButton3 As ImageButtons.ImageButton
+    Friend WithEvents PngButton2 As ImageButtons.ImageButton
     Friend WithEvents MyTextBox8 As ComboWidgets.SearchComboBox
     Friend WithEvents MyTextBox7 As ComboWidgets.SearchComboBox
     Friend WithEvents MyTextBox6 As ComboWidgets.SearchComboBox

@@ -37,7 +37,7 @@ Partial Class RegistrationForm
         Me.MyTextBox2 = New App.Controls3.CustomTextBox()
         Me.Timer3 = New System.Windows.Forms.Timer(Me.components)
         Me.pictureBox2 = New System.Windows.Forms.PictureBox()
-        Me.PngButton1 = New dz.ImageButton()
+        Me.PngButton1 = New ImageButtons.ImageButton()
         Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker()
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.LinkLabel1 = New System.Windows.Forms.LinkLabel()
@@ -262,7 +262,7 @@ Partial Class RegistrationForm
     Friend WithEvents MyTextBox2 As App.Controls3.CustomTextBox
     Friend WithEvents Timer3 As System.Windows.Forms.Timer
     Private WithEvents pictureBox2 As System.Windows.Forms.PictureBox
-    Friend WithEvents PngButton1 As dz.ImageButton
+    Friend WithEvents PngButton1 As ImageButtons.ImageButton
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
