@@ -11,13 +11,13 @@ Partial Friend Class ConfigForm
         If Not e Then
             Return
         End If
-        Dim ow As App.Settings.SessionDefaults = New App.Settings.SessionDefaults()
+        Dim defaults As App.Settings.SessionDefaults = New App.Settings.SessionDefaults()
         ' The lookup is keyed by TextBox11, TextBox12 and ComboBox1 to ComboBox4. ApplyEditorState
         ' uses the same six keys.
-        ow = CType(Tokens.DataAccess15.ReadRecordWithArgs(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text), App.Settings.SessionDefaults)
-        MyTextBox14.Text = CStr(ow.Opacity)
-        MyTextBox15.Text = CStr(ow.Scale)
-        MyTextBox16.Text = CStr(ow.Volume)
+        defaults = CType(Tokens.DataAccess15.ReadRecordWithArgs(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text), App.Settings.SessionDefaults)
+        MyTextBox14.Text = CStr(defaults.Opacity)
+        MyTextBox15.Text = CStr(defaults.Scale)
+        MyTextBox16.Text = CStr(defaults.Volume)
     End Sub
 
     ''' <summary>
@@ -41,12 +41,12 @@ Partial Friend Class ConfigForm
     ''' finds none. Each failed check shows a message and returns before anything is saved.
     ''' </summary>
     Private Sub ApplyEditorState(o As Object, e As EventArgs) Handles Button2.Click
-        Dim ow As App.Settings.SessionDefaults = New App.Settings.SessionDefaults()
-        ow = CType(Tokens.DataAccess15.ReadRecordWithArgs(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text), App.Settings.SessionDefaults)
+        Dim defaults As App.Settings.SessionDefaults = New App.Settings.SessionDefaults()
+        defaults = CType(Tokens.DataAccess15.ReadRecordWithArgs(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text), App.Settings.SessionDefaults)
 
         ' An empty Locale from the lookup means no record matched the six keys. The create branch
-        ' below copies its fields from ow, so the method stops here.
-        Dim hasLocale As Boolean = CompareStrings(ow.Locale, "", False) <> 0
+        ' below copies its fields from defaults, so the method stops here.
+        Dim hasLocale As Boolean = CompareStrings(defaults.Locale, "", False) <> 0
         If Not hasLocale Then
             Dim noLocale As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36372), Resources2.ResourceStrings.GetString(3964))
             noLocale.ShowDialog()
@@ -90,7 +90,7 @@ Partial Friend Class ConfigForm
 
         ' The confirmation text is built from TextBox1, TextBox17, TextBox6, TextBox18 and
         ' ComboBox4, joined with resource separators.
-        Using nn As New App.Dialogs.StartupDialog(CStr(String.Concat(New String() {
+        Using confirm As New App.Dialogs.StartupDialog(CStr(String.Concat(New String() {
                             MyTextBox1.Text,
                             Resources2.ResourceStrings.GetString(7790),
                             MyTextBox17.Text,
@@ -102,79 +102,79 @@ Partial Friend Class ConfigForm
                             MyComboBox4.Text
                             })), Resources2.ResourceStrings.GetString(12258))
         ' Any result other than OK, including closing the dialog, returns without saving.
-        Dim confirmed As Boolean = nn.ShowDialog() = DialogResult.OK
+        Dim confirmed As Boolean = confirm.ShowDialog() = DialogResult.OK
         If Not confirmed Then
             Exit Sub
         End If
 
-        Dim be As New bm.WorkerResult()
-        be.Key1 = MyTextBox1.Text
-        be.Key2 = MyTextBox2.Text
-        be.Key3 = MyTextBox3.Text
-        be.Key4 = MyTextBox4.Text
-        be.Key5 = MyTextBox5.Text
-        be.Key6 = MyTextBox6.Text
+        Dim outgoing As New bm.WorkerResult()
+        outgoing.Key1 = MyTextBox1.Text
+        outgoing.Key2 = MyTextBox2.Text
+        outgoing.Key3 = MyTextBox3.Text
+        outgoing.Key4 = MyTextBox4.Text
+        outgoing.Key5 = MyTextBox5.Text
+        outgoing.Key6 = MyTextBox6.Text
         ' Remaining stock on the source record is on-hand minus outgoing. For example, 50 on hand
         ' with 20 going out saves 30. The check on TextBox7 against TextBox17 above keeps this
         ' from going negative.
-        be.Amount1 = Val(MyTextBox7.Text) - Val(MyTextBox17.Text)
+        outgoing.Amount1 = Val(MyTextBox7.Text) - Val(MyTextBox17.Text)
         ' The source is saved before the target is looked up, so a failure here stops with nothing
         ' written to the target.
-        Dim ws As Boolean = DataAccess6.AccessDataGateway.SaveRecordAmount(be)
-        If Not ws Then
+        Dim saved As Boolean = DataAccess6.AccessDataGateway.SaveRecordAmount(outgoing)
+        If Not saved Then
             Dim saveFailed As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36242), Resources2.ResourceStrings.GetString(3964))
             saveFailed.ShowDialog()
             Exit Sub
         End If
 
-        Dim yh As New bm.WorkerResult()
+        Dim incoming As New bm.WorkerResult()
         ' This uses the same six keys as the first lookup, but goes through InvokeLateBoundAlt and
         ' is cast to bm.WorkerResult. An empty Locale on the result means no target record
         ' matched.
-        yh = CType(DataAccess6.AccessDataGateway.LoadRecordFromFields(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text), bm.WorkerResult)
-        Dim found As Boolean = CompareStrings(yh.Key1, "", False) <> 0
+        incoming = CType(DataAccess6.AccessDataGateway.LoadRecordFromFields(MyTextBox11.Text, MyTextBox12.Text, MyComboBox1.Text, MyComboBox2.Text, MyComboBox3.Text, MyComboBox4.Text), bm.WorkerResult)
+        Dim found As Boolean = CompareStrings(incoming.Key1, "", False) <> 0
         If found Then
             ' This adds the TextBox18 quantity, not the outgoing TextBox17 one. A target holding
             ' 10 with 25 entered becomes 35.
-            yh.Amount1 = yh.Amount1 + Val(MyTextBox18.Text)
-            Dim updated As Boolean = DataAccess6.AccessDataGateway.SaveRecordAmount(yh)
+            incoming.Amount1 = incoming.Amount1 + Val(MyTextBox18.Text)
+            Dim updated As Boolean = DataAccess6.AccessDataGateway.SaveRecordAmount(incoming)
             If updated Then
                 Dim done As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36228), Resources2.ResourceStrings.GetString(3964))
                 done.ShowDialog()
                 Me.DialogResult = DialogResult.OK
             Else
-                be.Amount1 = Val(MyTextBox7.Text)
-                DataAccess6.AccessDataGateway.SaveRecordAmount(be)
+                outgoing.Amount1 = Val(MyTextBox7.Text)
+                DataAccess6.AccessDataGateway.SaveRecordAmount(outgoing)
                 Dim updateFailed As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36242), Resources2.ResourceStrings.GetString(3964))
                 updateFailed.ShowDialog()
             End If
         Else
-            ' No target matched, so the new record takes every descriptive field from ow. Only the
+            ' No target matched, so the new record takes every descriptive field from defaults. Only the
             ' amount comes from TextBox18.
-            yh.Key1 = ow.Locale
-            yh.Key2 = ow.Currency
-            yh.Key3 = ow.TimeZone
-            yh.Key4 = ow.Language
-            yh.Key5 = ow.Encoding
-            yh.Amount1 = Val(MyTextBox18.Text)
-            yh.Key6 = ow.Culture
-            yh.Amount2 = ow.Opacity
-            yh.Amount3 = ow.Scale
-            yh.Amount4 = ow.Volume
-            yh.Text1 = ow.Theme
-            yh.Text2 = ow.Region
-            yh.Amount5 = ow.Brightness
-            yh.Text4 = ow.Remark
+            incoming.Key1 = defaults.Locale
+            incoming.Key2 = defaults.Currency
+            incoming.Key3 = defaults.TimeZone
+            incoming.Key4 = defaults.Language
+            incoming.Key5 = defaults.Encoding
+            incoming.Amount1 = Val(MyTextBox18.Text)
+            incoming.Key6 = defaults.Culture
+            incoming.Amount2 = defaults.Opacity
+            incoming.Amount3 = defaults.Scale
+            incoming.Amount4 = defaults.Volume
+            incoming.Text1 = defaults.Theme
+            incoming.Text2 = defaults.Region
+            incoming.Amount5 = defaults.Brightness
+            incoming.Text4 = defaults.Remark
             ' New records are written through IsReady, while existing targets are written through
             ' IsTrue.
-            Dim created As Boolean = DataAccess6.AccessDataGateway.InsertRecord(yh)
+            Dim created As Boolean = DataAccess6.AccessDataGateway.InsertRecord(incoming)
             If created Then
                 Dim done As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36228), Resources2.ResourceStrings.GetString(3964))
                 done.ShowDialog()
                 Me.DialogResult = DialogResult.OK
             Else
-                be.Amount1 = Val(MyTextBox7.Text)
-                DataAccess6.AccessDataGateway.SaveRecordAmount(be)
+                outgoing.Amount1 = Val(MyTextBox7.Text)
+                DataAccess6.AccessDataGateway.SaveRecordAmount(outgoing)
                 Dim createFailed As New App.Ui.WelcomeDialog(Resources2.ResourceStrings.GetString(36242), Resources2.ResourceStrings.GetString(3964))
                 createFailed.ShowDialog()
             End If
