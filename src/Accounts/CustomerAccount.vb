@@ -32,19 +32,19 @@ Class CustomerAccount
     ''' Builds one &lt;客户&gt; element with its child tags in a fixed order.
     ''' </summary>
     Public Function BuildSummary() As String
-        ' Prefixing "" turns a Nothing string into "" so ToString cannot throw. The date and
+        ' Prefixing "" turns a Nothing string into "". The date and
         ' balance follow the current culture.
         Dim xmlstr As String = "<客户>" &
             "<序号>" & SerialNumber.ToString() & "</序号>" &
-            "<客户名称>" & System.Security.SecurityElement.Escape((CType("" & KeHuMingCheng, String)).ToString()) & "</客户名称>" &
-            "<客户编码>" & System.Security.SecurityElement.Escape((CType("" & KeHuBianMa, String)).ToString()) & "</客户编码>" &
-            "<联系人姓名>" & System.Security.SecurityElement.Escape((CType("" & LianXiRenXingMing, String)).ToString()) & "</联系人姓名>" &
-            "<联系人电话>" & System.Security.SecurityElement.Escape((CType("" & LianXiRenDianHua, String)).ToString()) & "</联系人电话>" &
-            "<客户地址>" & System.Security.SecurityElement.Escape((CType("" & Address, String)).ToString()) & "</客户地址>" &
-            "<其它联系方式>" & System.Security.SecurityElement.Escape((CType("" & QiTaLianXiFangShi, String)).ToString()) & "</其它联系方式>" &
+            "<客户名称>" & System.Security.SecurityElement.Escape("" & KeHuMingCheng) & "</客户名称>" &
+            "<客户编码>" & System.Security.SecurityElement.Escape("" & KeHuBianMa) & "</客户编码>" &
+            "<联系人姓名>" & System.Security.SecurityElement.Escape("" & LianXiRenXingMing) & "</联系人姓名>" &
+            "<联系人电话>" & System.Security.SecurityElement.Escape("" & LianXiRenDianHua) & "</联系人电话>" &
+            "<客户地址>" & System.Security.SecurityElement.Escape("" & Address) & "</客户地址>" &
+            "<其它联系方式>" & System.Security.SecurityElement.Escape("" & QiTaLianXiFangShi) & "</其它联系方式>" &
             "<开户日期>" & OpenDate.ToString() & "</开户日期>" &
             "<余额>" & Balance.ToString() & "</余额>" &
-            "<备注>" & System.Security.SecurityElement.Escape((CType("" & Remarks, String)).ToString()) & "</备注>" &
+            "<备注>" & System.Security.SecurityElement.Escape("" & Remarks) & "</备注>" &
         "</客户>"
         Return xmlstr
     End Function
