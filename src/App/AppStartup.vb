@@ -442,7 +442,7 @@ Friend Module AppStartup
     ''' Copies source over target and leaves source in place. A missing or zero-length source makes
     ''' this return before target is touched.
     ''' </summary>
-    Public Sub MoveFile(source As Object, target As Object)
+    Public Sub ReplaceWithCopy(source As Object, target As Object)
         Dim sourceMissing As Boolean
         sourceMissing = Not IsLargeFileCheck(source)
         If sourceMissing Then

@@ -34,7 +34,7 @@ Friend Class RepairForm
                 End Try
                 Try
                     ' 备份数据库
-                    AppStartup.MoveFile(mdbPath, strResult)
+                    AppStartup.ReplaceWithCopy(mdbPath, strResult)
                 Catch ex As Exception
                     Dim backupError As New WelcomeDialog("", "提示")
                     backupError.ShowDialog()

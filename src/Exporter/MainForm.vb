@@ -63,7 +63,7 @@ Friend Class MainForm
                     Catch ex As Exception
                     End Try
                     Try
-                        AppStartup.MoveFile(dbPath, .FileName)
+                        AppStartup.ReplaceWithCopy(dbPath, .FileName)
                         doneDialog = New WelcomeDialog("导出成功", "提示")
                         doneDialog.ShowDialog()
                     Catch ex As Exception

@@ -18,19 +18,19 @@ Class MainForm
             backupPath = Application.StartupPath & ResourceStrings.GetString(37940) & Format(Now.Year, "0000") & Format(Now.Month, "00") & Format(Now.Day, "00") & count.ToString() & ResourceStrings.GetString(37222)
         End While
 
-        ' When checked, the live database is moved to the dated backup path before the user picks
+        ' When checked, the live database is copied to the dated backup path before the user picks
         ' a file; otherwise it is deleted, with a copy kept only until the chosen file is in place.
         If CheckBox2.Checked Then
-            ' Nothing is moved or deleted unless this connection attempt succeeds; otherwise only
+            ' Nothing is copied or deleted unless this connection attempt succeeds; otherwise only
             ' the dialog below is shown.
             If AppStartup.Database.TryConnect(dataPath, password) Then
                 AppStartup.Database.CanConnect()
                 CrystalButton1.Enabled = False
                 CrystalButton1.Text = ResourceStrings.GetString(37234)
                 Try
-                    ' If moving the live database aside fails, the handler returns before the file
+                    ' If copying the live database aside fails, the handler returns before the file
                     ' picker opens.
-                    AppStartup.MoveFile(dataPath, backupPath)
+                    AppStartup.ReplaceWithCopy(dataPath, backupPath)
                 Catch ex As Exception
                     Dim failDialog As New WelcomeDialog(ResourceStrings.GetString(37246), ResourceStrings.GetString(3964))
                     failDialog.ShowDialog()
@@ -54,7 +54,7 @@ Class MainForm
                     Catch ex As Exception
                         ' Makes up to 100 more delete attempts, calling CanConnect and pumping
                         ' messages before each; after the last failure it still goes on to the
-                        ' move below.
+                        ' copy below.
                         Dim tries As Long = 0
                         While tries < 100
                             AppStartup.Database.CanConnect()
@@ -68,13 +68,13 @@ Class MainForm
                         End While
                     End Try
                     Try
-                        AppStartup.MoveFile(openDialog.FileName, dataPath)
+                        AppStartup.ReplaceWithCopy(openDialog.FileName, dataPath)
                         Me.Focus()
                         Dim okDialog As New WelcomeDialog(ResourceStrings.GetString(38028), ResourceStrings.GetString(3964))
                         okDialog.ShowDialog()
                     Catch ex As Exception
                         Try
-                            AppStartup.MoveFile(backupPath, dataPath)
+                            AppStartup.ReplaceWithCopy(backupPath, dataPath)
                         Catch restoreEx As Exception
                         End Try
                         Me.Focus()
@@ -85,7 +85,7 @@ Class MainForm
                 CrystalButton1.Enabled = True
                 ' Must match the caption set in the designer.
                 CrystalButton1.Text = "获取"
-                ' Reconnects whether the user cancelled, the move failed or the restore succeeded.
+                ' Reconnects whether the user cancelled, the copy failed or the restore succeeded.
                 AppStartup.Database.TryConnect(dataPath, password)
             Else
                 Dim pc As New WelcomeDialog(ResourceStrings.GetString(37272), ResourceStrings.GetString(3964))
@@ -110,14 +110,14 @@ Class MainForm
                     Catch ex As Exception
                     End Try
                     Try
-                        AppStartup.MoveFile(openDialog.FileName, dataPath)
+                        AppStartup.ReplaceWithCopy(openDialog.FileName, dataPath)
                         Me.Focus()
                         Dim okDialog As New WelcomeDialog(ResourceStrings.GetString(38028), ResourceStrings.GetString(3964))
                         okDialog.ShowDialog()
                     Catch ex As Exception
                         Try
                             If Not System.IO.File.Exists(dataPath) AndAlso System.IO.File.Exists(backupPath) Then
-                                AppStartup.MoveFile(backupPath, dataPath)
+                                AppStartup.ReplaceWithCopy(backupPath, dataPath)
                             End If
                         Catch restoreEx As Exception
                         End Try

@@ -22,7 +22,7 @@ Namespace LoadingDisplay
             End Try
 
             Try
-                App.AppStartup.MoveFile(str, mf)
+                App.AppStartup.ReplaceWithCopy(str, mf)
             Catch ex As Exception
             End Try
 
