@@ -91,6 +91,6 @@ Partial Class ConfigForm
     Private _isEnabled As Boolean
     Private _keyNames As Object
     Private _isDirty As Boolean
-    Private _isClosing As Boolean
+    Private _listsLoaded As Boolean
 End Class
 End Namespace

@@ -3,11 +3,11 @@ Partial Friend Class ConfigForm
     Inherits ae.BaseForm
     ''' <summary>
     ''' Refreshes the three figures from the record matching the current keys, but only while
-    ''' _isClosing is set. Otherwise it returns without reading any control.
+    ''' _listsLoaded is set. Otherwise it returns without reading any control.
     ''' </summary>
-    Private Sub RunStateMachine()
+    Private Sub RefreshTargetFigures()
 
-        Dim e As Boolean = _isClosing
+        Dim e As Boolean = _listsLoaded
         If Not e Then
             Return
         End If
@@ -22,18 +22,18 @@ Partial Friend Class ConfigForm
 
     ''' <summary>
     ''' Refresh, save and reload all call the same guarded refresh, so each does nothing while
-    ''' _isClosing is False.
+    ''' _listsLoaded is False.
     ''' </summary>
     Private Sub OnRefreshRequested(o As Object, e As EventArgs)
-        RunStateMachine()
+        RefreshTargetFigures()
     End Sub
 
     Private Sub OnSaveRequested(o As Object, e As EventArgs)
-        RunStateMachine()
+        RefreshTargetFigures()
     End Sub
 
     Private Sub OnReloadRequested(o As Object, e As EventArgs)
-        RunStateMachine()
+        RefreshTargetFigures()
     End Sub
     ''' <summary>
     ''' Validates the entered quantities, asks for confirmation, then books the outgoing quantity on

@@ -48,7 +48,7 @@ Partial Friend Class ConfigForm
         MyComboBox2.Text = r.Key4
         MyComboBox3.Text = r.Key5
         ' Setting this text raises OnComboBox4Changed, which sets Label26 and calls
-        ' RunStateMachine during load.
+        ' RefreshTargetFigures during load.
         MyComboBox4.Text = r.Key6
         Label25.Text = r.Key6
         Label26.Text = r.Key6
@@ -62,7 +62,7 @@ Partial Friend Class ConfigForm
 
     Private Sub OnComboBox4Changed(sender As Object, e As EventArgs) Handles MyComboBox4.TextChanged
         Label26.Text = MyComboBox4.Text
-        RunStateMachine()
+        RefreshTargetFigures()
     End Sub
 
     ''' <summary>
@@ -112,9 +112,9 @@ Partial Friend Class ConfigForm
             Next
         End If
 
-        ' Set before RunStateMachine so that call sees the lists as filled.
-        _isClosing = True
-        RunStateMachine()
+        ' Set before RefreshTargetFigures so that call sees the lists as filled.
+        _listsLoaded = True
+        RefreshTargetFigures()
     End Sub
 
 End Class
