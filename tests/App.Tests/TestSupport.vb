@@ -18,6 +18,15 @@ Friend Module TestSupport
     ' The stock row the price × quantity dialog (Estimator.EstimateForm) checks a quantity against.
     Friend ReadOnly StockRow As FieldInfo = GetType(Estimator.EstimateForm).GetField("drr", BindingFlags.Instance Or BindingFlags.NonPublic)
 
+    ''' <summary>
+    ''' Mono's DataGridView can now and then throw from its own layout code, on a resize message
+    ''' that reaches a grid whose columns have changed. With no handler Mono answers that with a
+    ''' modal exception dialog, which would stop the run; this handler writes it out instead.
+    ''' </summary>
+    Sub New()
+        AddHandler Application.ThreadException, Sub(sender, e) Console.WriteLine(e.Exception)
+    End Sub
+
     Friend ReadOnly Property Gateway As App.Data2.DatabaseGateway
         Get
             Return CType(AppStartup.Database, App.Data2.DatabaseGateway)
