@@ -88,7 +88,7 @@ Friend Class OleDbHelper
 
         connection = App.AppStartup.dtz.GetOleDbConnection()
 
-        sql = Resources2.ResourceStrings.ahak(61760) & QuoteText(key) & Resources2.ResourceStrings.ahak(23868)
+        sql = Resources2.ResourceStrings.ahak(61760) & SqlText(key) & Resources2.ResourceStrings.ahak(23868)
         command = New OleDbCommand(sql, connection)
         reader = command.ExecuteReader
         index = 0
@@ -163,7 +163,7 @@ Friend Class OleDbHelper
 
         connection = App.AppStartup.dtz.GetOleDbConnection()
 
-        sql = Resources2.ResourceStrings.ahak(62058) & QuoteText(key) & Resources2.ResourceStrings.ahak(7784)
+        sql = Resources2.ResourceStrings.ahak(62058) & SqlText(key) & Resources2.ResourceStrings.ahak(7784)
         command = New OleDbCommand(sql, connection)
         reader = command.ExecuteReader
         found = reader.Read
@@ -188,7 +188,7 @@ Friend Class OleDbHelper
 
         connection = App.AppStartup.dtz.GetOleDbConnection()
 
-        sql = Resources2.ResourceStrings.ahak(62122) & QuoteText(key) & Resources2.ResourceStrings.ahak(7784)
+        sql = Resources2.ResourceStrings.ahak(62122) & SqlText(key) & Resources2.ResourceStrings.ahak(7784)
         command = New OleDbCommand(sql, connection)
         reader = command.ExecuteReader
 
@@ -292,7 +292,7 @@ Friend Class OleDbHelper
         Dim command As OleDbCommand
         Dim hasParameters As Boolean
 
-        sql = Resources2.ResourceStrings.ahak(62768) & QuoteText(DirectCast(record, UsageTracking.UsageRecord).Prefix) & Resources2.ResourceStrings.ahak(7784)
+        sql = Resources2.ResourceStrings.ahak(62768) & SqlText(DirectCast(record, UsageTracking.UsageRecord).Prefix) & Resources2.ResourceStrings.ahak(7784)
 
         parameters = {New OleDbParameter(Resources2.ResourceStrings.ahak(62678), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(24358), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(62692), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(62704), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(24370), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(62716), OleDbType.Decimal), New OleDbParameter(Resources2.ResourceStrings.ahak(62728), OleDbType.Decimal), New OleDbParameter(Resources2.ResourceStrings.ahak(24424), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(62740), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(62754), OleDbType.VarChar)}
 
@@ -324,7 +324,7 @@ Friend Class OleDbHelper
         Dim command As OleDbCommand
         Dim hasParameters As Boolean
 
-        sql = Resources2.ResourceStrings.ahak(63018) & QuoteText(DirectCast(record, UsageTracking.UsageRecord).Prefix) & Resources2.ResourceStrings.ahak(7784)
+        sql = Resources2.ResourceStrings.ahak(63018) & SqlText(DirectCast(record, UsageTracking.UsageRecord).Prefix) & Resources2.ResourceStrings.ahak(7784)
 
         parameters = {New OleDbParameter(Resources2.ResourceStrings.ahak(62740), OleDbType.VarChar), New OleDbParameter(Resources2.ResourceStrings.ahak(62754), OleDbType.VarChar)}
 
@@ -346,7 +346,7 @@ Friend Class OleDbHelper
         Dim connection As OleDbConnection
         Dim command As OleDbCommand
 
-        sql = Resources2.ResourceStrings.ahak(63126) & QuoteText(key) & Resources2.ResourceStrings.ahak(7784)
+        sql = Resources2.ResourceStrings.ahak(63126) & SqlText(key) & Resources2.ResourceStrings.ahak(7784)
         connection = App.AppStartup.dtz.GetOleDbConnection()
         command = New OleDbCommand(sql, connection)
 
@@ -354,7 +354,7 @@ Friend Class OleDbHelper
 
     End Function
 
-    Private Shared Function QuoteText(ByVal value As Object) As String
+    Private Shared Function SqlText(ByVal value As Object) As String
         Return Replace(CStr(value), "'", "''")
     End Function
 
