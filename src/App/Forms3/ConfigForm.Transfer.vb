@@ -90,7 +90,7 @@ Partial Friend Class ConfigForm
 
         ' The confirmation text is built from TextBox1, TextBox17, TextBox6, TextBox18 and
         ' ComboBox4, joined with resource separators.
-        Using confirm As New App.Dialogs.StartupDialog(CStr(String.Concat(New String() {
+        Dim confirm As New App.Dialogs.StartupDialog(CStr(String.Concat(New String() {
                             MyTextBox1.Text,
                             Resources2.ResourceStrings.GetString(7790),
                             MyTextBox17.Text,
@@ -103,6 +103,7 @@ Partial Friend Class ConfigForm
                             })), Resources2.ResourceStrings.GetString(12258))
         ' Any result other than OK, including closing the dialog, returns without saving.
         Dim confirmed As Boolean = confirm.ShowDialog() = DialogResult.OK
+        confirm.Dispose()
         If Not confirmed Then
             Exit Sub
         End If
@@ -179,7 +180,6 @@ Partial Friend Class ConfigForm
                 createFailed.ShowDialog()
             End If
         End If
-        End Using
 
     End Sub
 
