@@ -11,7 +11,7 @@ Class RecordRepository
         Dim ocn As OleDbConnection = CType(App.AppStartup.Database, App.Data2.DatabaseGateway).GetOleDbConnection
 
 
-        Dim sql As String = "select * from db_user" & condition & "'"
+        Dim sql As String = "select * from db_user" & Replace(CStr(condition), "'", "''") & "'"
 
         Dim cmd As OleDbCommand = New OleDbCommand(sql, ocn)
 

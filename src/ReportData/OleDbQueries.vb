@@ -323,9 +323,10 @@ Friend Class OleDbQueries
         Dim 数据库 As OleDb.OleDbConnection
         Dim SQL命令 As OleDb.OleDbCommand
 
-        语句 = Resources2.ResourceStrings.GetString(73188) & CStr(e)
+        语句 = Resources2.ResourceStrings.GetString(73188) & "?"
         数据库 = App.AppStartup.Database.GetOleDbConnection()
         SQL命令 = New OleDb.OleDbCommand(语句, 数据库)
+        SQL命令.Parameters.AddWithValue("?", CStr(e))
 
         If SQL命令.ExecuteNonQuery() > 0 Then
             Return True

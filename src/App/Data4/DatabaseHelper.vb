@@ -72,7 +72,7 @@ Namespace App.Data4
 
         Public Shared Function HasRecordFor(ByVal e As Object) As Boolean
             Dim SearchAllTypeCon As OleDbConnection = AppStartup.dtz.GetOleDbConnection()
-            Dim AllTypeSQL As String = Resources2.ResourceStrings.ahak(60028) & CStr(e) & Resources2.ResourceStrings.ahak(7784)
+            Dim AllTypeSQL As String = Resources2.ResourceStrings.ahak(60028) & Replace(CStr(e), "'", "''") & Resources2.ResourceStrings.ahak(7784)
             Dim SearchAllTypeCommand As New OleDbCommand(AllTypeSQL, SearchAllTypeCon)
             Dim SearchAllTypeReader As OleDbDataReader = SearchAllTypeCommand.ExecuteReader()
             Dim hasrowsSearchAllType As Boolean = SearchAllTypeReader.Read()
@@ -127,7 +127,7 @@ Namespace App.Data4
         End Function
 
         Public Shared Function RecordExists(ByVal e As Object) As Boolean
-            Dim AllTypeSQL As String = Resources2.ResourceStrings.ahak(60302) & CStr(e) & Resources2.ResourceStrings.ahak(7784)
+            Dim AllTypeSQL As String = Resources2.ResourceStrings.ahak(60302) & Replace(CStr(e), "'", "''") & Resources2.ResourceStrings.ahak(7784)
             Dim SearchAllTypeCon As OleDbConnection = AppStartup.dtz.GetOleDbConnection()
             Dim SearchAllTypeCommand As New OleDbCommand(AllTypeSQL, SearchAllTypeCon)
             If SearchAllTypeCommand.ExecuteNonQuery() > 0 Then
