@@ -107,4 +107,10 @@ Public Class DataClassesTests
         Assert.Single(shown)
         Assert.Equal(0, table.Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub UserNameIsInsertedIntoTheUserTable()
+        Assert.True(App.Data4.DatabaseHelper.SaveRecord(New Session3.AppState With {.Title = "张三"}))
+        Assert.Equal("张三", CStr(Scalar(_path, "select Title from [user]")))
+    End Sub
 End Class

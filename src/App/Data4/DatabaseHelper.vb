@@ -96,7 +96,7 @@ Namespace App.Data4
 
 #Region "添加作者"
         Public Shared Function SaveRecord(ByVal SZUser As Object) As Boolean
-            Dim InsertAuthorCmdStr As String = "insert into " & "[" & "user" & "]" & ""
+            Dim InsertAuthorCmdStr As String = "insert into " & "[" & "user" & "]" & " (Title) values (?)"
             Dim InsertAuthorParameters As OleDbParameter() = {New OleDbParameter("参数", OleDbType.VarChar)}
             Dim InsertAuthorCon As OleDbConnection = AppStartup.dtz.GetOleDbConnection()
             Dim InsertAuthorCommand As New OleDbCommand(InsertAuthorCmdStr, InsertAuthorCon)
