@@ -132,7 +132,7 @@ Friend Class PreviewBrowser
                 ' The leading slash is dropped because Path.Combine would treat a rooted second
                 ' part as absolute and discard the folder. For example, "/img/a.png" becomes
                 ' folder\img\a.png.
-                Dim filePath As String = Path.Combine(LastURL, request.Url.AbsolutePath.Substring(1))
+                Dim filePath As String = Path.Combine(LastURL, Uri.UnescapeDataString(request.Url.AbsolutePath.Substring(1)))
 
                 Call Debug.WriteLine("Responding file: " & filePath)
 

@@ -96,4 +96,17 @@ Public Class ControlTypesTests
         End Using
     End Sub
 
+    ''' <summary>The preview's file server answers a file whose name has a space or Chinese characters.</summary>
+    <Fact>
+    Public Sub PreviewServerAnswersAFileWhoseNameNeedsEscaping()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        IO.File.WriteAllText(IO.Path.Combine(folder, "商品 图.txt"), "hello")
+        Dim server As New WebPreview.PreviewBrowser.LocalFileServer()
+        server.SetContent("<html/>", folder)
+        Using client As New Net.WebClient()
+            Assert.Equal("hello", client.DownloadString(New Uri(server.BuildUri, "商品 图.txt")))
+        End Using
+    End Sub
+
 End Class
