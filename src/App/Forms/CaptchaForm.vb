@@ -48,7 +48,7 @@ Partial Class CaptchaForm
                 ra = New Random(ss)
             End If
 
-            slt = ra.Next(61) + 1
+            slt = ra.Next(rr.Length - 1) + 1
             If slt > rr.Length - 1 Then
                 slt = rr.Length - 1
             End If
